@@ -11,14 +11,14 @@ Public Class Form1
     Private RegistryKeyObj As Microsoft.Win32.RegistryKey
     Private CurrentRegKeyObj As Microsoft.Win32.RegistryKey
     Private IsMyAppBool As Boolean = False
-    Private ProdPath As String = "C:\Users\Public\Documents\LorveTor\"         'Set prod folder where .ini and .config files will be stored
+    Private ProdPath As String = Environ("PUBLIC") & "\Documents\LorveTor\"         'Set prod folder where .ini and .config files will be stored
     Private retB As Integer
     Private DeleteIPPPath As Boolean = True
     Private IPPPath As String = ""
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         exePath = My.Application.Info.DirectoryPath.ToString
-        Dim a = exePath.Split("\"c)
+        Dim a = exePath.Split("\"c, "/"c)
         ' ProgramName is the last segment of the folder holding this exe, so "C:\Apps\Foo" gives
         ' "Foo". That value replaces the initial myProgramName.
         ProgramName = a.Last             'the last is the programe name to uninstall
