@@ -11,7 +11,7 @@ Public Class Form1
     Private RegistryKeyObj As Microsoft.Win32.RegistryKey
     Private CurrentRegKeyObj As Microsoft.Win32.RegistryKey
     Private IsMyAppBool As Boolean = False
-    Private ProdPath As String = Environ("PUBLIC") & "\Documents\LorveTor\"         'Set prod folder where .ini and .config files will be stored
+    Private ProdPath As String = Environ("Public") & "\Documents\LorveTor\"         'Set prod folder where .ini and .config files will be stored
     Private retB As Integer
     Private DeleteIPPPath As Boolean = True
     Private IPPPath As String = ""

@@ -24,7 +24,7 @@ Public Class UninstallItTests
             "<configuration>" & vbCrLf & "<requestLog requestResponseLoggingDirectory=""" & logDir.Replace("/", "\") & """ />" & vbCrLf & "</configuration>" & vbCrLf)
 
         Dim psi As New ProcessStartInfo("mono", Path.Combine(exeDir, "UninstallIt.exe")) With {.UseShellExecute = False, .WorkingDirectory = exeDir}
-        psi.EnvironmentVariables("PUBLIC") = Path.Combine(root, "Public")
+        psi.EnvironmentVariables("Public") = Path.Combine(root, "Public")
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
         Using p = Process.Start(psi)
             Dim answer = Process.Start("xdotool", "search --sync --name ""^TransImporterQO Uninstall$"" key Return")
