@@ -20,7 +20,18 @@ Module BoxM
     Public OnTopNow As Boolean
     Public bolDontAskAgain As Boolean
 
-    Public Declare Function SetWindowPos Lib "user32" (ByVal hwnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags_ As Integer) As Integer
+    Public Function SetWindowPos(ByVal hwnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags_ As Integer) As Integer
+        ' The window of the handle takes the z-order, place and size the Windows call would give it.
+        Dim f As Control = Control.FromHandle(New IntPtr(hwnd))
+        If f Is Nothing Then Return 0
+        If TypeOf f Is Form AndAlso (hWndInsertAfter = HWND_TOPMOST OrElse hWndInsertAfter = HWND_NORMAL) Then CType(f, Form).TopMost = (hWndInsertAfter = HWND_TOPMOST)
+        If hWndInsertAfter = conHwndTop Then f.BringToFront()
+        If hWndInsertAfter = conHwndBottom Then f.SendToBack()
+        If (wFlags_ And conSwpNoMove) = 0 Then f.Location = New Point(x, y)
+        If (wFlags_ And conSwpNoSize) = 0 Then f.Size = New Size(cx, cy)
+        If (wFlags_ And conSwpShowWindow) <> 0 Then f.Visible = True
+        Return 1
+    End Function
 
     ''' <summary>
     ''' Shows the tool's dialog with the given text, buttons and title, or a standard message box if

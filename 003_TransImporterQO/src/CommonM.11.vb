@@ -21,7 +21,6 @@ Imports System.Data.SqlClient
 
 Partial Module CommonM
 
-    Public Const t As String = vbTab
 
     Function GetIndex(pCTL As Control) As Short 'TabPage = 4 etc
         GetIndex = GetCTLIndex(pCTL)
@@ -214,7 +213,6 @@ L0:
         End Try
     End Function
 
-    Public Declare Sub Sleep Lib "Kernel32" (ByVal dwMilliseconds As Integer)
 
     Public Function DoTxtPW(ByVal pPW As String, Optional ByRef pOutReason As String = "") As String
         Dim i As Integer, ii As Integer, Ts As String
@@ -224,9 +222,9 @@ L0:
 
         pOutReason = ""
         l = Len(PW)
-        lRS = Timer
-        Sleep((Microsoft.VisualBasic.Right$(Timer, 2)) * 3)
-        tRS = Timer
+        lRS = DateAndTime.Timer
+        Sleep((Microsoft.VisualBasic.Right$(DateAndTime.Timer, 2)) * 3)
+        tRS = DateAndTime.Timer
         PW = Microsoft.VisualBasic.Right$(lRS, 4) & PW & Microsoft.VisualBasic.Right$(tRS, 5)
         s1 = PW
         For i = 1 To Len(s1)

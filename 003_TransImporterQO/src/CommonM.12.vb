@@ -23,7 +23,6 @@ Imports System.Runtime.CompilerServices
 
 Partial Module CommonM
 
-    Public Const t As String = vbTab
 
     Public Sub MakeCtlArray(ByRef pCtl As System.Windows.Forms.Control, ByRef pListOf As Object, pNo As Integer, pMainControl As Control)
         'special call with a control pointer

@@ -6,10 +6,7 @@ Imports System.Runtime.InteropServices
 Partial Module CommonM
 
 
-    Public Const NL = vbNewLine
-    Public Const t = vbTab
 
-    Public Declare Sub Sleep Lib "Kernel32" Alias "Sleep" (ByVal dwMilliseconds As Int32)
 
     Public Function ParseActReg(ByVal pS As String, Optional ByRef pOutReason As String = "") As String()
 

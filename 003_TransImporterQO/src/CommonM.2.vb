@@ -196,7 +196,7 @@ Partial Module CommonM
         iCurrMM = Month(Today)
         CurrMM = VB6.Format(iCurrMM, "00")
 
-        iCurrDD = Day(Today)
+        iCurrDD = DateAndTime.Day(Today)
         ThisDD = VB6.Format(iCurrDD, "00")
 
         ReDim IniIgnoreKWAR(TCTrnsAccntModedEn)

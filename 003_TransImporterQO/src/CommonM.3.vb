@@ -3,7 +3,6 @@ Imports EDI.Constants
 Imports QBAccess
 
 Partial Module CommonM
-    Public Const t As String = vbTab
 #Disable Warning BC40005, BC42016 ' Sub or Function 'CloseEnd' is obsolete: '??'., Initializing with 'Nothing'.
     Sub CloseEnd()
         'this is the central shutdown for all tags used 2/16/2008

@@ -4,7 +4,6 @@ Imports Microsoft.VisualBasic.Compatibility.VB6
 
 Partial Module CommonM
 
-   Public Const t As String = vbTab
    Private r As Integer
 
    Public Sub SaveSettingsDoIt(Optional ByRef pForm As Form = Nothing, Optional ByRef pOpen As Boolean = True, _

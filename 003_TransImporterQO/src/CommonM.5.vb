@@ -7,11 +7,9 @@ Imports QBOAPIV3DT
 Imports Newtonsoft.Json
 
 Partial Module CommonM
-    Public Const NL As String = vbNewLine
-    Public Const t = vbTab
 
-    Public Function FixDateOld(ByRef pTo As String, ByRef pFrom As String, Optional ByRef pEuro As Boolean = False) As Boolean
-        FixDateOld = False
+    Public Function FixDate(ByRef pTo As String, ByRef pFrom As String, Optional ByRef pEuro As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
+        FixDate = False
         Dim i As Integer = 0
         Dim j As Integer = 0
         pTo = ""
@@ -95,7 +93,7 @@ Partial Module CommonM
             ' Returns True whenever a non-empty result was built.
             If Len(d3) > 0 Then pIsEuro = True
         End If
-        FixDateOld = pIsEuro
+        FixDate = pIsEuro
     End Function
 
     Public Function FixEuroDate(ByRef pFrom As Object) As String

@@ -10,9 +10,6 @@ Imports Newtonsoft.Json
 
 Partial Module CommonM
 
-    Public Const NL As String = vbNewLine
-    Public Const t As String = vbTab
-    Public Const Ts4 As String = t & t & t & t
 
 #Region "Redo"
 

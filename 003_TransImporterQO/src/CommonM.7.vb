@@ -1,6 +1,5 @@
 Option Explicit On
 Partial Module CommonM
-    Public Const t = vbTab, Ts3 = vbTab & vbTab & vbTab
 
     Function GetIfThereEither(ByRef pTo As String, ByRef pColEn As Integer, Optional ByRef pUCase As Boolean = False,
     Optional ByRef pCBOCOL As List(Of System.Windows.Forms.ComboBox) = Nothing,

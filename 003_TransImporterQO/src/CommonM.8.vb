@@ -3,7 +3,6 @@ Imports System.Windows.Forms
 
 Partial Module CommonM
 
-  Public Const t = vbTab
 
   Public Function GetINIFFN(Optional ByRef pWhere As String = "", Optional ByRef pDoCopy As Boolean = False) As String
 

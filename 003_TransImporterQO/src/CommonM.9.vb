@@ -3,7 +3,6 @@ Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Interop.Excel
 Partial Module CommonM
 
-    Public Const t = vbTab
 
 
     ''' <summary>

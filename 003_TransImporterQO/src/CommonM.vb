@@ -417,20 +417,47 @@ Partial Module CommonM
     Public Const faNORMALcon As Short = 128
 
     ''' <summary>
-    ''' The "A" entry points pass strings as ANSI, so path characters outside the current code page
-    ''' cannot reach these calls. ShellExecute returns a value above 32 on success.
+    ''' Opens the file, folder or web address with the program the system links to it. Like the
+    ''' Windows call it returns a value above 32 on success, else 2 (not found) or 31 (no program).
     ''' </summary>
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
+    Public Function ShellExecute(ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
+        Try
+            Dim psi As New ProcessStartInfo(lpFile, If(lpParameters, "")) With {.UseShellExecute = True}
+            If lpOperation <> "" AndAlso LCase(lpOperation) <> "open" Then psi.Verb = lpOperation
+            If lpDirectory <> "" AndAlso IO.Directory.Exists(lpDirectory) Then psi.WorkingDirectory = lpDirectory
+            If nShowCmd = 0 Then psi.WindowStyle = ProcessWindowStyle.Hidden
+            Process.Start(psi)
+            Return 42
+        Catch ex As Exception
+            If lpFile Like "*://*" OrElse IO.File.Exists(lpFile) OrElse IO.Directory.Exists(lpFile) Then Return 31
+            Return 2
+        End Try
+    End Function
     ''' <summary>
     ''' Sleep blocks the calling thread, so a form on that thread does not repaint while it waits.
     ''' </summary>
-    Public Declare Sub Sleep Lib "Kernel32" (ByVal dwMilliseconds As Integer)
+    Public Sub Sleep(ByVal dwMilliseconds As Integer)
+        Threading.Thread.Sleep(dwMilliseconds)
+    End Sub
     ''' <summary>
     ''' SetFileAttributes returns 0 on failure. GetFileAttributes below returns -1 when the file is
     ''' missing or unreadable, which has every attribute bit set.
     ''' </summary>
-    Public Declare Function SetFileAttributes Lib "kernel32.dll" Alias "SetFileAttributesA" (ByVal lpFileName As String, ByVal dwFileAttributes As Integer) As Integer
-    Public Declare Function GetFileAttributes Lib "Kernel32" Alias "GetFileAttributesA" (ByVal lpFileName As String) As Integer
+    Public Function SetFileAttributes(ByVal lpFileName As String, ByVal dwFileAttributes As Integer) As Integer
+        Try
+            IO.File.SetAttributes(lpFileName, CType(dwFileAttributes, IO.FileAttributes))
+            Return 1
+        Catch ex As Exception
+            Return 0
+        End Try
+    End Function
+    Public Function GetFileAttributes(ByVal lpFileName As String) As Integer
+        Try
+            If IO.File.Exists(lpFileName) OrElse IO.Directory.Exists(lpFileName) Then Return CInt(IO.File.GetAttributes(lpFileName))
+        Catch ex As Exception
+        End Try
+        Return -1
+    End Function
 
     Private fnDebug_StaticRetryCnt As Long = 0
     Public FormatPrice As String = "0.00000"

@@ -79,15 +79,13 @@ Module RegistryStuff
     'NOTE:      If the Key does not exist a False will be returned.
     '           Using RegQueryValue always fails for subkeys thus NT/2000 version is needed
     '------------------------------------------------------------------------------
-    Public Declare Function RegOpenKey Lib "advapi32.dll" Alias "RegOpenKeyA" _
-    (ByVal lngRootKey As Integer, ByVal lpSubKey As String, ByRef phkResult As Integer) As Integer
+    Public Function RegOpenKey(ByVal lngRootKey As Integer, ByVal lpSubKey As String, ByRef phkResult As Integer) As Integer
+        Return RegOpenManaged(lngRootKey, lpSubKey, phkResult)
+    End Function
 
-    ''' <summary>
-    ''' The A aliases are the ANSI entry points. Names are converted to the system code page, so
-    ''' characters outside it do not survive.
-    ''' </summary>
-    Public Declare Function RegDeleteKey Lib "advapi32.dll" Alias "RegDeleteKeyA" _
-    (ByVal lngRootKey As Integer, ByVal lpSubKey As String) As Integer
+    Public Function RegDeleteKey(ByVal lngRootKey As Integer, ByVal lpSubKey As String) As Integer
+        Return RegDeleteManaged(lngRootKey, lpSubKey, False)
+    End Function
 
     '------------------------------------------------------------------------------
     'PURPOSE: Closes the indicated registry key.
@@ -95,8 +93,9 @@ Module RegistryStuff
     'NOTE:  Key path (no tailing "\" is allowed)
     'RETURNS: ERROR_SUCCESS
     '------------------------------------------------------------------------------
-    Public Declare Function RegCloseKey Lib "advapi32.dll" _
-    (ByVal lngRootKey As Integer) As Integer
+    Public Function RegCloseKey(ByVal lngRootKey As Integer) As Integer
+        Return RegCloseManaged(lngRootKey)
+    End Function
 
     '------------------------------------------------------------------------------
     'Creates the indicated registry key (and subkey as needed.
@@ -107,8 +106,9 @@ Module RegistryStuff
     'NOTE:  Key path (no tailing "\" allowed)
     'RETURNS:ERROR_SUCCESS
     '------------------------------------------------------------------------------
-    Public Declare Function RegCreateKey Lib "advapi32.dll" Alias "RegCreateKeyA" _
-    (ByVal lngRootKey As Integer, ByVal lpSubKey As String, ByRef phkResult As Integer) As Integer
+    Public Function RegCreateKey(ByVal lngRootKey As Integer, ByVal lpSubKey As String, ByRef phkResult As Integer) As Integer
+        Return RegOpenManaged(lngRootKey, lpSubKey, phkResult, True)
+    End Function
 
 
     '------------------------------------------------------------------------------
@@ -124,8 +124,9 @@ Module RegistryStuff
     ' NOTE:    Need to address Error Checking.
     '       This should also detect and delete sub-keys & values an Admin pwd
     '------------------------------------------------------------------------------
-    Public Declare Function RegDeleteValue Lib "advapi32.dll" Alias "RegDeleteValueA" _
-    (ByVal lngRootKey As Integer, ByVal lpValueName As String) As Integer
+    Public Function RegDeleteValue(ByVal lngRootKey As Integer, ByVal lpValueName As String) As Integer
+        Return RegDeleteManaged(lngRootKey, lpValueName, True)
+    End Function
 
     '------------------------------------------------------------------------------
     'Enumerates the value of the indicated registry key.
@@ -135,10 +136,11 @@ Module RegistryStuff
     'RETURNS: subkey name & value
     'NOTE:  This is a private scan routine
     '------------------------------------------------------------------------------
-    Private Declare Function RegEnumValue Lib "advapi32.dll" Alias "RegEnumValueA" _
-    (ByVal hKey As Integer, ByVal dwIndex As Integer, ByVal lpValueName As String, _
+    Private Function RegEnumValue(ByVal hKey As Integer, ByVal dwIndex As Integer, ByVal lpValueName As String, _
     ByVal lpcbValueName As Integer, ByVal lpReserved As Integer, ByVal lpType As Integer, _
     ByVal lpData As String, ByVal lpcbData As Integer) As Integer
+        Return RegEnumManaged(hKey, dwIndex)
+    End Function
 
     '------------------------------------------------------------------------------
     'Enumerates registry subkey values and names (both)
@@ -149,11 +151,13 @@ Module RegistryStuff
     ' NOTE:  This is a private scan routine
     '------------------------------------------------------------------------------
 
-    Public Declare Function RegOpenKeyExnn Lib "advapi32.dll" Alias "RegOpenKeyExA" _
-    (ByVal lngRootKey As IntPtr, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As Integer) As Integer
+    Public Function RegOpenKeyExnn(ByVal lngRootKey As IntPtr, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As Integer) As Integer
+        Return RegOpenManaged(lngRootKey.ToInt32, lpSubKey, phkResult)
+    End Function
 
-    Public Declare Function RegOpenKeyEx Lib "advapi32" Alias "RegOpenKeyExA" _
-    (ByVal hKey As Integer, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As Integer) As Integer
+    Public Function RegOpenKeyEx(ByVal hKey As Integer, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As Integer) As Integer
+        Return RegOpenManaged(hKey, lpSubKey, phkResult)
+    End Function
 
     '------------------------------------------------------------------------------
     'PURPOSE: Return the value of the Variable.
@@ -163,8 +167,19 @@ Module RegistryStuff
     'RETURNS: strData(1)), Value1 & " " & strData(2), Value2
     'RUN STATE: Run or Design
     '------------------------------------------------------------------------------
-    Public Declare Function RegQueryValueExByte Lib "advapi32" Alias "RegQueryValueExA" _
-    (ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByRef szData As Byte, ByRef lpcbData As Integer) As Integer
+    Public Function RegQueryValueExByte(ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByRef szData As Byte, ByRef lpcbData As Integer) As Integer
+        Dim v As Object = Nothing, n As Integer
+        RegQueryValueExByte = RegQueryManaged(hKey, lpValueName, lpType, v, n)
+        If RegQueryValueExByte <> ERROR_SUCCESS Then Exit Function
+        If TypeOf v Is Byte() Then
+            If n > 0 Then szData = CType(v, Byte())(0)
+        ElseIf TypeOf v Is String Then
+            If Len(v) > 0 Then szData = AscW(CStr(v)(0)) And 255
+        Else
+            szData = CByte(CLng(v) And 255)
+        End If
+        lpcbData = n
+    End Function
 
     ''' <summary>
     ''' Only HKEY_CURRENT_USER and HKEY_LOCAL_MACHINE are checked; any other root returns False.
@@ -555,7 +570,7 @@ LocalError:
         ' becc need to add defaults
         Dim sKeySubTreePath As String = pSubKey       '   "Software\intuit\QuickBooks"
         ' Open Subkey
-        lngRetVal = RegistryClass.RegOpenKey(pkey, sKeySubTreePath, hKey)
+        lngRetVal = RegOpenKey(pkey, sKeySubTreePath, hKey)
         If lngRetVal <> ERROR_SUCCESS Then
             ' No separator is added, so the reason reads like "Cannot open
             ' key.Software\Intuit\QBOEQBXMLRP".

@@ -247,7 +247,7 @@ ErrorHandler:
     End Function
     Public Function DepositAddSub(Optional ByVal pAccntTo As String = "", Optional ByVal pDate As String = "", Optional ByVal pMemo As String = "",
                                   Optional ByRef pDepositAdd As Object = Nothing,
-                                  Optional ByVal pRequestMsgSet = Nothing,
+                                  Optional ByVal pRequestMsgSet As Object = Nothing,
                                   Optional ByVal pDoDoing As Boolean = True,
                                   Optional ByRef pOutReason As String = "") As Boolean
         ' Always returns False and leaves its arguments unchanged.

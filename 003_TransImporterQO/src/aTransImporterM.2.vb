@@ -288,6 +288,8 @@ Partial Module aTransImporterM
                     TheConsumerSecret = "YOUR_CONSUMER_SECRET"
                 End If
             End If
+            S = System.Configuration.ConfigurationSettings.AppSettings("OAuth2URL")
+            If S <> "" Then OAuth2URL = S
 
             fnDebug("Main - Showing", 5, False, True, True)
 

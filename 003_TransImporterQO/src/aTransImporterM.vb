@@ -1101,6 +1101,8 @@ Partial Module aTransImporterM
     Public cOffSetsAR() As Object 'current offsets array
     Public PartNo As String 'mfg partnumber and or provided item number
     Public iTrialDaysLeft As Short
+    ''' <summary>"Beta" for a build whose minor revision is not 0, appended to AppVer.</summary>
+    Public Beta As String = ""
 
     Public Const GuidGen As String = "{7FC2F311-D811-4C3C-A2C1-E47873D05556}"
     Public InputFN As String

@@ -1,5 +1,4 @@
 Imports DevDefined.OAuth
-Imports Interop.Excel
 
 Imports RestSharp
 

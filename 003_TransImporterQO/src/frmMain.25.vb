@@ -68,13 +68,13 @@ Partial Friend Class frmMain
         Else
             ItemCount = ItemCount
         End If
-        ReDim DoTimeTrackingTransDuration(ItemCount)
+        Dim Dur(ItemCount) As Short
         For i = 0 To ItemCount
-            DoTimeTrackingTransDuration(i) = Val(SplitAry(i))
+            Dur(i) = Val(SplitAry(i))
         Next
         If ItemCount < 3 Then
             ' Pads to four elements so index 3 can hold the sign.
-            ReDim Preserve DoTimeTrackingTransDuration(3)
+            ReDim Preserve Dur(3)
         End If
         If ItemCount <> 0 AndAlso
             pQtyStr <> "" Then
@@ -83,12 +83,13 @@ Partial Friend Class frmMain
                 Dim TotalMinStr As String = CInt(DecHrVal)
                 ItemCount = FixVal(pQtyStr, False, True)
                 i = DecHrVal Mod 60
-                DoTimeTrackingTransDuration(2) = "0"
+                Dur(2) = "0"
             End If
             ' Reached only when more than one part was read. True becomes -1 as a Short, False 0.
-            DoTimeTrackingTransDuration(3) = MinusSym
+            Dur(3) = MinusSym
             ItemCount = ItemCount
         End If
+        DoTimeTrackingTransDuration = Dur
 
     End Function
 End Class

@@ -72,7 +72,7 @@ Partial Friend Class frmMain
                 WhereAT = "JE Stuff -  cbo count=" & cboCol.Count()
 
                 For Each CBO In cboCol                              'for each combobox in the array cboCol 
-                    i = CBO.GetIndex()
+                    i = GetIndex(CBO)
                     WhereAT = "Do Ignore 340"
                     Ern = 0
                     tE = cboCol(i).Text

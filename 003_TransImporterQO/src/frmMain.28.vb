@@ -338,7 +338,7 @@ Partial Friend Class frmMain
 
             GetIfThereEither(TheRefNo, ColName.RefNo, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
-            GetIfThereEither(TheAmt, Amount, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(TheAmt, ColName.Amount, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
 
             ' Each row is posted as it is read. A failure resets the running total and stops, and

@@ -225,7 +225,7 @@ Partial Class frmMain
                             My.Computer.Clipboard.SetText(GetInvItem)
                         End If
 
-                        DoErrorsNoReturnStdCancel(Msg)
+                        DoErrorsNoReturnStdCancel(Msg, "ERROR")
 
                         ' The name is cleared before the answer is checked, so a retry rebuilds it
                         ' from the row or from pItem.

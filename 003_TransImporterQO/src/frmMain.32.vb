@@ -131,7 +131,7 @@ Partial Friend Class frmMain
         Dim ParentTagFound As String
         EWS = ""
         Dim TheItemParts As String
-        Dim mSettings As clsSettings
+        Dim mSettings As frmSettings
         mSettings = FormSettings
         On Error GoTo errPreAddMItemAccounts
         ParentTagFound = ""

@@ -269,7 +269,7 @@ ErrHandler:
 
         'do we goof any setups here???
         DoErrorsNoReturnCancel(Msg, "INFO" & vbTab & InCntWorkingOn & vbTab & vbTab & Msg, "Hit YES to continue, NO to terminate, " & "Cancel to cancel operation" _
-                    , MsgBoxStyle.YesNo, msgSeverity.crit, bModal:=False, bNoExit:=True)
+                    , MsgBoxStyle.YesNo, msgSeverity.crit)
 
     End Function 'AddTaxLines
 

@@ -9,7 +9,7 @@ Partial Friend Class frmMain
     ''' success.
     ''' </summary>
     Sub mnuAddQBCompany_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAddQBCompany.Click
-        Dim MyQBCompanyList As QBComps = thisPV
+        Dim MyQBCompanyList As Short = thisPV
 
     End Sub
 

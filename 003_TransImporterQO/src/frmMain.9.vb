@@ -10,7 +10,7 @@ Imports System.Xml.Serialization
 
 Imports System.Management
 
-Partial Public Class frmMain
+Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
     Private at As Boolean
@@ -124,7 +124,7 @@ Partial Public Class frmMain
 
         If qbCommonQBOV3.ClassSales <> "" Then
             ' An index of -1 means no match, and the class text is kept as given.
-            L3 = GetClassNdx(qbCommonQBOV3.ClassSales, "", True, pOutReason)
+            L3 = QBOAPIV3DT.QBAPIV3Cl.GetClassNdx(qbCommonQBOV3.ClassSales, "", True, pOutReason)
             If L3 > -1 Then qbCommonQBOV3.ClassSales = ClassFNAR(L3)
         End If
 

@@ -141,8 +141,6 @@ Partial Friend Class frmMain
     Private MyDataSubTotalPrev As String
 
     Public LastSize As System.Drawing.Size
-    Public ScreenHeightChange As Integer
-    Public ScreenHeightRatio As Double
     Public OrigTop As Integer
     Public OrigLeft As Integer
     ''' <summary>

@@ -115,11 +115,11 @@ Partial Friend Class frmRegister
 
         Dim USERHIVE As String = "Software\LORVETOR\"
         Dim Software_Path As String = "Software\LORVETOR\TIQBO1"
-        sKey = SecurityStuff.regQuery_A_Key(HKEY_LOCAL_MACHINE, "Software\LORVETOR\TIQBO1", "Control", True, Nothing)
+        sKey = RegistryStuff.regQuery_A_Key(HKEY_LOCAL_MACHINE, "Software\LORVETOR\TIQBO1", "Control", True, Nothing)
         'if key exists may need to delete it.
-        If SecurityStuff.regDoes_Key_Exist(HKEY_LOCAL_MACHINE, USERHIVE) = True Then
-            lngRootKey = SecurityStuff.RegOpenKey(lngRootKey, USERHIVE, lngKeyHandle)
-            lngRootKey = SecurityStuff.RegDeleteKey(HKEY_LOCAL_MACHINE, Software_Path)
+        If RegistryStuff.regDoes_Key_Exist(HKEY_LOCAL_MACHINE, USERHIVE) = True Then
+            lngRootKey = RegistryStuff.RegOpenKey(lngRootKey, USERHIVE, lngKeyHandle)
+            lngRootKey = RegistryStuff.RegDeleteKey(HKEY_LOCAL_MACHINE, Software_Path)
             If lngRootKey <> 0 Then
                 fnDebug("frmR Remove Old failed on k " & lngRootKey)
             End If
@@ -901,7 +901,7 @@ ErrH:
                 s = UCase(QBCompanyName)
                 s = Replace(s, "'", "")
                 Try
-                    rc = UBound(AntiPCustAR)
+                    j = UBound(AntiPCustAR)
                 Catch mye As Exception
                     Ern = Err.Number
                     Erd = mye.Message

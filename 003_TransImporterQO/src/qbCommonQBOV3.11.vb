@@ -186,15 +186,33 @@ Public Class RegistryClass
   ''' <summary>
   ''' lpcbData carries the buffer size in bytes going in and the size of the data coming back.
   ''' </summary>
-  Friend Declare Function RegQueryValueEx Lib "advapi32.dll" (ByVal hKey As IntPtr, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByVal lpData As System.Text.StringBuilder, ByRef lpcbData As Integer) As Integer
+  Friend Shared Function RegQueryValueEx(ByVal hKey As IntPtr, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByVal lpData As System.Text.StringBuilder, ByRef lpcbData As Integer) As Integer
+    Dim v As Object = Nothing, n As Integer
+    RegQueryValueEx = RegistryStuff.RegQueryManaged(hKey.ToInt32, lpValueName, lpType, v, n)
+    If RegQueryValueEx <> 0 Then Exit Function
+    If lpData IsNot Nothing Then
+      If lpcbData < n Then lpcbData = n : Return 234
+      lpData.Length = 0
+      lpData.Append(If(TypeOf v Is Byte(), System.Text.Encoding.Default.GetString(CType(v, Byte())), CStr(v)))
+    End If
+    lpcbData = n
+  End Function
 
-  Friend Declare Function RegSetValueEx Lib "advapi32.dll" (ByVal hKey As IntPtr, ByVal lpValueName As String, ByVal lpReserved As Integer, ByVal lpType As Integer, ByVal lpData As String, ByVal lpcbData As Integer) As Integer
+  Friend Shared Function RegSetValueEx(ByVal hKey As IntPtr, ByVal lpValueName As String, ByVal lpReserved As Integer, ByVal lpType As Integer, ByVal lpData As String, ByVal lpcbData As Integer) As Integer
+    Return RegistryStuff.RegSetManaged(hKey.ToInt32, lpValueName, lpType, lpData)
+  End Function
 
   ''' <summary>
   ''' A zero return means success. The handle in phkResult must be closed with RegCloseKey.
   ''' </summary>
-  Friend Declare Function RegOpenKeyEx Lib "advapi32.dll" (ByVal hKey As IntPtr, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As IntPtr) As Integer
+  Friend Shared Function RegOpenKeyEx(ByVal hKey As IntPtr, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As IntPtr) As Integer
+    Dim h As Integer
+    RegOpenKeyEx = RegistryStuff.RegOpenManaged(hKey.ToInt32, lpSubKey, h)
+    phkResult = New IntPtr(h)
+  End Function
 
-  Friend Declare Function RegCloseKey Lib "advapi32.dll" (ByVal hKey As IntPtr) As Integer
+  Friend Shared Function RegCloseKey(ByVal hKey As IntPtr) As Integer
+    Return RegistryStuff.RegCloseManaged(hKey.ToInt32)
+  End Function
 
 End Class

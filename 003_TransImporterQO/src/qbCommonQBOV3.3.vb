@@ -1,23 +1,11 @@
 Imports QBOAPIV3DT.QBAPIV3Cl
 
 Partial Module qbCommonQBOV3
-    Public ThisVendorNdx As Integer
-    Public CurrencyNameInput As String
-    Public CurrencyHomeName As String
-    Public CurrencyHomeDecDigits As Short
-    Public CurrencyNameAR() As String
-    Public CurrencyNdx As Short
-    Public CurrencyDecPlacesIntAR() As Short
-    Public CurrencyXRateAR() As Double
     ''' <summary>
-    ''' The error handlers treat this code like 438 and skip the failing statement.
+    ''' Compared as a substring of exception text, so it must match the framework's message
+    ''' wording exactly.
     ''' </summary>
-    Public Const qbErrNotInVer = -2147220725
-    Public Country As String
-    Public City As String
-    Public PostalCode As String
-    Public Description As String
-    Public QBUnauthorizedCon As String = "Unauthorized-401"
+    Public QBUnauthorizedCon As String = "The remote server returned an error: (401) Unauthorized."
     Public cAppName As String = "LorveTor's TransImporterQO"
     Public QBConnectionState As String = ""
     Public OAuthProfileFn As String = "TransImporterQOProfile.dat"
@@ -146,7 +134,7 @@ DoErrorHandler:
             Resume
         End If
         If Ern = 438 OrElse Ern = qbErrNotInVer Then Resume Next
-        DoErrorsNoReturnStd(Msg)  'msginvestigate not in error returning
+        DoErrorsNoReturnStd(Msg, "ERROR")  'msginvestigate not in error returning
         Resume ExitProc
     End Function
     '************************************************************************************************

@@ -14,18 +14,6 @@ Imports QBOAPIV3DT.QBCommonCL
 
 Partial Module qbCommonQBOV3
     ''' <summary>
-    ''' Error handlers treat this number and 438 (object doesn't support the property or method) as
-    ''' skippable and resume at the next statement.
-    ''' </summary>
-    Public Const qbErrNotInVer As Integer = -2147220725
-    ''' <summary>
-    ''' Used without a Nothing check by QBOpen and ParseCompanyRet, so it must be assigned before
-    ''' either runs.
-    ''' </summary>
-    Public aQBCom As QBOAPIV3DT.QBCommonCL
-    Public DoingQBOE As Boolean
-    Public Item As String
-    ''' <summary>
     ''' Clears every output parameter and returns True without querying anything.
     ''' </summary>
     Public Function EntityQuerySubObsolete(Optional ByVal pName As String = "",

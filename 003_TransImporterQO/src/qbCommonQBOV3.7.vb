@@ -32,7 +32,7 @@ Partial Module qbCommonQBOV3
         Dim zAcctTyp As Intuit.Ipp.Data.AccountTypeEnum
         Dim zAcct As String = ""
         Dim Z As String = ""
-        Dim TheAcntNdxARtoUse As Int32 = CommonHeaderIIFM.tNdxAR
+        Dim TheAcntNdxARtoUse As Int32
         Dim ZdoCreateME As Int32 = -876
         Dim zNdx As Int32
         Dim zAcctId As String
@@ -74,13 +74,13 @@ Partial Module qbCommonQBOV3
                 ' from List lookups 
                 X = UCase(Replace(DoingTrns, " ", ""))
             ElseIf pWhereFrom.StartsWith("T") Then
-                Call GetIfThereEither(X, CommonHeaderIIFM.tNdxAR, True, Nothing, Flds, False, False, "", 0, True, -4, "", "")
+                Call GetIfThereEither(X, cboColsTrnsTypeEn, True, Nothing, Flds, False, False, "", 0, True, -4, "", "")
                 ' Whatever the call leaves in X is replaced here, so the type tests always
                 ' work on DoingTrns.
                 X = UCase(Replace(DoingTrns, " ", ""))
             ElseIf pWhereFrom.StartsWith("S") Then
                 ' from SPL
-                Call GetIfThereEither(X, CommonHeaderIIFM.sNdxAR, True, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                Call GetIfThereEither(X, cboColsTrnsTypeEn, True, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                 X = UCase(Replace(DoingTrns, " ", ""))
             End If
 

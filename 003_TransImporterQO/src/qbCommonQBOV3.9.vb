@@ -11,12 +11,8 @@ Imports QBOAPIV3DT
 
 Partial Module qbCommonQBOV3
 
-    Public Const qbErrNotInVer As Integer = &H8004030B
-
     'Globals from common
     '==End Globals from common==
-
-    Public EditSequence As String
 
     ''' <summary>
     ''' Creates a customer named by a colon path such as "Parent:Job", adding any missing parent
