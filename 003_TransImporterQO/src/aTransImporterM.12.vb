@@ -1,6 +1,5 @@
 Imports System.Text    'for stringbuilder
 Imports System.Collections.Generic 'for List
-Imports QBOAPIV3DT.QBCommonCL.ENMatchCriterion
 Imports QBOAPIV3DT.QBAPIV3Cl
 Imports DevDefined.OAuth
 Imports Intuit.Ipp.DataService
