@@ -37,7 +37,6 @@ Partial Class frmImportResults
     Public WithEvents _SSTab1_TabPage7 As System.Windows.Forms.TabPage
     Public WithEvents _lvwResults_7 As System.Windows.Forms.ListView
     Public WithEvents lblMsg As System.Windows.Forms.Label
-    Public WithEvents cmdClear As System.Windows.Forms.Button
     Public WithEvents cmdClose As System.Windows.Forms.Button
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.
@@ -61,7 +60,6 @@ Partial Class frmImportResults
         Me._SSTab1_TabPage7 = New System.Windows.Forms.TabPage()
         Me._lvwResults_7 = New System.Windows.Forms.ListView()
         Me.lblMsg = New System.Windows.Forms.Label()
-        Me.cmdClear = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.SSTab1.SuspendLayout()
         Me._SSTab1_TabPage0.SuspendLayout()
@@ -259,15 +257,6 @@ Partial Class frmImportResults
         Me.lblMsg.TabIndex = 17
         Me.lblMsg.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         '
-        'cmdClear
-        '
-        Me.cmdClear.Location = New System.Drawing.Point(616, 416)
-        Me.cmdClear.Name = "cmdClear"
-        Me.cmdClear.Size = New System.Drawing.Size(80, 30)
-        Me.cmdClear.TabIndex = 18
-        Me.cmdClear.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.cmdClear.Text = "Clear"
-        '
         'cmdClose
         '
         Me.cmdClose.Location = New System.Drawing.Point(704, 416)
@@ -283,7 +272,6 @@ Partial Class frmImportResults
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(792, 456)
         Me.Controls.Add(Me.cmdClose)
-        Me.Controls.Add(Me.cmdClear)
         Me.Controls.Add(Me.lblMsg)
         Me.Controls.Add(Me.SSTab1)
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

@@ -107,13 +107,6 @@ Partial Public Class frmImportResults
         If Me.Visible Then ShowCounts()
     End Sub
 
-    Private Sub cmdClear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClear.Click
-        For Each LVW As ListView In lvwResults
-            LVW.Items.Clear()
-        Next
-        lblMsg.Text = ""
-    End Sub
-
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
         Me.Hide()
     End Sub

@@ -48,7 +48,7 @@ Partial Friend Class frmMain
         pOutNdx = -997
         If FormSettings.optItemLookUpDesc(1).Checked = False Then
             If FormSettings.optItemLookUpDesc(2).Checked = False Then
-                If FormSettings.optItemLookUpDesc(2).Checked = False Then
+                If FormSettings.optItemLookUpDesc(3).Checked = False Then
                     GoTo L0
                 End If
             End If
@@ -81,7 +81,7 @@ Partial Friend Class frmMain
                     ItemLookupBy = QBAPIV3Cl.ItemXFNAR(j)
                     GoTo L0
                 End If
-            ElseIf FormSettings.optItemLookUpDesc(2).Checked = True Then
+            ElseIf FormSettings.optItemLookUpDesc(3).Checked = True Then
                 If InStr(UCase$(k), t) > 0 Then
                     pOutNdx = j
                     ItemLookupBy = QBAPIV3Cl.ItemXFNAR(j)
