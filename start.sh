@@ -1,8 +1,9 @@
 #!/usr/bin/env bash
 # Starts TransImporterQO here, as installed on Windows: builds it into run/ProgramFiles/LorveTor/TransImporterQO,
-# points the Windows folders the program reads (Public, ALLUSERSPROFILE, ProgramFiles, LOCALAPPDATA, APPDATA) into
-# run/, starts the sign-in relay stand-in, puts the browser stand-in on the PATH and runs the program with Mono
-# (under Xvfb when there is no display). Arguments are passed to the program (its command-line switches).
+# points the Windows folders the program reads (Public, ALLUSERSPROFILE, ProgramFiles, LOCALAPPDATA, APPDATA,
+# USERPROFILE; HOME and MONO_REGISTRY_PATH for Mono's registry) into run/ (RUN_DIR; NO_BUILD=1 runs the program
+# already there), starts the sign-in relay stand-in, puts the browser stand-in on the PATH and runs the program
+# with Mono (under Xvfb when there is no display). Arguments are passed to the program (its command-line switches).
 set -euo pipefail
 root=$(cd "$(dirname "$0")" && pwd)
 run=${RUN_DIR:-$root/run}
@@ -14,7 +15,7 @@ if [ -z "${NO_BUILD:-}" ]; then
   build "$root/stubs/Browser/Browser.vbproj" "$run/Browser"
 fi
 export Public=$run/Public ALLUSERSPROFILE=$run/Public ProgramFiles=$run/ProgramFiles
-export LOCALAPPDATA=$run/LocalAppData APPDATA=$run/AppData USERPROFILE=$run/User
+export LOCALAPPDATA=$run/LocalAppData APPDATA=$run/AppData USERPROFILE=$run/User HOME=$run/User
 export XDG_DATA_HOME=$run/LocalAppData MONO_REGISTRY_PATH=$run/Registry MONO_IOMAP=all
 mkdir -p "$Public/Documents" "$LOCALAPPDATA" "$APPDATA" "$USERPROFILE"
 # The Windows version the program reads from the registry (Mono keeps HKLM in MONO_REGISTRY_PATH).

@@ -872,7 +872,6 @@ GetCheckBox:
 
                                 ' Empty or unparseable dates leave the picker unchanged.
                                 If KeyVal <> "" AndAlso IsDate(KeyVal) Then
-                                    DT.Text = CDate(KeyVal)
                                     DT.Value = CDate(KeyVal)
 
                                     GoTo NextI

@@ -328,7 +328,7 @@ GetNextCTL:
                         End If
                     End If
                     colTxt = "" : ttS = ""
-                    For Each mnui As ToolStripMenuItem In MNU.DropDownItems
+                    For Each mnui As ToolStripItem In MNU.DropDownItems
                         ttS = mnui.Name
                         colTxt = LCase(mnui.ToolTipText)
                         If InStr(colTxt, LCase(pTesting)) > 0 Or InStr(colTxt, LCase(pInternal)) > 0 Then
@@ -347,7 +347,7 @@ ErrHand:
         Erd = Err.Description
         Msg = "Set PV Enables Err=" & Ern & " " & Erd
         If Ern = 13 Then
-            ' Error 13 for a ToolStripSeparator comes from the menu loops typed as
+            ' Error 13 for a ToolStripSeparator would come from a menu loop typed as
             ' ToolStripMenuItem; resuming skips the separator and goes on with the next item.
             If InStr(Erd, " type 'System.Windows.Forms.ToolStripSeparator' to type") > 0 Then
                 Resume Next

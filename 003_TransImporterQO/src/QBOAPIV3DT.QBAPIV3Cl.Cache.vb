@@ -336,7 +336,7 @@ Namespace Global.QBOAPIV3DT
                 ItemXTaxCodeAR(lI) = RefName(.SalesTaxCodeRef)
                 ItemXAccntIncomeAR(lI) = RefName(.IncomeAccountRef)
                 ItemXTypeAR(lI) = .Type
-                ItemXTypeStrAR(lI) = .Type.ToString
+                ItemXTypeStrAR(lI) = "Item" & Replace(Replace(.Type.ToString, "OtherCharge", "OtherChg"), "Assembly", "InventoryAssemblyAddSub")
             End With
             ThisItemNdx = lI
             Return lI

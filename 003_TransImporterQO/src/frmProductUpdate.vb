@@ -373,7 +373,7 @@ NavigateNow:
 
 
 
-        Do Until WB.ReadyState = WebBrowserReadyState.Complete Or WB.ReadyState = WebBrowserReadyState.Interactive
+        Do Until WB.ReadyState = WebBrowserReadyState.Complete Or WB.ReadyState = WebBrowserReadyState.Interactive Or WB.ReadyState = WebBrowserReadyState.Uninitialized
 
 
             If WB.ReadyState = WebBrowserReadyState.Complete Or WB.ReadyState = WebBrowserReadyState.Interactive Then Exit Do
