@@ -1,3 +1,4 @@
+// OAuthAppLib: the maker's sign-in library (its login process), written for this project from its caller OAuthPopupIENew.
 using System;
 using System.Diagnostics;
 using System.Net;

@@ -24,12 +24,9 @@ Module BoxM
         ' The window of the handle takes the z-order, place and size the Windows call would give it.
         Dim f As Control = Control.FromHandle(New IntPtr(hwnd))
         If f Is Nothing Then Return 0
-        If TypeOf f Is Form AndAlso (hWndInsertAfter = HWND_TOPMOST OrElse hWndInsertAfter = HWND_NORMAL) Then CType(f, Form).TopMost = (hWndInsertAfter = HWND_TOPMOST)
-        If hWndInsertAfter = conHwndTop Then f.BringToFront()
-        If hWndInsertAfter = conHwndBottom Then f.SendToBack()
+        If TypeOf f Is Form Then CType(f, Form).TopMost = (hWndInsertAfter = HWND_TOPMOST)
         If (wFlags_ And conSwpNoMove) = 0 Then f.Location = New Point(x, y)
         If (wFlags_ And conSwpNoSize) = 0 Then f.Size = New Size(cx, cy)
-        If (wFlags_ And conSwpShowWindow) <> 0 Then f.Visible = True
         Return 1
     End Function
 

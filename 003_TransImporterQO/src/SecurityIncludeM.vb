@@ -165,10 +165,10 @@ Public Module SecurityIncludeM
         Return f
     End Function
 
-    ''' <summary>SHA-256 (upper-case hex) of pS, "|" and this machine's name.</summary>
+    ''' <summary>SHA-256 (upper-case hex) of pS, "|" and this machine's name, encrypted with TheCyberKey as the activation record is.</summary>
     Private Function AntiPirCheck(ByVal pS As String) As String
         Using h As SHA256 = SHA256.Create()
-            Return BitConverter.ToString(h.ComputeHash(Encoding.UTF8.GetBytes(pS & "|" & Environment.MachineName))).Replace("-", "")
+            Return StringCipher.Encrypt(BitConverter.ToString(h.ComputeHash(Encoding.UTF8.GetBytes(pS & "|" & Environment.MachineName))).Replace("-", ""), TheCyberKey)
         End Using
     End Function
 

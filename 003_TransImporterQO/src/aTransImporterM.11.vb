@@ -134,7 +134,6 @@ ErrHandler:
     Optional ByRef pObjRet As Object = Nothing, Optional ByRef pItemType As ItemTypeEnum = -1, _
            Optional pNdx As Integer = -9999, Optional pAddToCol As Boolean = False, Optional ByRef pCol As Collection = Nothing, _
            Optional ByRef pOutReason As String = "") As Boolean
-        AddItemToARandCollectionObso = QBAPIV3Cl.AddItemToARandCollection(pItem, pOrObj, pItemType, pObjRet, pNdx, pAddToCol, pCol, False, pOutReason)
 ErrRestart:
         fnDebug("Add Item To AR and Collection Exit " & AddItemToARandCollectionObso & " " & pOutReason & " item=" & pItem & " " & QBAPIV3Cl.ThisItemNdx, 5, False, True, True)
         Exit Function

@@ -322,7 +322,6 @@ NowExit:
     Public Function AddItemToARObo(ByRef pItem As String, Optional ByRef pOrItemObj As Intuit.Ipp.Data.Item = Nothing, Optional ByRef pItemObj As Object = Nothing,
                                    Optional ByRef pItemType As Intuit.Ipp.Data.ItemTypeEnum = -1, Optional ByRef pAddToORCol As Boolean = False, Optional pNdx As Integer = -99999, Optional ByRef pCol As Collection = Nothing,
                                    Optional ByRef pOutReason As String = "") As Boolean
-        AddItemToARObo = QBOAPIV3DT.QBAPIV3Cl.AddItemToAR(pItem, pOrItemObj, pItemObj, pItemType, pAddToORCol, pNdx, pCol, pOutReason)
 NowExit:
         fnDebug("Add Item To AR Exit " & AddItemToARObo & " " & pOutReason &
                 " Item=" & pItem & " This Item Ndx=" & QBOAPIV3DT.QBAPIV3Cl.ThisItemNdx & " Item Xndx=" & QBOAPIV3DT.QBAPIV3Cl.ItemXndx, 5, False, True, True)

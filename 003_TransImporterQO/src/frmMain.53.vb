@@ -234,7 +234,25 @@ ERH1:
     ''' ignoring case. It returns -2 when the name is blank or nothing matches.
     ''' </summary>
     Public Function GetClassNdx(ByRef pName As String) As Integer
-        Return QBAPIV3Cl.GetClassNdx(pName, "", False)
+        Dim i As Integer
+        Dim xName As String
+        Dim xFilNm As String
+        Dim xFilNmRO As String
+        Dim xFilNMU As String
+
+        GetClassNdx = -2
+        xFilNmRO = UCase(Trim(pName))
+        If xFilNmRO <> "" Then
+            For i = 0 To UBound(QBAPIV3Cl.ClassFNAR)
+                xFilNMU = UCase(QBAPIV3Cl.ClassFNAR(i))
+                xFilNm = UCase(QBAPIV3Cl.ClassNameAR(i))
+
+                If xFilNmRO = xFilNMU Or xFilNmRO = xFilNm Then
+                    GetClassNdx = i
+                    Exit For
+                End If
+            Next i
+        End If
 
     End Function
     ''' <summary>

@@ -8,7 +8,7 @@ Partial Friend Class frmMain
     ''' activation is for another company; thisPV is then 0 and Logical_Form_Load locks the form.
     ''' </summary>
     Private Function SetUpAndDOAntiPiracy(Optional ByRef pOutReason As String = "") As Boolean
-        Dim rc As Integer, i As Integer, s As String, sName As String, DidWarnTrial As Boolean, Names As Boolean, Found As Boolean
+        Dim rc As Integer, i As Integer, s As String, sName As String, DidWarnTrial As Boolean, Found As Boolean
         pOutReason = ""
         If Not qbCommonQBOV3.QBOpen("", "", True, False, "", False, True, pOutReason) Then Return False
         rc = CustomerSetup(qbCommonQBOV3.QBCompanyName, True)
@@ -26,16 +26,15 @@ Partial Friend Class frmMain
             If iTrialDaysLeft > 0 Then Return True
             pOutReason = "Trial has expired " & pOutReason
         ElseIf rc >= 100 Then
-            ' As frmRegister.DoRegistration: the company name contains a recorded name (if any); "~" names the Windows organisation.
+            ' As frmRegister.DoRegistration: the company name contains a recorded name; "~" names the Windows organisation.
             s = UCase(Replace(qbCommonQBOV3.QBCompanyName, "'", ""))
             For i = 0 To UBound(AntiPCustAR)
                 sName = UCase(Replace(Replace(AntiPCustAR(i), "'", ""), "#", ""))
                 If sName = "" Then Continue For
-                Names = True
                 Found = If(sName.StartsWith("~"), OSCommon.RegisteredOrg <> "" AndAlso Mid(sName, 2) = UCase(OSCommon.RegisteredOrg), InStr(s, sName) > 0)
                 If Found Then Exit For
             Next
-            If Found OrElse Not Names Then
+            If Found Then
                 thisPV = CShort(rc - 100)
                 pvTrial = False
                 Return True

@@ -1,11 +1,6 @@
 Imports QBOAPIV3DT.QBAPIV3Cl
 
 Partial Module qbCommonQBOV3
-    ''' <summary>
-    ''' Compared as a substring of exception text, so it must match the framework's message
-    ''' wording exactly.
-    ''' </summary>
-    Public QBUnauthorizedCon As String = "The remote server returned an error: (401) Unauthorized."
     Public cAppName As String = "LorveTor's TransImporterQO"
     Public QBConnectionState As String = ""
     Public OAuthProfileFn As String = "TransImporterQOProfile.dat"

@@ -9,11 +9,6 @@ Imports Intuit.Ipp.DataService
 Imports System.Web
 
 Module qbCommonQBOV3
-    ''' <summary>
-    ''' Sent as the appNo query value on every relay request.
-    ''' </summary>
-    Public OAuth2AppNo As String = "13"
-    Public QBCompanySelectedFromForm As String
     Public QBConnectURL As String = ""
         Public QBUserReAuthRequested As Boolean
         ''' <summary>
@@ -26,11 +21,4 @@ Module qbCommonQBOV3
     Public _ValidQBOCompany As List(Of Intuit.Ipp.Data.Company)
     Public _ValidCompanies As List(Of Intuit.Ipp.Data.CompanyInfo)
     Public LastCallTime As DateTime
-    ''' <summary>
-    ''' The current company's tokens. UnMakeSData replaces this object, and RefreshTokens copies its
-    ''' fields into the API helpers.
-    ''' </summary>
-    Public _ippRealmOAuthProfile As IppRealmOAuthProfile
-    Public TheContext As ServiceContext
-    Public TheDataService As DataService
     End Module
