@@ -851,7 +851,7 @@ L2:     'Error trap
 
         pOutMapName = ""
         If ProfileName <> "" Then ' not a pointer to default so set it up 
-            TheFFN = OSCommon.MapPath & ProfileName & ".Map"
+            TheFFN = OSCommon.MapPath & ProfileName & ".MAP" ' .MAP as the mapping wizard writes it (names are case sensitive off Windows)
             If My.Computer.FileSystem.FileExists(TheFFN) = True Then 'OK
                 useMapName = TheFFN
                 GoTo L0
@@ -859,7 +859,7 @@ L2:     'Error trap
         End If
         '
         'If you get to here use the Standard 
-        TheFFN = OSCommon.MapPath & "TransImporterQO.Map"
+        TheFFN = OSCommon.MapPath & "TransImporterQO.MAP"
         If My.Computer.FileSystem.FileExists(TheFFN) = True Then 'OK
             useMapName = TheFFN
         Else

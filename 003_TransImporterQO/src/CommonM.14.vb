@@ -348,7 +348,8 @@ DoExit:
         Sleep(CInt(Right(CStr(DateAndTime.Timer), 2) * 3))
         ln = DateAndTime.Timer
 
-        FormFTPSettings.txtFTPPw.Text = Right(CStr(StartV), 4) & FormFTPSettings.txtFTPPw.Text & Right(CStr(ln), 5)
+        ' The decoder drops exactly 4 leading and 5 trailing characters, so short times (soon after midnight) are padded.
+        FormFTPSettings.txtFTPPw.Text = Right("0000" & CStr(StartV), 4) & FormFTPSettings.txtFTPPw.Text & Right("00000" & CStr(ln), 5)
 
         toStr = FormFTPSettings.txtFTPPw.Text
         Dim Pswd As String = ""

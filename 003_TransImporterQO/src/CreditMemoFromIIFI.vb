@@ -270,11 +270,9 @@ ERRHAND:
                         fnDebug("Do Write Log Ret OBJ is NOTHING ", 5, False, True, True)
                         GoTo ADD2LOG
                     End If
-                    L3 = CStr(Obj.Type)
-                    ' Drops the last three characters of the type name, e.g. "InvoiceMod" becomes
-                    ' "(Invoice) ". A name shorter than three characters raises an error, which
-                    ' ends the call in L1 without writing a line.
-                    L3 = "(" & Left(L3, Len(L3) - 3) & ") "
+                    L3 = GetQBTypeStr(Obj)
+                    ' The entity's type name in brackets, e.g. "(Invoice) ".
+                    L3 = "(" & L3 & ") "
                     ' Objects lacking any of these properties raise an error here; Resume Next
                     ' keeps the passed or default value instead of jumping to L1.
                     On Error Resume Next 'added 08/05/2010
@@ -286,7 +284,7 @@ ERRHAND:
                     On Error GoTo L1
                     Select Case UCase(Trim(L3))
                         Case UCase("Invoice"), UCase("(Invoice)")
-                            If Obj.type.endswith("Mod") Then
+                            If GetQBTypeStr(Obj).EndsWith("Mod") Then
                                 InvoiceMod = Obj
                                 WAmt = "" 'ADDED HERE 02/24/2010, mod has no TotalAmt
                                 TheTaxAmt = "" 'added 08/04/2010 mod only

@@ -59,11 +59,11 @@ Namespace Global.QBOAPIV3DT
 
         ''' <summary>First index below pCount whose entry in one of the arrays equals the text, ignoring case; -1 if none.</summary>
         Friend Shared Function Find(ByVal pText As String, ByVal pCount As Integer, ParamArray pARs As String()()) As Integer
-            Dim lT = Lower(pText)
+            Dim lT = Upper(pText)
             If lT = "" Then Return -1
             For i = 0 To pCount - 1
                 For Each lAR In pARs
-                    If lAR IsNot Nothing AndAlso i <= UBound(lAR) AndAlso Lower(lAR(i)) = lT Then Return i
+                    If lAR IsNot Nothing AndAlso i <= UBound(lAR) AndAlso Upper(lAR(i)) = lT Then Return i
                 Next
             Next
             Return -1
@@ -217,12 +217,14 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
+        ''' <summary>Index of the vendor by name; on a miss with pQueryQB, or while the vendor list was not read at start (its
+        ''' initial query bypassed), the service is asked and the hit cached.</summary>
         Public Shared Function GetVendorNdx(ByVal pName As String, Optional pQueryQB As Boolean = False, Optional p3 As Boolean = True, Optional p4 As String = "",
                                             Optional p5 As String = "", Optional ByRef pOutVendor As Object = Nothing, Optional p7 As String = "",
                                             Optional p8 As String = "", Optional ByRef pOutReason As String = "") As Integer
             pOutReason = ""
             Dim lI = Find(pName, VendorNdx, VendorNameAR)
-            If lI < 0 AndAlso pQueryQB AndAlso If(pName, "").Trim <> "" Then
+            If lI < 0 AndAlso (pQueryQB OrElse Global.TransImporterQO.aTransImporterM.chkBypassVendorQueryLogical) AndAlso If(pName, "").Trim <> "" Then
                 Dim lV = QryOne(Of Vendor)("Vendor", {"DisplayName"}, pName.Trim, pOutReason)
                 If lV IsNot Nothing AndAlso AddVendorToArray(lV) Then
                     lI = ThisVendorNdx
@@ -437,7 +439,8 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         ''' <summary>Index of the account by Id (when pOutID holds one), else by full name, name or number, of type pType or pType2 when
-        ''' pType is set; a miss asks the service and caches the hit.</summary>
+        ''' pType is set; a miss asks the service and caches the hit. A plain miss gives -1 with no reason (the callers then add the
+        ''' account and go on), a failed query its reason.</summary>
         Public Shared Function GetAccountNdx(ByVal pName As String, Optional p2 As Boolean = False, Optional p3 As String = "", Optional p4 As Boolean = True,
                                              Optional p5 As String = "", Optional pType As AccountTypeEnum = CType(-3, AccountTypeEnum), Optional p7 As Boolean = False,
                                              Optional pType2 As AccountTypeEnum = CType(0, AccountTypeEnum), Optional p9 As Boolean = True, Optional ByRef pOutID As String = "",
@@ -449,8 +452,8 @@ Namespace Global.QBOAPIV3DT
             Dim lI = Find(pOutID, AccountNdx, AccountIDAR)
             If lI < 0 AndAlso If(pOutID, "") = "" Then
                 For i = 0 To AccountNdx - 1
-                    Dim lN = Lower(pName)
-                    If lN <> "" AndAlso (Lower(AccountFNAR(i)) = lN OrElse Lower(AccountNameAR(i)) = lN OrElse Lower(AccountNoAR(i)) = lN) AndAlso lOk(i) Then lI = i : Exit For
+                    Dim lN = Upper(pName)
+                    If lN <> "" AndAlso (Upper(AccountFNAR(i)) = lN OrElse Upper(AccountNameAR(i)) = lN OrElse Upper(AccountNoAR(i)) = lN) AndAlso lOk(i) Then lI = i : Exit For
                 Next
                 If lI < 0 AndAlso If(pName, "").Trim <> "" Then
                     Dim lA = QryOne(Of Account)("Account", {"FullyQualifiedName", "Name", "AcctNum"}, pName.Trim, pOutReason)
@@ -461,7 +464,7 @@ Namespace Global.QBOAPIV3DT
                 End If
             End If
             If lI < 0 Then
-                If pOutReason = "" OrElse pOutReason.Contains("not found") Then pOutReason = "Account " & pName & " not found" & If(pType >= 0, " as " & pType.ToString, "")
+                If pOutReason.Contains("not found") Then pOutReason = ""
                 Return -1
             End If
             pOutID = AccountIDAR(lI)
@@ -478,12 +481,12 @@ Namespace Global.QBOAPIV3DT
             Dim lCount = If(ClassFNAR Is Nothing, 0, UBound(ClassFNAR) + 1)
             Dim lI = Find(pID, lCount, ClassIDAR)
             If lI < 0 Then lI = Find(pName, lCount, ClassFNAR, ClassNameAR)
-            If lI < 0 AndAlso p3 AndAlso Lower(pName) <> "" AndAlso Ctx() IsNot Nothing Then
+            If lI < 0 AndAlso p3 AndAlso Upper(pName) <> "" AndAlso Ctx() IsNot Nothing Then
                 Dim lC = QryOne(Of [Class])("Class", {"FullyQualifiedName", "Name"}, pName.Trim, pOutReason)
                 If lC IsNot Nothing Then lI = CacheClass(lC)
             End If
             If lI < 0 Then
-                If pOutReason = "" OrElse Lower(pName) = "" Then pOutReason = "Class " & pName & " not found"
+                If pOutReason = "" OrElse Upper(pName) = "" Then pOutReason = "Class " & pName & " not found"
                 Return -2
             End If
             Return lI

@@ -195,7 +195,7 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
-        ''' <summary>Adds a tax rate (with a tax code of the same name) for the agency whose Id is in p2, returns the new rate and its Id.</summary>
+        ''' <summary>Adds a tax rate of the rate value in p2 (with a tax code of the same name) for the agency whose Id is in p8, returns the new rate and its Id.</summary>
         Public Shared Function QBAPITaxRateAddSub(ByVal pName As String, Optional ByRef p2 As String = "", Optional ByRef pOutMsg As String = "",
                                                   Optional ByRef pOutErr As String = "", Optional pDesc As String = "", Optional ByRef pOutTaxRate As TaxRate = Nothing,
                                                   Optional ByRef pOutNewID As String = "", Optional p8 As String = "", Optional p9 As Boolean = False,
@@ -206,7 +206,7 @@ Namespace Global.QBOAPIV3DT
             If Ctx() Is Nothing Then pOutReason = NotConnectedCon : Return False
             Try
                 Dim lTs As New TaxService With {.TaxCode = pName.Trim,
-                    .TaxRateDetails = {New TaxRateDetails With {.TaxRateName = pName.Trim, .TaxAgencyId = p2, .RateValue = 0D, .RateValueSpecified = True}}}
+                    .TaxRateDetails = {New TaxRateDetails With {.TaxRateName = pName.Trim, .TaxAgencyId = NonBlank(p8), .RateValue = Amt(p2), .RateValueSpecified = True}}}
                 Dim lRet = New Intuit.Ipp.GlobalTaxService.GlobalTaxService(Ctx()).AddTaxCode(lTs)
                 pOutNewID = lRet.TaxRateDetails(0).TaxRateId
                 Dim lL = Qry(Of TaxRate)("SELECT * FROM TaxRate WHERE Id = '" & Esc(pOutNewID) & "'", pOutReason)
@@ -314,7 +314,7 @@ Namespace Global.QBOAPIV3DT
             If pLines Is Nothing Then pLines = New List(Of Line)
             Dim lAcc = If(NonBlank(pAccntID) IsNot Nothing, Ref(pAccntID, pAccntName), AccountRef(pAccntName, pOutReason))
             Dim lDet As New AccountBasedExpenseLineDetail With {.AccountRef = lAcc, .BillableStatusSpecified = True,
-                .BillableStatus = If(Lower(pBillable).StartsWith("Y"), BillableStatusEnum.Billable, BillableStatusEnum.NotBillable)}
+                .BillableStatus = If(Upper(pBillable).StartsWith("Y"), BillableStatusEnum.Billable, BillableStatusEnum.NotBillable)}
             pLines.Add(New Line With {.Amount = Amt(pAmt), .AmountSpecified = True, .Description = NonBlank(pDesc),
                 .DetailType = LineDetailTypeEnum.AccountBasedExpenseLineDetail, .DetailTypeSpecified = True, .AnyIntuitObject = lDet})
             Return True

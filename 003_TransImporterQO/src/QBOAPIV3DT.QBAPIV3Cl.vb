@@ -42,29 +42,6 @@ Namespace Global.QBOAPIV3DT
             Return Global.TransImporterQO.qbCommonQBOV3.TheDataService
         End Function
 
-        ''' <summary>Opens the session from the realm profile when no context is set, checks it with a CompanyInfo query
-        ''' and reads the company's country, tax and custom field settings.</summary>
-        Public Shared Function QBOpenIt(Optional p1 As Boolean = False, Optional p2 As Boolean = False, Optional p3 As Boolean = False,
-                                        Optional p4 As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
-            pOutReason = ""
-            Try
-                Dim lProf As Global.TransImporterQO.IppRealmOAuthProfile = _ippRealmOAuthProfile
-                If lProf Is Nothing Then lProf = Global.TransImporterQO.qbCommonQBOV3._ippRealmOAuthProfile
-                If Ctx() Is Nothing Then
-                    If lProf Is Nothing OrElse lProf.accessToken = "" OrElse lProf.realmId = "" Then
-                        pOutReason = "No realm profile to open QuickBooks Online with"
-                        Return False
-                    End If
-                    theContext = New ServiceContext(lProf.realmId, IntuitServicesType.QBO, New Intuit.Ipp.Security.OAuth2RequestValidator(lProf.accessToken))
-                End If
-                If Ds() Is Nothing Then TheDataService = New DataService(Ctx())
-                Return ReadCompanySettings(pOutReason)
-            Catch ex As Exception
-                pOutReason = "QB Open It failed " & ErrText(ex)
-                Return False
-            End Try
-        End Function
-
         ''' <summary>CompanyInfo and Preferences: QBCountry, automated sales tax and the sales form custom field names.</summary>
         Friend Shared Function ReadCompanySettings(ByRef pOutReason As String) As Boolean
             Dim lInfo = Qry(Of CompanyInfo)("SELECT * FROM CompanyInfo", pOutReason)
@@ -137,18 +114,27 @@ Namespace Global.QBOAPIV3DT
             Return Nothing
         End Function
 
-        ''' <summary>Add, Update or Delete through the data service; Nothing with the reason when it fails.</summary>
+        ''' <summary>The program's Response after a request: Detail is the entity the service returned.</summary>
+        Public Class SentResponse
+            Public Detail As Object
+        End Class
+
+        ''' <summary>Add, Update or Delete through the data service; Nothing with the reason when it fails. The returned
+        ''' entity becomes the program's Response.Detail.</summary>
         Friend Shared Function Send(Of T As IEntity)(ByVal pObj As T, ByVal pOp As String, ByRef pOutReason As String) As T
             If Ds() Is Nothing Then
                 pOutReason = NotConnectedCon
                 Return Nothing
             End If
             Try
+                Dim lRet As T
                 Select Case pOp
-                    Case "Add" : Return Ds().Add(pObj)
-                    Case "Update" : Return Ds().Update(pObj)
-                    Case Else : Return Ds().Delete(pObj)
+                    Case "Add" : lRet = Ds().Add(pObj)
+                    Case "Update" : lRet = Ds().Update(pObj)
+                    Case Else : lRet = Ds().Delete(pObj)
                 End Select
+                Global.TransImporterQO.qbCommonQBOV3.Response = New SentResponse With {.Detail = lRet}
+                Return lRet
             Catch ex As Exception
                 pOutReason = ErrText(ex)
                 Return Nothing
@@ -250,7 +236,7 @@ Namespace Global.QBOAPIV3DT
             Return If(lS = "", Nothing, lS)
         End Function
 
-        Friend Shared Function Lower(ByVal pText As String) As String
+        Friend Shared Function Upper(ByVal pText As String) As String
             Return If(pText, "").Trim.ToUpperInvariant
         End Function
 #End Region

@@ -224,8 +224,8 @@ Namespace Global.QBOAPIV3DT
             If pIPPLineAR Is Nothing Then pIPPLineAR = New List(Of Line)
             Dim lAmt = Amt(pTXAmount)
             Dim lPost = If(lAmt < 0, PostingTypeEnum.Credit, PostingTypeEnum.Debit)
-            If Lower(pDebitCredit).StartsWith("C") Then lPost = PostingTypeEnum.Credit
-            If Lower(pDebitCredit).StartsWith("D") Then lPost = PostingTypeEnum.Debit
+            If Upper(pDebitCredit).StartsWith("C") Then lPost = PostingTypeEnum.Credit
+            If Upper(pDebitCredit).StartsWith("D") Then lPost = PostingTypeEnum.Debit
             Dim lL = JELine(lAmt, lPost, pAccount, pDesc, pOutReason)
             Dim lDet = DirectCast(lL.AnyIntuitObject, JournalEntryLineDetail)
             lDet.ClassRef = ClassRef(pClassName)

@@ -123,7 +123,7 @@ Namespace Global.QBOAPIV3DT
                 Optional pString33 As String = "", Optional pMinValue As Object = Nothing, Optional pTcustField3 As String = "", Optional pString36 As String = "",
                 Optional ByRef pTaxIdStr As Object = Nothing, Optional ByRef pVendorRet As Object = Nothing, Optional ByRef pEditSequence As String = "",
                 Optional ByRef pVendorAdd As Object = Nothing, Optional ByRef pAddObj As Object = Nothing, Optional pUseCustTaxCode As String = "",
-                Optional pUseCustTaxItem As String = "", Optional pTCountry As String = "", Optional pTcustField5 As String = "", Optional ByRef pOutReason As String = "",
+                Optional pUseCustTaxItem As String = "", Optional pTCountry As String = "", Optional pTcustField5 As String = "", Optional pOutReason As String = "",
                 Optional ByRef pOutReason47 As String = "") As Boolean
             pOutReason = ""
             If If(pVendorName, "").Trim = "" Then pOutReason = "Vendor name is blank" : Return False
@@ -236,7 +236,7 @@ Namespace Global.QBOAPIV3DT
             If NonBlank(pTaxCode) IsNot Nothing Then
                 Dim lT = GetTaxCodeNdx(pTaxCode, True, "", "")
                 lI.SalesTaxCodeRef = Ref(If(lT < 0, Nothing, TaxCodeIDAR(Math.Max(lT, 0))), pTaxCode.Trim)
-                lI.Taxable = Lower(pTaxCode) <> "NON" : lI.TaxableSpecified = True
+                lI.Taxable = Upper(pTaxCode) <> "NON" : lI.TaxableSpecified = True
             End If
             pOutReason = ""
             Return lI
@@ -316,7 +316,7 @@ Namespace Global.QBOAPIV3DT
         End Function
 #End Region
 
-        ''' <summary>Adds a time activity for the employee or vendor (pTypeOfEnt) on the date pDate: hours and minutes, rate, service item,
+        ''' <summary>Adds a time activity for the employee or vendor (pTypeOfEnt, found by the name when blank) on the date pDate: hours and minutes, rate, service item,
         ''' customer (billable), class, department and description. Returns it with its Id and SyncToken.</summary>
         Public Function TimeTrackingAddSub(ByRef pTypeOfEnt As String, Optional pTheName As String = "", Optional pItem As String = "", Optional ByRef pTHours As Short() = Nothing,
                 Optional pDate As String = "", Optional ByRef pTAmt As String = "", Optional pCustNm As String = "", Optional pClassName As String = "", Optional pVv As String = "",
@@ -326,7 +326,8 @@ Namespace Global.QBOAPIV3DT
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lT As New TimeActivity With {.Description = NonBlank(pDesc)}
-            Dim lIsVendor = Lower(pTypeOfEnt).StartsWith("V")
+            If NonBlank(pTypeOfEnt) Is Nothing Then EntityQuerySub(pTheName, "", "", Nothing, Nothing, pTypeOfEnt, "", "", False, True, "", 0, Nothing, "")
+            Dim lIsVendor = Upper(pTypeOfEnt).StartsWith("V")
             lT.NameOf = If(lIsVendor, TimeActivityEmployeeTypeEnum.Vendor, TimeActivityEmployeeTypeEnum.Employee) : lT.NameOfSpecified = True
             If lIsVendor Then
                 lT.AnyIntuitObject = VendorRef(pTheName, pOutReason)

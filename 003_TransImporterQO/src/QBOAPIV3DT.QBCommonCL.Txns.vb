@@ -12,7 +12,7 @@ Namespace Global.QBOAPIV3DT
         ''' <summary>A reference to the named Term or PaymentMethod (its Id looked up once per company and name); Nothing for a blank name.</summary>
         Friend Shared Function NamedRef(Of T As IntuitEntity)(ByVal pEntity As String, ByVal pName As String) As ReferenceType
             If NonBlank(pName) Is Nothing Then Return Nothing
-            Dim lKey = If(Ctx() Is Nothing, "", Ctx().RealmId) & ":" & pEntity & ":" & Lower(pName)
+            Dim lKey = If(Ctx() Is Nothing, "", Ctx().RealmId) & ":" & pEntity & ":" & Upper(pName)
             If Not mNamedRefs.ContainsKey(lKey) Then
                 Dim lR As String = ""
                 Dim lE = QryOne(Of T)(pEntity, {"Name"}, pName.Trim, lR)
@@ -39,7 +39,7 @@ Namespace Global.QBOAPIV3DT
         Private Shared Function IsTrue(ByVal pFlag As Object) As Boolean
             If pFlag Is Nothing Then Return False
             If TypeOf pFlag Is Boolean Then Return CBool(pFlag)
-            Dim lS = Lower(CStr(pFlag))
+            Dim lS = Upper(CStr(pFlag))
             Return lS = "TRUE" OrElse lS = "Y" OrElse lS = "YES" OrElse lS = "1"
         End Function
 
@@ -198,7 +198,7 @@ Namespace Global.QBOAPIV3DT
             lP.PaymentMethodRef = NamedRef(Of PaymentMethod)("PaymentMethod", pPaymentMethod)
             lP.DepositToAccountRef = AccountRef(pAccntDepositTo, pOutReason)
             lP.ARAccountRef = AccountRef(pUsePaymentARAccnt, pOutReason)
-            If Lower(pCurrencyID) = "BYTXNID" AndAlso NonBlank(pTxnID) IsNot Nothing Then lP.Line = {PayLine(lP.TotalAmt, pTxnID, "Invoice")}
+            If Upper(pCurrencyID) = "BYTXNID" AndAlso NonBlank(pTxnID) IsNot Nothing Then lP.Line = {PayLine(lP.TotalAmt, pTxnID, "Invoice")}
             pOutReason = ""
             pReceivePaymentAdd = lP
             Global.TransImporterQO.qbCommonQBOV3.ReceivePaymentAdd = lP
@@ -256,7 +256,7 @@ Namespace Global.QBOAPIV3DT
                 ByVal pPrint As Boolean, ByRef pOutReason As String) As Purchase
             Dim lP As New Purchase With {.PaymentType = pPayType, .PaymentTypeSpecified = True, .DocNumber = NonBlank(pRefNo), .PrivateNote = NonBlank(pMemo),
                                          .RemitToAddr = Addr(pAddrAR)}
-            Dim lType = Lower(pPayeeType)
+            Dim lType = Upper(pPayeeType)
             If NonBlank(pPayee) IsNot Nothing OrElse NonBlank(pPayeeId) IsNot Nothing Then
                 If NonBlank(pPayeeId) Is Nothing Then
                     Dim lE As Object = Nothing

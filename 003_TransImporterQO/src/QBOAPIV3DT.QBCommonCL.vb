@@ -104,7 +104,7 @@ Namespace Global.QBOAPIV3DT
                 Optional pBoolean9 As Boolean = False, Optional pString10 As String = "", Optional pString11 As String = "", Optional pActive As String = "",
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
-            Dim lL = Qry(Of Account)("SELECT * FROM Account" & If(Lower(pActive) = "TRUE", "", " WHERE Active IN (true, false)"), pOutReason, True)
+            Dim lL = Qry(Of Account)("SELECT * FROM Account" & If(Upper(pActive) = "TRUE", "", " WHERE Active IN (true, false)"), pOutReason, True)
             If lL Is Nothing Then Return False
             AccountNdx = 0
             AccountCollection = New Collection

@@ -102,7 +102,7 @@ Partial Module aTransImporterM
             ' lookup or the credit memo pass below.
             If pAppliedTxnID <> "" Then
                 RPTotalSoFarDbl = RPTotalSoFarDbl + inpAmt
-                If inpAmt > 0 Then
+                If inpAmt < 0 Then
                     Msg = "Payment Amounts cannot be negative - perhaps you should be applying by transaction, " _
                                & " Rec#=" & InCntWorkingOn & ", Amt = " & pAmt
                     DoErrorsNoReturnCancelStop(Msg, "ERROR" & ControlChars.Tab & InCntWorkingOn & ControlChars.Tab & ControlChars.Tab & Msg, _
@@ -177,7 +177,7 @@ ByTxnIDDone:
             ElseIf FormMain.optRPApplyAutoBySPL.Checked = True Then
 
                 RPTotalSoFarDbl = RPTotalSoFarDbl + inpAmt 'for error checking
-                If inpAmt > 0 Then
+                If inpAmt < 0 Then
                     Msg = "Payment Amounts cannot be negative - perhaps you should be applying by transaction, " _
                                & " Rec#=" & InCntWorkingOn & ", Amt = " & pAmt
                     DoErrorsNoReturn(Msg, "ERROR" & ControlChars.Tab & InCntWorkingOn & ControlChars.Tab & ControlChars.Tab & Msg, "Hit YES to continue, NO to terminate",

@@ -11,7 +11,7 @@ Partial Friend Class frmCells
 	Private Sub cmdReturn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReturn.Click
 		
 		frmMain.SSTab1.SelectedIndex = 0
-		Me.Hide()
+		If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
 	End Sub
 	
 	Private Sub cmdSaveSettings_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSaveSettings.Click
@@ -75,7 +75,7 @@ Partial Friend Class frmCells
         frmMain.SSTab1.SelectedIndex = 2
         iniChanged = True
 		SaveSettings(Nothing, False, "", "", True, True, 5, "")
-		Me.Hide()
+		If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
 	End Sub
 
     Private Sub cmdQuit_Click()
@@ -235,7 +235,7 @@ Partial Friend Class frmCells
 				' End is just checked. Mid returns "" when Start is past the end of the row.
 				If iStart > 0 And iSLen > 0 And iEnd > 0 Then
 					s = Mid(pS, iStart, iSLen)
-					pOutIFlds = pOutIFlds + 1
+					If iCol > pOutIFlds Then pOutIFlds = iCol
 					
 					If pTrim = True Then s = Trim(s)
 					' The value goes to the slot for the mapped column, not the label's slot. iCol
@@ -247,7 +247,7 @@ Partial Friend Class frmCells
 		Next lblCtl
 		
 		
-		' pOutIFlds is a running count that starts from the caller's value, and the array is cut
+		' pOutIFlds is the last mapped column (or the caller's value when higher); the array is cut
 		' down to it.
 		ReDim Preserve pOutFlds(pOutIFlds)
 		fnDebug("frm Cells, Map Fixed Post to Cells exit " & bFlag, 5, False, True, True)

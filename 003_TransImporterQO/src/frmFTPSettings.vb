@@ -56,10 +56,6 @@ Partial Public Class frmFTPSettings
         pOutReason = ""
         lstFTPFileIn.Items.Clear()
         Try
-            If CommonM.thisPV < 7 Then
-                pOutReason = "FTP download requires Gold Edition or Better"
-                Exit Try
-            End If
             lBase = Trim(txtFTPURL.Text)
             If lBase = "" Then
                 pOutReason = "FTP URL has not been set"
@@ -89,11 +85,7 @@ Partial Public Class frmFTPSettings
                 lblMsg.Text = "Downloading " & lName
                 lblMsg.Refresh()
                 Try
-                    Using lResp As System.Net.WebResponse = FtpRequest(lUri, System.Net.WebRequestMethods.Ftp.DownloadFile, lCred).GetResponse()
-                        Using lIn As System.IO.Stream = lResp.GetResponseStream(), lOut As System.IO.Stream = System.IO.File.Create(lDest & lName)
-                            lIn.CopyTo(lOut)
-                        End Using
-                    End Using
+                    Call New AaaTeXFTPClient.FTPClient(lBase, lCred.UserName, lPw, True).Download(Uri.EscapeDataString(lName), lDest & lName, True, Nothing)
                 Catch ex As System.Net.WebException When TypeOf ex.Response Is System.Net.FtpWebResponse AndAlso CType(ex.Response, System.Net.FtpWebResponse).StatusCode = System.Net.FtpStatusCode.ActionNotTakenFileUnavailable
                     ' Not a file (e.g. a sub folder): skipped.
                     Continue For
@@ -147,6 +139,10 @@ Partial Public Class frmFTPSettings
     Private Sub cmdDownload_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDownload.Click
         Dim lReason As String = ""
         If ReturnNow Then Exit Sub
+        If CommonM.thisPV < 7 Then
+            lblMsg.Text = "FTP download requires Gold Edition or Better"
+            Exit Sub
+        End If
         EncodePwIfEdited()
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         cmdDownload.Enabled = False
@@ -160,11 +156,11 @@ Partial Public Class frmFTPSettings
         EncodePwIfEdited()
         CommonM.iniChanged = True
         CommonM.SaveSettings(Nothing, False, "", "", True, True, 5, "")
-        Me.Hide()
+        If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
     End Sub
 
     Private Sub cmdReturn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReturn.Click
         EncodePwIfEdited()
-        Me.Hide()
+        If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
     End Sub
 End Class

@@ -454,7 +454,7 @@ Td:
         End If
 Try_To_Del_ini:
         iniFn = "TransImporterQO.ini"
-        iniFn = ProdPath & iniFn
+        iniFFn = ProdPath & iniFn
 Exit_Profile_Delete:
 
         Exit Sub

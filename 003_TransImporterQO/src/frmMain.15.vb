@@ -78,7 +78,7 @@ prefy = "" : If thisPV >= 9 Then If chkProfilePerCompany.Checked Then prefy = Cl
         iniChanged = True
         SaveSettings(Nothing, False, "", "", True, True, 5, "")
 
-        FFN = ProdPath + TheProfileName + "f"
+        FFN = ProdPath + TheProfileName + ".Apf"
         X = FreeFile()
         ' The profile file holds one line, "INI=<name>", which links it to its ini file.
         FileOpen(X, FFN, OpenMode.Output)
@@ -162,7 +162,7 @@ Err_:
                         ' below. A caller-supplied pCols must use the same form.
                         y = y + CBO.Text + "1" + Delim
                         WhereAT = "DoSortXLS 44444AAAA " & CBOIndex & "///" + y
-                        CBOIndex = GetIndex(CBO)
+                        CBOIndex = cboColSort.IndexOf(CBO) ' the sort key's place, not its cboCol index (143-145)
                         WhereAT = "DoSortXLS 44444 " & CBOIndex
                         If FormMain.chkSortDesc(CBOIndex).Checked Then SortAr(CBOIndex) = Excel.XlSortOrder.xlDescending
                         WhereAT = "DoSortXLS 55555 " & CBOIndex

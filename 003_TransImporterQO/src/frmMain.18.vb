@@ -490,8 +490,8 @@ GetOut:
         Call SetCtls(True)
         RunningFileNowBol = False
         ' ReDim without Preserve clears the field arrays for the next file while keeping the upper
-        ' bound of Flds.
-        ReDim PrevFlds(UBound(Flds)), nxtFlds(UBound(Flds)), Flds(UBound(Flds))
+        ' bound of Flds (none yet when no file was read, e.g. the map was not found).
+        If Flds IsNot Nothing Then ReDim PrevFlds(UBound(Flds)), nxtFlds(UBound(Flds)), Flds(UBound(Flds))
         fnDebug("Pre Do It Exit " & PreDoIt & " " & pOutReason, 5, False, True, True)
         Exit Function
 

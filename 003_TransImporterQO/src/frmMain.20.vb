@@ -1026,6 +1026,7 @@ NextInputRow:
                                     TheCountsAR(4) = TheCountsAR(4) + 1 ' up from transactions added xx2509
 
                                     AddAmtsToArray(ResponseList, "")
+                                    iLineCntThisOrder = 0
                                     RPTotalSoFarDbl = 0 ' comes on at break, DSF
 
 

@@ -212,8 +212,8 @@ L3d:
 
         If Chks(19).Checked Then
 L3a:
-          ' When fixed-position mapping fails, ParseCSV is skipped.
-          If Not frmCells.MapFixedPosToCols(lineIn, nxtFlds, True, -100, 1, -4) Then
+          ' The fields cut by fixed position are not parsed again as delimited text.
+          If frmCells.MapFixedPosToCols(lineIn, nxtFlds, True, -100, 1, -4) Then
             '2 cant get here cuz that takes place in xls cells on read
             I = I
             GoTo L3b

@@ -213,11 +213,12 @@ Partial Friend Class frmMain
                             fnDebug("Do JE Stuff B EOF ", 5, False, True, True)
                             Exit For
                         End If
-                        ' When the end of the stream is reached, bEOF is set and the stream
-                        ' closed. The next pass then leaves the loop through the bEOF test above.
+                        ' When the end of the stream is reached, bEOF is set, the stream closed
+                        ' and the next row emptied, so the last row ends its entry. The next pass
+                        ' then leaves the loop through the bEOF test above.
                         If InputTextStream.AtEndOfLine Then
                             fnDebug("Do JE Stuff EOF ", 5, False, True, True)
-                            InputTextStream.Close() : InputTextStream = Nothing : bEOF = True
+                            InputTextStream.Close() : InputTextStream = Nothing : bEOF = True : ReDim nxtFlds(UBound(nxtFlds))
                         Else
                             s = InputTextStream.ReadLine()  'Route 2
                             If s <> "" AndAlso s.StartsWith("ï»¿") Then s = Mid(s, "ï»¿".Length + 1)
@@ -564,8 +565,9 @@ ItsOK:
                             End If
                         End If
                         ' This resets the per-entry state. saveAR, which holds the raw rows of the
-                        ' current entry, is restarted with 21 slots.
+                        ' current entry, is restarted with 21 slots, and the entry's lines are cleared.
                         bDoHdr = True : bSkipOrder = False : bSkipLine = False : SkipSPLs = False : saveNdx = 0 : ReDim saveAR(saveNdx + 20)
+                        If IPPLineAR IsNot Nothing Then IPPLineAR.Clear()
                     End If
                 End If
 

@@ -230,7 +230,7 @@ Partial Friend Class frmMain
                 ' nxtFlds, so processing runs one line behind the reader.
                 Flds = VB6CopyArray(nxtFlds)
 
-                If EOF(1) Then
+                If InputTextStream.AtEndOfStream Then
                     ' On the first end of file, the last buffered line is still processed with an
                     ' empty nxtFlds. The second pass leaves the loop.
                     If bEOF = True Then

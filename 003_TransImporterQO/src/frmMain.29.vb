@@ -86,6 +86,8 @@ Partial Friend Class frmMain
 				bSkipOrder = True
 			End If
 		End If
+		' GetDataFromFile leaves NxtRefNo empty; the next row's ref no is read here for the break test.
+		GetIfThereEither(NxtRefNo, 36, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
 		L2 = 0
 		If False And (ExcelStuffM.WS Is Nothing) = False Then
 			L2 = CInt(ExcelStuffM.WS.Range("A" & ExcelStuffM.Row & ":A" & ExcelStuffM.Row).Interior.Color)
@@ -556,9 +558,9 @@ Partial Friend Class frmMain
 				End If
 			End If
 			
-			' A line is skipped when flagged, or when item, description, qty, cost and amount are
-			' all blank.
-			If bSkipLine = True Or ((qbCommonQBOV3.Item = "" And qbCommonQBOV3.Desc = "") And qbCommonQBOV3.QtyStr = "" And qbCommonQBOV3.CostStr = "" And qbCommonQBOV3.LineAmtStr = "") Then
+			' A line is skipped when flagged, when its transaction is being skipped, or when item,
+			' description, qty, cost and amount are all blank.
+			If bSkipLine = True Or bSkipOrder = True Or ((qbCommonQBOV3.Item = "" And qbCommonQBOV3.Desc = "") And qbCommonQBOV3.QtyStr = "" And qbCommonQBOV3.CostStr = "" And qbCommonQBOV3.LineAmtStr = "") Then
 			Else
 				B = lstOptSettings.GetItemChecked(2)
 				If VB.Val(qbCommonQBOV3.CostStr) = 0 AndAlso VB.Val(qbCommonQBOV3.LineAmtStr) = 0 AndAlso lstOptSettings.GetItemChecked(2) = True Then
@@ -615,6 +617,7 @@ Partial Friend Class frmMain
 							Else
 								TO2BEDONE = qbCommonQBOV3.ItemLineAdd
 							End If
+							DoCreditCardTrans = qbCommonQBOV3.aQBCom.CreditCardCreditLineAddSub(qbCommonQBOV3.IPPLineAR, qbCommonQBOV3.CustomerNm, sDate, qbCommonQBOV3.Item, "", qbCommonQBOV3.QtyStr, qbCommonQBOV3.CostStr, qbCommonQBOV3.LineAmtStr, qbCommonQBOV3.Desc, "", "", ClassCreditCardLine, "", "", Accnt, "", "", "", Nothing, Nothing, False, False, False, Nothing, Nud, pOutReason)
 						ElseIf FormInternal.optTempCreditCardCredit.Checked = True Then
 							QBTag = "CreditCardCreditAddRs"
 							DoCreditCardTrans = qbCommonQBOV3.aQBCom.CreditCardCreditLineAddSub(qbCommonQBOV3.IPPLineAR, qbCommonQBOV3.CustomerNm, sDate, qbCommonQBOV3.Item, "", qbCommonQBOV3.QtyStr, qbCommonQBOV3.CostStr, qbCommonQBOV3.LineAmtStr, qbCommonQBOV3.Desc, "", "", ClassCreditCardLine, "", "", Accnt, "", "", "", Nothing, Nothing, False, False, False, Nothing, Nud, pOutReason)
@@ -770,6 +773,7 @@ NextRow:
 					UsePaymentARAccnt = ""
 					qbCommonQBOV3.CreditCardChargeAdd = Nothing
 					qbCommonQBOV3.CreditCardCreditAdd = Nothing
+					If qbCommonQBOV3.IPPLineAR IsNot Nothing Then qbCommonQBOV3.IPPLineAR.Clear()
 				End If
 				
 				' Trial use is counted per row. Going past the limit ends with retB 7.

@@ -84,6 +84,14 @@ Partial Friend Class frmMain
                             ' Within the balance, the payment is applied to this invoice by its
                             ' Id.
                             If Not DoSalesPayment(VB6.Format(t, "0.00"), InvRefNo, InvTxnId, "BYTXNID", "", pOutReason) Then GoTo DoInvoicePayment_Exit
+                            ' The payment built for this invoice is sent now, as a Payment, and counted and logged.
+                            Dim lDoing As String = aTransImporterM.DoingTrns
+                            aTransImporterM.DoingTrns = "Payment"
+                            paymentDoneOK = qbCommonQBOV3.qbDoRequest("Invoice Payment", False, Nothing, Nothing, False, True, Nothing, False, False, False, "", "", "", True, "", qbCommonQBOV3.ReceivePaymentRet, New List(Of Line), Nothing, pOutReason)
+                            aTransImporterM.DoingTrns = lDoing
+                            If Not paymentDoneOK Then GoTo DoInvoicePayment_Exit
+                            CommonM.TheCountsAR(4) += 1
+                            DoWriteLog("", "", "", "", "TRNS", "", qbCommonQBOV3.ReceivePaymentRet, "Added", "")
                         End If
                     End If
                 End If

@@ -99,7 +99,10 @@ Partial Class frmMain
             End If
 
             If FormSettings.lstOptLookupRep.GetItemChecked(2) Then
+                q1 = GetInvItem
                 GetInvItem = MakeReplace(GetInvItem, RepItemFndAR, RepItemAR, RepItemNdx,, ,, RepItemListIDAR)
+                ' A replaced name is looked up again: the index found for the file's own name does not fit it.
+                If GetInvItem <> q1 Then ThisItemNdx = -1
             End If
 
             If GetInvItem <> "" Then

@@ -147,7 +147,7 @@ err1:
 
         custnameid = ""
         GetIfThereEither(custnameid, 52, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-        QBOAPIV3DT.QBAPIV3Cl.QBAPITaxRateAddSub(pTaxRate, custnameid, myMsg, ErrorMessage, Desc, ret, MyNewId, "", False, pOutReason)
+        result = QBOAPIV3DT.QBAPIV3Cl.QBAPITaxRateAddSub(pTaxRate, custnameid, myMsg, ErrorMessage, Desc, ret, MyNewId, "", False, pOutReason)
         If Not result AndAlso retB = 2 Then GoTo lx
         If result Then
             MyNewId = ""

@@ -309,7 +309,7 @@ ErrHandler:
                     If pRet.ARAccountRef Is Nothing Then
                     Else
                         ThisARAccnt = pRet.ARAccountRef.Name
-                        ThisARAccntListID = pRet.ARAccountRef.ID
+                        ThisARAccntListID = pRet.ARAccountRef.Value
                     End If
 
                 ' SalesReceipt, SalesOrder, Estimate and CreditMemo leave the Select and carry on

@@ -227,7 +227,8 @@ L7:
 			End If
 
 L8:
-			If iLineCntThisOrder > 0 Then
+			' A document marked skipped (a failed header or lookup) is dropped, not posted.
+			If iLineCntThisOrder > 0 AndAlso Not (bSkipOrder OrElse SkipSPLs) Then
 				bDoHdrPurchase = True
 				bSkipOrder = False
 				SkipSPLs = False
@@ -262,6 +263,7 @@ L8:
 			bSkipOrder = False
 			bSkipLine = False
 			SkipSPLs = False
+			iLineCntThisOrder = 0
 			saveNdx = 0
 			ReDim saveAR(saveNdx + 20)
 			' This is the only path that returns True; every early exit returns False.

@@ -137,7 +137,7 @@ Partial Friend Class frmMain
         If stFileName = cdOF.FileName OrElse cdOF.FileName = "" OrElse cdOF.FileName.Contains("*") Then Exit Sub
         CommonM.WhereAT = "cmd browse Show cont "
 
-        stFileName = cdOF.FileName
+        stFileName = Replace(cdOF.FileName, "/", "\")
         Me.lblMsg.Text = ""
         CommonM.fnDebug("cmdCD_Click showopen returned OK " & stFileName, 5, False, True, True)
 

@@ -364,6 +364,8 @@ L1:
             DoingTrns = "I"
         ElseIf optItemAssmb.Checked Then
             DoingTrns = "IA"
+        ElseIf optTaxRates.Checked Then
+            DoingTrns = "TR"
         End If
 
         FormInternal.chkTempCreditCard.CheckState = chkCreditCard.CheckState

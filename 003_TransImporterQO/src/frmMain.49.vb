@@ -71,7 +71,7 @@ Partial Friend Class frmMain
             Call GetIfThereEither(tPTel2, ColHeadNameEnum.colPhone2, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
             Dim allfine As Boolean
-            If pDoMod = True Then pOutAddOrMod = "M" Else : pOutAddOrMod = "A"
+            If pDoMod = True Then pOutAddOrMod = "M" Else pOutAddOrMod = "A"
             Dim theAddOrModVendErr As String = ""
             If pDoMod = True Then
                 If 1 = 0 Then 'Vendor mod is skipped because of limitations and weird results. SAVE part will CrUPD which is easier and faster and works better.

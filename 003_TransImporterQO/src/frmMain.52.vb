@@ -365,8 +365,8 @@ AddTrnsHdrBill_GoTo:
             Logical_Form_Load(pOutReason)
         Else
             ' Val returns 0 for blank or non-numeric text as well, so any of these keeps the timer
-            ' off.
-            If Val(txtFolderMonitoringSecs.Text) = 0 Then
+            ' off, unless the instant watcher (FSW_Created) armed it for a new file.
+            If Val(txtFolderMonitoringSecs.Text) = 0 AndAlso Not DoingFSWInstantMonitoring Then
                 fnDebug("Folder Monitor = 0 but going through timer - disabling timer ", 5, False, True, True)
                 Timer1.Enabled = False
             Else

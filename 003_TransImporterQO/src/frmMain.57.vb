@@ -320,8 +320,7 @@ WrapUp:
 
         Call fnDebug("cmd Manage Connection Click, Shelling " & myCmdMsg, 5, False, True, True)
 
-        Shell(myCmdMsg,
-              AppWinStyle.NormalFocus)
+        Shell(Replace(myCmdMsg, "\", IO.Path.DirectorySeparatorChar), AppWinStyle.NormalFocus) ' (Mono sets the new program's folder only from a path written with /)
         Call CloseEnd()
 
     End Sub

@@ -42,7 +42,8 @@ Partial Friend Class frmMain
         If Not qbCommonQBOV3.QBOpened AndAlso qbCommonQBOV3.TheDataService Is Nothing Then
             pOutReason = "Not connected to QuickBooks Online, please connect first "
         Else
-            CheckRequirements = True
+            ' The ticked lookup/replace tables are (re)read for each import.
+            CheckRequirements = GetReplacementFiles(pOutReason)
         End If
         fnDebug("Check Requirements Exit " & CheckRequirements & " " & pOutReason, 5, False, True, True)
     End Function

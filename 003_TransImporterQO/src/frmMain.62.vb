@@ -56,6 +56,12 @@ Partial Friend Class frmMain
             x = Mid(Replace(WS.UsedRange.Address, "$", ""), 1, 1)
             UsedColsSht = WS.UsedRange.Columns.Count + Col2IntANew(x, Nothing, "", "") - 1
             If UsedColsSht > UBound(ColNames) Then UsedColsSht = UBound(ColNames)
+            ' The header row's names (extra item names in the header, header accounts) are kept in HdrFlds.
+            If txtRowHeader.Text <> "" Then
+                War = WS.Range("A" & txtRowHeader.Text & ":" & ColNames(UsedColsSht) & txtRowHeader.Text).Value
+                ReDim HdrFlds(UBound(War, 2))
+                For jj = 1 To UBound(War, 2) : HdrFlds(jj) = Trim(War(1, jj)) : Next
+            End If
             If DoSortXLS("", WS, SortRowStart, "") = False Then
                 If retB = 2 Then GoTo CleanUp
             ElseIf SortRowStart > 0 Then
@@ -67,13 +73,15 @@ Partial Friend Class frmMain
             InputTextStream = SysFileObj.GetFile(InputFFn).OpenAsTextStream(Scripting.IOMode.ForReading, Scripting.Tristate.TristateFalse)
             UsedRowsInt = 999999
             UsedColsSht = UBound(ColNames)
-            ' The lines up to the start row are read ahead; the last one is the first row handled.
+            ' The lines up to the start row are read ahead (the header row kept in HdrFlds); the last one is the
+            ' first row handled.
             For jj = 1 To RowStart
                 If InputTextStream.AtEndOfStream Then Exit For
                 x = InputTextStream.ReadLine
                 If x.StartsWith("ï»¿") Then x = Mid(x, "ï»¿".Length + 1) 'for BOM (Byte Order Mark)
                 ParseCSV(x, nxtFlds, TheDlm, True, 90, True, 1, 0)
                 InCnt += 1
+                If jj = Val(txtRowHeader.Text) Then HdrFlds = VB6CopyArray(nxtFlds)
             Next
         End If
 

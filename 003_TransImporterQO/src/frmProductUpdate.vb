@@ -373,13 +373,14 @@ NavigateNow:
 
 
 
-        Do Until WB.ReadyState = WebBrowserReadyState.Complete Or WB.ReadyState = WebBrowserReadyState.Interactive Or WB.ReadyState = WebBrowserReadyState.Uninitialized
+        Do Until WB.ReadyState = WebBrowserReadyState.Complete Or WB.ReadyState = WebBrowserReadyState.Interactive
 
 
             If WB.ReadyState = WebBrowserReadyState.Complete Or WB.ReadyState = WebBrowserReadyState.Interactive Then Exit Do
 
             Sleep(500)
             System.Windows.Forms.Application.DoEvents()
+            If WB.ReadyState = WebBrowserReadyState.Uninitialized Then Exit Do ' (Mono's WebBrowser never starts a navigation)
 
             If Not (WB.Document Is Nothing) AndAlso Not (WB.Document.DomDocument Is Nothing) Then
                 Dim o As Object = WB.Document.DomDocument

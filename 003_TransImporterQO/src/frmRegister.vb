@@ -421,6 +421,7 @@ RetryNavigate:
                 If RegWB.ReadyState = WebBrowserReadyState.Complete Then Exit Do
                 If TimeOut > 0 Then Sleep(TimeOut)
                 System.Windows.Forms.Application.DoEvents()
+                If RegWB.ReadyState = WebBrowserReadyState.Uninitialized Then Exit Do ' (Mono's WebBrowser never starts a navigation)
 
                 If RegWB.Document Is Nothing OrElse RegWB.Document.DomDocument Is Nothing Then
                     'FYI may come here when timeout sites not responding

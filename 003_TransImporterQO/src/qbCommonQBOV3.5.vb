@@ -304,6 +304,7 @@ Partial Module qbCommonQBOV3
                                        , "Hit YES to continue, NO to terminate, Cancel to cancel operation", vbYesNo, 7, False, False, True, Nothing)
 
                     End Try
+                    If lRv Then Response = New QBOAPIV3DT.QBAPIV3Cl.SentResponse With {.Detail = pOutRetObj}
                     Exit Do
                 Loop
             End If 'bStop

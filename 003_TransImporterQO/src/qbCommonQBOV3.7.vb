@@ -579,10 +579,10 @@ Partial Module qbCommonQBOV3
                         End If
 
 
-                        ' The split-level name from field 98 is also added as a customer,
-                        ' whatever the vendor result above.
+                        ' The split-level name from field 98, when given, is also added as a
+                        ' customer, whatever the vendor result above.
                         Call GetIfThereEither(tEntityNm, 98, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-                        If Not FormMain.lstOptSettings.GetItemChecked(19) Then
+                        If tEntityNm <> "" AndAlso Not FormMain.lstOptSettings.GetItemChecked(19) Then
                             If FormMain.AddModTheCustomer(False, "", "", tEntityNm, ZZ, True, "", -44, pOutReason) = False Then
                                 pOutReason = "Failed To add Customer " & Z & pOutReason
                                 If retB = 2 Then

@@ -18,12 +18,10 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Enum XlSortOrientation
         xlSortColumns = 1
-        xlSortRows = 2
     End Enum
 
     Public Enum XlSortMethod
         xlPinYin = 1
-        xlStroke = 2
     End Enum
 
     ''' <summary>An Excel session: the books it has open. Nothing is shown, so Visible is only kept.</summary>

@@ -57,7 +57,6 @@ Namespace Intuit.Ipp.Data
     Partial Public Class LinkedTxn
         Public Property TxnId As String
         Public Property TxnType As String
-        Public Property TxnLineId As String
     End Class
 
     Partial Public Class EntityTypeRef
@@ -125,10 +124,7 @@ Namespace Intuit.Ipp.Data
 
     Partial Public Class DiscountLineDetail
         Public Property PercentBased As Boolean
-        Public Property PercentBasedSpecified As Boolean
         Public Property DiscountPercent As Decimal
-        Public Property DiscountPercentSpecified As Boolean
-        Public Property DiscountAccountRef As ReferenceType
     End Class
 
     Partial Public Class TxnTaxDetail
@@ -178,7 +174,6 @@ Namespace Intuit.Ipp.Data
         Public Property PrintStatusSpecified As Boolean
         Public Property EmailStatus As EmailStatusEnum
         Public Property EmailStatusSpecified As Boolean
-        Public Property BillEmail As EmailAddress
     End Class
 
     Partial Public Class Invoice
@@ -331,7 +326,6 @@ Namespace Intuit.Ipp.Data
         Public Property LevelSpecified As Boolean
         Public Property Taxable As Boolean
         Public Property TaxableSpecified As Boolean
-        Public Property DefaultTaxCodeRef As ReferenceType
         Public Property SalesTermRef As ReferenceType
         Public Property PaymentMethodRef As ReferenceType
         Public Property ResaleNum As String
@@ -385,9 +379,6 @@ Namespace Intuit.Ipp.Data
         Public Property Mobile As TelephoneNumber
         Public Property PrimaryAddr As PhysicalAddress
         Public Property EmployeeNumber As String
-        Public Property SSN As String
-        Public Property BillableTime As Boolean
-        Public Property BillableTimeSpecified As Boolean
         Public Property BillRate As Decimal
         Public Property BillRateSpecified As Boolean
     End Class
@@ -419,12 +410,10 @@ Namespace Intuit.Ipp.Data
         Public Property AssetAccountRef As ReferenceType
         Public Property TrackQtyOnHand As Boolean
         Public Property TrackQtyOnHandSpecified As Boolean
-        Public Property QtyOnHand As Decimal
         Public Property QtyOnHandSpecified As Boolean
         Public Property InvStartDate As Date
         Public Property InvStartDateSpecified As Boolean
         Public Property SalesTaxCodeRef As ReferenceType
-        Public Property PurchaseTaxCodeRef As ReferenceType
     End Class
 
     Partial Public Class Account
@@ -441,8 +430,6 @@ Namespace Intuit.Ipp.Data
         Public Property AccountTypeSpecified As Boolean
         Public Property AccountSubType As String
         Public Property AcctNum As String
-        Public Property CurrentBalance As Decimal
-        Public Property CurrentBalanceSpecified As Boolean
     End Class
 
     Partial Public Class Term
@@ -453,7 +440,6 @@ Namespace Intuit.Ipp.Data
         ''' <summary>"STANDARD" or "DATE_DRIVEN".</summary>
         Public Property [Type] As String
         Public Property DueDays As Integer
-        Public Property DueDaysSpecified As Boolean
     End Class
 
     Partial Public Class PaymentMethod
@@ -474,7 +460,6 @@ Namespace Intuit.Ipp.Data
         Public Property Taxable As Boolean
         Public Property TaxableSpecified As Boolean
         Public Property TaxGroup As Boolean
-        Public Property TaxGroupSpecified As Boolean
     End Class
 
     Partial Public Class TaxRate
@@ -551,35 +536,23 @@ Namespace Intuit.Ipp.Data
         Public Property WebAddr As WebSiteAddress
         Public Property EmployerId As String
         Public Property CompanyStartDate As Date
-        Public Property CompanyStartDateSpecified As Boolean
     End Class
 
     Partial Public Class CompanyAccountingPrefs
         Public Property UseAccountNumbers As Boolean
-        Public Property UseAccountNumbersSpecified As Boolean
-        Public Property TrackDepartments As Boolean
-        Public Property TrackDepartmentsSpecified As Boolean
-        Public Property ClassTrackingPerTxn As Boolean
-        Public Property ClassTrackingPerTxnSpecified As Boolean
-        Public Property ClassTrackingPerTxnLine As Boolean
-        Public Property ClassTrackingPerTxnLineSpecified As Boolean
     End Class
 
     Partial Public Class SalesFormsPrefs
         Public Property CustomTxnNumbers As Boolean
-        Public Property CustomTxnNumbersSpecified As Boolean
     End Class
 
     Partial Public Class TaxPrefs
         Public Property UsingSalesTax As Boolean
-        Public Property UsingSalesTaxSpecified As Boolean
         Public Property PartnerTaxEnabled As Boolean
-        Public Property PartnerTaxEnabledSpecified As Boolean
     End Class
 
     Partial Public Class CurrencyPrefs
         Public Property MultiCurrencyEnabled As Boolean
-        Public Property MultiCurrencyEnabledSpecified As Boolean
         Public Property HomeCurrency As ReferenceType
     End Class
 
@@ -596,9 +569,7 @@ Namespace Intuit.Ipp.Data
         Inherits IntuitEntity
         Public Property Name As String
         Public Property StartDate As Date
-        Public Property StartDateSpecified As Boolean
         Public Property EndDate As Date
-        Public Property EndDateSpecified As Boolean
         Public Property BudgetType As BudgetTypeEnum
         Public Property BudgetTypeSpecified As Boolean
         Public Property BudgetEntryType As BudgetEntryTypeEnum

@@ -324,14 +324,6 @@ Namespace Intuit.Ipp.LocalService
             End SyncLock
         End Function
 
-        Friend Function FindById(entity As Object) As Object
-            SyncLock Me
-                Dim x = Incoming(entity)
-                Dim e = Find(x.GetType().Name, x.Id)
-                If e Is Nothing Then Throw NotFound(x.GetType().Name & " " & x.Id)
-                Return Clone(e)
-            End SyncLock
-        End Function
 
         Private Sub Changed(x As IntuitEntity)
             Save(x.GetType().Name)
@@ -933,11 +925,6 @@ Namespace Intuit.Ipp.LocalService
             End SyncLock
         End Function
 
-        Friend Function Count(q As String, defaultType As Type) As Long
-            SyncLock Me
-                Return Run(q, defaultType, Nothing).Count
-            End SyncLock
-        End Function
 #End Region
 
 #Region "seed"

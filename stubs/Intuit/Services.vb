@@ -25,9 +25,6 @@ Namespace Intuit.Ipp.DataService
             Return CType(Global.Intuit.Ipp.LocalService.Store.ForContext(_context).Delete(entity), T)
         End Function
 
-        Public Function FindById(Of T As IEntity)(entity As T) As T
-            Return CType(Global.Intuit.Ipp.LocalService.Store.ForContext(_context).FindById(entity), T)
-        End Function
 
         ''' <summary>The active entities of entity's type, from startPosition (1-based), at most maxResults.</summary>
         Public Function FindAll(Of T As IEntity)(entity As T, Optional startPosition As Integer = 1, Optional maxResults As Integer = 500) As ReadOnlyCollection(Of T)
@@ -52,15 +49,11 @@ Namespace Intuit.Ipp.QueryFilter
             _context = context
         End Sub
 
-        ''' <summary>The entities that match; a COUNT(*) query returns none (use ExecuteIdsQueryForCount).</summary>
+        ''' <summary>The entities that match; a COUNT(*) query returns none.</summary>
         Public Function ExecuteIdsQuery(idsQuery As String, Optional queryOperationType As QueryOperationType = QueryOperationType.query) As ReadOnlyCollection(Of T)
             Return New ReadOnlyCollection(Of T)(Global.Intuit.Ipp.LocalService.Store.ForContext(_context).Query(idsQuery, GetType(T)).Cast(Of T)().ToList())
         End Function
 
-        ''' <summary>The number of entities a SELECT COUNT(*) (or SELECT *) query matches.</summary>
-        Public Function ExecuteIdsQueryForCount(idsQuery As String) As Long
-            Return Global.Intuit.Ipp.LocalService.Store.ForContext(_context).Count(idsQuery, GetType(T))
-        End Function
     End Class
 
 End Namespace

@@ -13,8 +13,6 @@ Namespace Scripting
     Public Enum Tristate
         TristateTrue = -1
         TristateFalse = 0
-        TristateUseDefault = -2
-        TristateMixed = -2
     End Enum
 
     ''' <summary>Declared by the program, never used; nothing to hold.</summary>

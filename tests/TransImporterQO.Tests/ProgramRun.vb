@@ -14,6 +14,7 @@ Public NotInheritable Class ProgramRun
     Public ReadOnly Output As New StringBuilder
     Private ReadOnly StartSh As String
     Private Proc As Process
+    Private LoadsBefore As Integer
 
     Public Sub New(<CallerFilePath> Optional here As String = "")
         StartSh = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(here), "..", "..", "start.sh"))
@@ -36,6 +37,7 @@ Public NotInheritable Class ProgramRun
 
     'Starts the program (and the relay) in a process group of its own.
     Public Sub Start(Optional args As String = "")
+        LoadsBefore = Loads()
         Dim psi As New ProcessStartInfo("setsid", "bash """ & StartSh & """ " & args) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         psi.EnvironmentVariables("RUN_DIR") = RunDir
@@ -53,13 +55,28 @@ Public NotInheritable Class ProgramRun
         End SyncLock
     End Sub
 
-    'Starts the program and connects through the connect dialog; the main window then shows the company.
+    'Starts the program and connects through the connect dialog; the main window then shows the company and is ready for work.
     Public Sub StartAndConnect(Optional company As String = "Harbor Lane Bakery")
         Start()
         Assert.True(WaitWindow("^Connect to your QuickBooks Online company$", 120), "no connect dialog: " & Log())
         Click("^Connect$")
         Assert.True(WaitWindow(MainWindow & ".* Trial for " & company & "$", 60), "not connected: " & Log())
+        WaitReady()
     End Sub
+
+    'Waits until the main window's load (Logical_Form_Load, which still checks for updates after it shows "Ready") has
+    'ended: a click before that runs inside the load.
+    Public Sub WaitReady()
+        Dim until = Now.AddSeconds(60)
+        Do Until Loads() > LoadsBefore OrElse Now > until
+            Threading.Thread.Sleep(250)
+        Loop
+        Assert.True(Loads() > LoadsBefore, "not ready: " & Log())
+    End Sub
+
+    Private Function Loads() As Integer
+        Return Text.RegularExpressions.Regex.Matches(Log(), "-Main Completed ").Count
+    End Function
 
     'Runs xdotool; True when it ended in time with success.
     Public Shared Function Xdo(args As String, Optional seconds As Integer = 60) As Boolean
@@ -71,12 +88,22 @@ Public NotInheritable Class ProgramRun
     End Function
 
     Public Function WaitWindow(titleRegex As String, Optional seconds As Integer = 60) As Boolean
-        Return Xdo("search --sync --onlyvisible --name """ & titleRegex & """", seconds)
+        Return Search("""" & titleRegex & """", seconds)
+    End Function
+
+    'Runs an xdotool search (and what follows it) until it succeeds or the time is up: a window that closes while
+    'xdotool reads the window list (the program opens and closes some as it starts) makes it fail at once.
+    Private Shared Function Search(args As String, seconds As Integer) As Boolean
+        Dim until = Now.AddSeconds(seconds)
+        Do
+            If Xdo("search --sync --onlyvisible --name " & args, Math.Max(1, CInt((until - Now).TotalSeconds))) Then Return True
+        Loop While Now < until
+        Return False
     End Function
 
     'Clicks at x,y in the first visible window whose title fits (the top left of a button by default).
     Public Sub Click(titleRegex As String, Optional seconds As Integer = 60, Optional x As Integer = 6, Optional y As Integer = 6)
-        Assert.True(Xdo("search --sync --onlyvisible --name """ & titleRegex & """ mousemove --window %1 " & x & " " & y & " click 1", seconds), "no window " & titleRegex)
+        Assert.True(Search("""" & titleRegex & """ mousemove --window %1 " & x & " " & y & " click 1", seconds), "no window " & titleRegex)
         Threading.Thread.Sleep(300)
     End Sub
 
@@ -92,9 +119,10 @@ Public NotInheritable Class ProgramRun
         Click(MainWindow, 10, x - 150, y + 18 + 15 * row)
     End Sub
 
-    'Clicks a button that ends the program, then answers its questions (Yes) and messages (OK) until it has ended.
+    'Clicks a button that ends the program (none: it ends by itself), then answers its questions (Yes) and messages (OK)
+    'until it has ended.
     Public Sub EndWith(buttonRegex As String)
-        Click(buttonRegex)
+        If buttonRegex IsNot Nothing Then Click(buttonRegex)
         Dim until = Now.AddSeconds(60)
         Do While Now < until
             If Proc.WaitForExit(500) Then Return
@@ -108,12 +136,13 @@ Public NotInheritable Class ProgramRun
         Return Directory.GetFiles(WorkDir, "Err_*.Log").SelectMany(Function(f) ReadShared(f).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries).Skip(1)).ToArray()
     End Function
 
-    'Adds customers, service items and vendors to a company of the local service the program uses, through the SDK
-    'stand-in's DataService in an application domain with the program's folder and config.
-    Public Sub Seed(realm As String, customers As String(), items As String(), vendors As String())
+    'Adds customers, service items, vendors, credit card accounts and employees to a company of the local service the program uses,
+    'through the SDK stand-in's DataService in an application domain with the program's folder and config.
+    Public Sub Seed(realm As String, customers As String(), items As String(), vendors As String(), Optional creditCards As String() = Nothing,
+                    Optional employees As String() = Nothing)
         Dim d = AppDomain.CreateDomain("seed", Nothing, New AppDomainSetup With {.ApplicationBase = ProgDir, .ConfigurationFile = Path.Combine(ProgDir, "TransImporterQO.exe.config")})
         Try
-            d.SetData("seed", {New String() {realm}, customers, items, vendors})
+            d.SetData("seed", {New String() {realm}, customers, items, vendors, If(creditCards, {}), If(employees, {})})
             d.DoCallBack(AddressOf AddEntities)
         Finally
             AppDomain.Unload(d)
@@ -129,7 +158,40 @@ Public NotInheritable Class ProgramRun
             ds.Add(New Intuit.Ipp.Data.Item With {.Name = n, .Type = Intuit.Ipp.Data.ItemTypeEnum.Service, .IncomeAccountRef = New Intuit.Ipp.Data.ReferenceType With {.Value = income.Id}})
         Next
         For Each n In a(3) : ds.Add(New Intuit.Ipp.Data.Vendor With {.DisplayName = n}) : Next
+        For Each n In a(4)
+            ds.Add(New Intuit.Ipp.Data.Account With {.Name = n, .AccountType = Intuit.Ipp.Data.AccountTypeEnum.CreditCard, .AccountTypeSpecified = True})
+        Next
+        For Each n In a(5) : ds.Add(New Intuit.Ipp.Data.Employee With {.DisplayName = n}) : Next
     End Sub
+
+    'Writes the settings (key=value|...; "[]|[form]" starts another form's section) as the ini a user saved, and the rows
+    'as a CSV file in the working folder; returns the file as a Windows path (no "/").
+    Public Function WriteInput(settings As String, name As String, ParamArray rows As String()) As String
+        Directory.CreateDirectory(WorkDir)
+        File.WriteAllText(Path.Combine(WorkDir, "TransImporterQO.ini"), String.Join(vbCrLf, {";Ver=1.0.0.0", "[frmMain]"}.Concat(settings.Split("|"c)).Concat({"[]", ""})))
+        File.WriteAllText(Path.Combine(WorkDir, name), String.Join(vbCrLf, rows) & vbCrLf)
+        Return Path.Combine(WorkDir, name).Replace("/", "\")
+    End Function
+
+    'Imports the rows given on the command line (quoted: Mono splits arguments as a shell does), connecting (first start)
+    'or picking the company (next starts); answers the program's questions and messages until it has closed by itself.
+    Public Sub Import(settings As String, ParamArray rows As String())
+        Dim again = File.Exists(Path.Combine(WorkDir, "TransImporterQOUser.dat"))
+        Start("'" & WriteInput(settings, "in.csv", rows) & "'")
+        If again Then
+            Click("^Which company to use$", 120, 80, 68)
+            Click("^Use Selected Company$")
+        Else
+            Click("^Connect$", 120)
+        End If
+        EndWith(Nothing)
+    End Sub
+
+    'The entities of a type in a company's store of the local service.
+    Public Function Entities(realm As String, type As String) As Xml.Linq.XElement()
+        Dim f = Path.Combine(ProgDir, "LocalService", realm, type & ".xml")
+        Return If(File.Exists(f), Xml.Linq.XDocument.Load(f).Root.Elements().ToArray(), {})
+    End Function
 
     'The program's debug logs of the working folder.
     Public Function Log() As String
