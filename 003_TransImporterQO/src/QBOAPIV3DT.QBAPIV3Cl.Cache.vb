@@ -69,6 +69,14 @@ Namespace Global.QBOAPIV3DT
             Return -1
         End Function
 
+        ''' <summary>The index of the entry whose Id is pId, else the next free one (pCount grows by one).</summary>
+        Friend Shared Function Slot(ByVal pId As String, ByRef pCount As Integer, ByVal pIDAR As String()) As Integer
+            Dim lI = Find(pId, pCount, pIDAR)
+            If lI >= 0 Then Return lI
+            pCount += 1
+            Return pCount - 1
+        End Function
+
         ''' <summary>Puts the object at 1-based position pPos, keeping the collection parallel to the arrays.</summary>
         Friend Shared Sub ColPut(ByRef pCol As Collection, ByVal pPos As Integer, ByVal pObj As Object)
             If pCol Is Nothing Then pCol = New Collection
@@ -138,11 +146,7 @@ Namespace Global.QBOAPIV3DT
 
         ''' <summary>Caches the customer in place when its Id is cached, else appends it; returns its index.</summary>
         Friend Shared Function CacheCustomer(ByVal pCustomer As Customer) As Integer
-            Dim lI = Find(pCustomer.Id, CustomerNdx, CustomerIDAR)
-            If lI < 0 Then
-                lI = CustomerNdx
-                CustomerNdx += 1
-            End If
+            Dim lI = Slot(pCustomer.Id, CustomerNdx, CustomerIDAR)
             AddCustomerToARFromRet(pCustomer, lI)
             Return lI
         End Function
@@ -200,11 +204,7 @@ Namespace Global.QBOAPIV3DT
                 pOutReason = "No vendor to cache"
                 Return False
             End If
-            Dim lI = Find(pVendor.Id, VendorNdx, VendorIDAR)
-            If lI < 0 Then
-                lI = VendorNdx
-                VendorNdx += 1
-            End If
+            Dim lI = Slot(pVendor.Id, VendorNdx, VendorIDAR)
             CheckVendorBounds(False)
             With pVendor
                 VendorNameAR(lI) = If(.DisplayName, "")
@@ -243,11 +243,7 @@ Namespace Global.QBOAPIV3DT
                 pOutReason = "No employee to cache"
                 Return False
             End If
-            Dim lI = Find(pEmployee.Id, EmployeeNdx, EmployeeIDAR)
-            If lI < 0 Then
-                lI = EmployeeNdx
-                EmployeeNdx += 1
-            End If
+            Dim lI = Slot(pEmployee.Id, EmployeeNdx, EmployeeIDAR)
             Fit(EmployeeNameAR, lI + 1) : Fit(EmployeeIDAR, lI + 1) : Fit(EmployeeAcctNoAR, lI + 1)
             EmployeeNameAR(lI) = If(pEmployee.DisplayName, "")
             EmployeeIDAR(lI) = If(pEmployee.Id, "")
@@ -420,11 +416,7 @@ Namespace Global.QBOAPIV3DT
                 pOutReason = "No account to cache"
                 Return False
             End If
-            Dim lI = Find(pAccount.Id, AccountNdx, AccountIDAR)
-            If lI < 0 Then
-                lI = AccountNdx
-                AccountNdx += 1
-            End If
+            Dim lI = Slot(pAccount.Id, AccountNdx, AccountIDAR)
             Dim lTo = lI + 2
             Fit(AccountIDAR, lTo) : Fit(AccountNameAR, lTo) : Fit(AccountFNAR, lTo) : Fit(AccountNoAR, lTo) : Fit(AccountTypeAR, lTo)
             With pAccount
@@ -493,11 +485,7 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         Friend Shared Function CacheClass(ByVal pClass As [Class]) As Integer
-            Dim lI = Find(pClass.Id, ClassNdx, ClassIDAR)
-            If lI < 0 Then
-                lI = ClassNdx
-                ClassNdx += 1
-            End If
+            Dim lI = Slot(pClass.Id, ClassNdx, ClassIDAR)
             Fit(ClassFNAR, lI) : Fit(ClassNameAR, lI) : Fit(ClassIDAR, lI)
             ClassFNAR(lI) = If(pClass.FullyQualifiedName, pClass.Name)
             ClassNameAR(lI) = pClass.Name
@@ -523,11 +511,7 @@ Namespace Global.QBOAPIV3DT
 
         Friend Shared Function CacheDepartment(ByVal pDep As Department) As Integer
             If DepartmentNdx < 0 Then DepartmentNdx = 0
-            Dim lI = Find(pDep.Id, DepartmentNdx, DepartmentIDAR)
-            If lI < 0 Then
-                lI = DepartmentNdx
-                DepartmentNdx += 1
-            End If
+            Dim lI = Slot(pDep.Id, DepartmentNdx, DepartmentIDAR)
             Fit(DepartmentIDAR, lI) : Fit(DepartmentNameAR, lI)
             DepartmentIDAR(lI) = pDep.Id
             DepartmentNameAR(lI) = If(pDep.FullyQualifiedName, pDep.Name)
@@ -563,11 +547,7 @@ Namespace Global.QBOAPIV3DT
                 Return False
             End If
             If TaxRateNdx < 0 Then TaxRateNdx = 0
-            Dim lI = Find(pTaxRate.Id, TaxRateNdx, TaxRateIDAR)
-            If lI < 0 Then
-                lI = TaxRateNdx
-                TaxRateNdx += 1
-            End If
+            Dim lI = Slot(pTaxRate.Id, TaxRateNdx, TaxRateIDAR)
             Fit(TaxRateIDAR, lI) : Fit(TaxRateNameAR, lI)
             TaxRateIDAR(lI) = pTaxRate.Id
             TaxRateNameAR(lI) = pTaxRate.Name

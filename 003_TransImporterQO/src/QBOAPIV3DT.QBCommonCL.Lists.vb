@@ -51,24 +51,12 @@ Namespace Global.QBOAPIV3DT
             Return SendCustomer(lC, pOutReason) IsNot Nothing
         End Function
 
-        ''' <summary>Changes the customer with that Id and SyncToken; the arguments after them are those of CustomerAddSub, and blank ones
+        ''' <summary>Changes the customer with that Id and SyncToken; the values after the name are those SetCustomer sets, and blank ones
         ''' leave the stored values. The new SyncToken comes back in pEditSequence.</summary>
-        Public Function CustomerModSub(ByRef pListID As String, ByRef pEditSequence As String, pName As String, Optional pPhone1 As String = "", Optional pEmlAddr As String = "", Optional pPhone4 As String = "",
-                Optional pString As String = "", Optional pString6 As String = "", Optional pAddrLine4 As String = "", Optional pObject As Object = Nothing,
-                Optional pObject9 As Object = Nothing, Optional pCityStr As String = "", Optional pStateStr As String = "", Optional pObject12 As Object = Nothing,
-                Optional pZipStr As String = "", Optional ByRef pBAddrAR As String() = Nothing, Optional pObject15 As Object = Nothing, Optional pCountryStr As String = "",
-                Optional pObject17 As Object = Nothing, Optional pObject18 As Object = Nothing, Optional pFaxStr As String = "", Optional pWebStr As String = "",
-                Optional pContactStr As String = "", Optional pObject22 As Object = Nothing, Optional pAltPhoneStr As String = "", Optional pObject24 As Object = Nothing,
-                Optional pBoolean As Boolean = False, Optional pBoolean26 As Boolean = False, Optional pObject27 As Object = Nothing, Optional pObject28 As Object = Nothing,
-                Optional pTerms As String = "", Optional pObject30 As Object = Nothing, Optional pObject31 As Object = Nothing, Optional pObject32 As Object = Nothing,
-                Optional pAcctNumStr As String = "", Optional pString34 As String = "", Optional pString35 As String = "", Optional pString36 As String = "",
-                Optional pMinValue As Date = Nothing, Optional pTaxIdStr As String = "", Optional pResaleNumStr As String = "", Optional pObject40 As Object = Nothing,
-                Optional pString41 As String = "", Optional pString42 As String = "", Optional pString43 As String = "", Optional pString44 As String = "",
-                Optional pString45 As String = "", Optional pString46 As String = "", Optional pString47 As String = "", Optional pString48 As String = "",
-                Optional pString49 As String = "", Optional pString50 As String = "", Optional pString51 As String = "", Optional pObject52 As Object = Nothing,
-                Optional pBoolean53 As Boolean = False, Optional pBoolean54 As Boolean = False, Optional pBoolean55 As Boolean = False, Optional pString56 As String = "",
-                Optional pString57 As String = "", Optional pString58 As String = "", Optional pString59 As String = "", Optional pInteger As Integer = -49,
-                Optional pString61 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+        Public Function CustomerModSub(ByRef pListID As String, ByRef pEditSequence As String, pName As String, pPhone1 As String, pEmlAddr As String,
+                pPhone4 As String, pAddrLine4 As String, pCityStr As String, pStateStr As String, pZipStr As String, pBAddrAR As String(),
+                pCountryStr As String, pFaxStr As String, pWebStr As String, pContactStr As String, pAltPhoneStr As String, pTerms As String,
+                pAcctNumStr As String, pTaxIdStr As String, pResaleNumStr As String, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lL = Qry(Of Customer)("SELECT * FROM Customer WHERE Id = '" & Esc(pListID) & "'", pOutReason)
             If lL Is Nothing OrElse lL.Count = 0 Then

@@ -102,13 +102,8 @@ Partial Friend Class frmMain
                     If pReportErr Then Call DoErrorsNoReturnCancel(Msg, "ERROR" & vbTab & Msg, "Hit YES to continue, NO to terminate, Cancel to cancel operation", MsgBoxStyle.YesNo, 7, False, False, True, Nothing)
                     Exit Try
                 End If
-                allfine = qbCommonQBOV3.aQBCom.CustomerModSub(pListID, pEditSequence, tPName, tPTel, tEMailAddr, tPTel, "", "", "",
-                    Nothing, Nothing, tCity, tState, Nothing, tZip, BAddrAR, Nothing, tCountry,
-                    Nothing, Nothing, tFax, "", tContact, Nothing, tPTel2, Nothing, False, False,
-                    Nothing, Nothing, qbCommonQBOV3.Terms, Nothing, Nothing, Nothing, tAcctNum, "", "", "",
-                    Date.MinValue, tTaxIDNum, tTaxIDNum, Nothing, "", "",
-                    "", "", "", "", "", "", "", "", "",
-                    Nothing, False, False, True, "", "", "", "", -49, "", pOutReason)
+                allfine = qbCommonQBOV3.aQBCom.CustomerModSub(pListID, pEditSequence, tPName, tPTel, tEMailAddr, tPTel, "", tCity, tState, tZip, BAddrAR,
+                    tCountry, tFax, "", tContact, tPTel2, qbCommonQBOV3.Terms, tAcctNum, tTaxIDNum, tTaxIDNum, pOutReason)
                 If allfine = False Then Exit Try
                 TheCountsAR(7) += 1
             Else

@@ -229,8 +229,4 @@ Public Class InputFormatTests
             Function(t) String.Join(" ", t.<DocNumber>.Value, Left(t.<TxnDate>.Value, 10), t.<CustomerRef>.<name>.Value, N(t.<TotalAmt>.Value)) & " | " &
                 String.Join(" / ", t.<Line>.<Line>.Select(Function(l) String.Join(" ", items(l...<ItemRef>.<Value>.Value), N(l...<Qty>.Value), N(l...<UnitPrice>.Value), l.<Description>.Value)))).ToArray()
     End Function
-
-    Private Shared Function N(s As String) As String
-        Return If(s Is Nothing, "", Decimal.Parse(s, CultureInfo.InvariantCulture).ToString("0.##", CultureInfo.InvariantCulture))
-    End Function
 End Class

@@ -1,4 +1,3 @@
-Imports System.Globalization
 Imports System.Xml.Linq
 
 'Importing a CSV file as journal entries, time tracking and tax rates, and with a transaction type column, through the
@@ -21,9 +20,9 @@ Public Class OtherImportTests
                        "12/03/2026,J3,Office Expenses,12.50,", "12/03/2026,J3,Services,7.50,", "12/03/2026,J3,Checking,,20.00")
             Assert.Equal({"J1 2026-12-01 Debit Checking 100|Credit Sales of Product Income 100",
                           "J3 2026-12-03 Debit Office Expenses 12.5|Debit Services 7.5|Credit Checking 20"}, run.Entities(Realm, "JournalEntry").Select(AddressOf Entry))
-            Assert.Contains("ERROR" & vbTab & "5" & vbTab & "J2" & vbTab & "QuickBooks Do Requested failed", Logged(run))
+            Assert.Contains("ERROR" & vbTab & "5" & vbTab & "J2" & vbTab & "QuickBooks Do Requested failed", run.Logged())
             Assert.Contains("the journal entry is not balanced (debits 40.00, credits 35)", run.Log())
-            Assert.Contains("Transactions added=2, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=1, ", Logged(run))
+            Assert.Contains("Transactions added=2, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=1, ", run.Logged())
         End Using
     End Sub
 
@@ -61,7 +60,7 @@ Public Class OtherImportTests
                          run.Entities(Realm, "TimeActivity").Select(Function(t) String.Join(" ", Left(t.<TxnDate>.Value, 10), t.<NameOf>.Value, t.<AnyIntuitObject>.<name>.Value,
                                                                                             t.<Hours>.Value & ":" & t.<Minutes>.Value.PadLeft(2, "0"c), t.<Description>.Value)))
             Assert.Equal({"Eli Moss"}, run.Entities(Realm, "Vendor").Select(Function(v) v.<DisplayName>.Value))
-            Assert.Contains("Transactions added=3, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=1, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=0, warnings=0", Logged(run))
+            Assert.Contains("Transactions added=3, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=1, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=0, warnings=0", run.Logged())
         End Using
     End Sub
 
@@ -73,7 +72,7 @@ Public Class OtherImportTests
                        "Rate,Percent,Agency", "County Tax,1.5,County Revenue", "City Tax,8.25,City Treasurer")
             Assert.Equal({"County Tax 1.5", "City Tax 8.25"}, run.Entities(Realm, "TaxRate").Select(Function(r) r.<Name>.Value & " " & N(r.<RateValue>.Value)))
             Assert.Equal({"TAX", "NON", "County Tax", "City Tax"}, run.Entities(Realm, "TaxCode").Select(Function(c) c.<Name>.Value))
-            Assert.Contains("Errs=0, warnings=0", Logged(run))
+            Assert.Contains("Errs=0, warnings=0", run.Logged())
         End Using
     End Sub
 
@@ -89,7 +88,7 @@ Public Class OtherImportTests
                        "XX,3001,12/07/2026,Alder Street Cafe,Delivery Fee,2,25", "INV,1002,12/08/2026,Alder Street Cafe,Delivery Fee,3,25")
             Assert.Equal({"1001 25", "1002 75"}, run.Entities(Realm, "Invoice").Select(Function(i) i.<DocNumber>.Value & " " & N(i.<TotalAmt>.Value)))
             Assert.Equal({"2001 50"}, run.Entities(Realm, "SalesReceipt").Select(Function(i) i.<DocNumber>.Value & " " & N(i.<TotalAmt>.Value)))
-            Assert.Contains("ERROR" & vbTab & "4" & vbTab & "Alder Street Cafe" & vbTab & "No Multiple Trans rule fits the transaction type (XX), row=4", Logged(run))
+            Assert.Contains("ERROR" & vbTab & "4" & vbTab & "Alder Street Cafe" & vbTab & "No Multiple Trans rule fits the transaction type (XX), row=4", run.Logged())
         End Using
     End Sub
 
@@ -107,14 +106,5 @@ Public Class OtherImportTests
     Private Shared Function Entry(j As XElement) As String
         Return j.<DocNumber>.Value & " " & Left(j.<TxnDate>.Value, 10) & " " &
             String.Join("|", j.<Line>.<Line>.Select(Function(l) l...<PostingType>.Value & " " & l...<AccountRef>.<name>.Value & " " & N(l.<Amount>.Value)))
-    End Function
-
-    Private Shared Function N(s As String) As String
-        Return If(s Is Nothing, "", Decimal.Parse(s, CultureInfo.InvariantCulture).ToString("0.##", CultureInfo.InvariantCulture))
-    End Function
-
-    'The error log: what was added, the errors and the counts.
-    Private Shared Function Logged(run As ProgramRun) As String
-        Return String.Join(vbLf, run.Errors())
     End Function
 End Class

@@ -153,15 +153,15 @@ Public NotInheritable Class ProgramRun
         Dim a = CType(AppDomain.CurrentDomain.GetData("seed"), String()())
         Dim ds As New Intuit.Ipp.DataService.DataService(New Intuit.Ipp.Core.ServiceContext(a(0)(0), Intuit.Ipp.Core.IntuitServicesType.QBO, New Intuit.Ipp.Security.OAuth2RequestValidator("seed")))
         Dim income = ds.FindAll(New Intuit.Ipp.Data.Account).First(Function(x) x.AccountType = Intuit.Ipp.Data.AccountTypeEnum.Income)
-        For Each n In a(1) : ds.Add(New Intuit.Ipp.Data.Customer With {.DisplayName = n}) : Next
-        For Each n In a(2)
-            ds.Add(New Intuit.Ipp.Data.Item With {.Name = n, .Type = Intuit.Ipp.Data.ItemTypeEnum.Service, .IncomeAccountRef = New Intuit.Ipp.Data.ReferenceType With {.Value = income.Id}})
+        For Each name In a(1) : ds.Add(New Intuit.Ipp.Data.Customer With {.DisplayName = name}) : Next
+        For Each name In a(2)
+            ds.Add(New Intuit.Ipp.Data.Item With {.Name = name, .Type = Intuit.Ipp.Data.ItemTypeEnum.Service, .IncomeAccountRef = New Intuit.Ipp.Data.ReferenceType With {.Value = income.Id}})
         Next
-        For Each n In a(3) : ds.Add(New Intuit.Ipp.Data.Vendor With {.DisplayName = n}) : Next
-        For Each n In a(4)
-            ds.Add(New Intuit.Ipp.Data.Account With {.Name = n, .AccountType = Intuit.Ipp.Data.AccountTypeEnum.CreditCard, .AccountTypeSpecified = True})
+        For Each name In a(3) : ds.Add(New Intuit.Ipp.Data.Vendor With {.DisplayName = name}) : Next
+        For Each name In a(4)
+            ds.Add(New Intuit.Ipp.Data.Account With {.Name = name, .AccountType = Intuit.Ipp.Data.AccountTypeEnum.CreditCard, .AccountTypeSpecified = True})
         Next
-        For Each n In a(5) : ds.Add(New Intuit.Ipp.Data.Employee With {.DisplayName = n}) : Next
+        For Each name In a(5) : ds.Add(New Intuit.Ipp.Data.Employee With {.DisplayName = name}) : Next
     End Sub
 
     'Writes the settings (key=value|...; "[]|[form]" starts another form's section) as the ini a user saved, and the rows
@@ -193,6 +193,11 @@ Public NotInheritable Class ProgramRun
         Return If(File.Exists(f), Xml.Linq.XDocument.Load(f).Root.Elements().ToArray(), {})
     End Function
 
+    'The error logs as one text: what was added, the errors and the counts.
+    Public Function Logged() As String
+        Return String.Join(vbLf, Errors())
+    End Function
+
     'The program's debug logs of the working folder.
     Public Function Log() As String
         If Not Directory.Exists(WorkDir) Then Return ""
@@ -216,3 +221,10 @@ Public NotInheritable Class ProgramRun
         End Try
     End Sub
 End Class
+
+Public Module StoreValues
+    'A stored amount as the tests compare it: "" when absent, else invariant with at most two decimals.
+    Public Function N(s As String) As String
+        Return If(s Is Nothing, "", Decimal.Parse(s, Globalization.CultureInfo.InvariantCulture).ToString("0.##", Globalization.CultureInfo.InvariantCulture))
+    End Function
+End Module

@@ -1,4 +1,3 @@
-Imports System.Globalization
 Imports System.Xml.Linq
 
 'Importing a CSV file as each purchase transaction type and as the vendors list, through the program as a user runs it:
@@ -34,7 +33,7 @@ Public Class PurchaseImportTests
             Assert.Equal({"Supplies  75.25 Oats"}, Lines(b(1)))
             Assert.Equal({"Flour Mill Supply", "Grain Traders"}, run.Entities(Realm, "Vendor").Select(Function(v) v.<DisplayName>.Value))
             Assert.Contains(run.Entities(Realm, "Account"), Function(a) a.<Name>.Value = "Supplies")
-            Assert.Contains("TRNS (Bill)  Added  RefNo=B-100, Name=Flour Mill Supply Amt=170.50", Logged(run))
+            Assert.Contains("TRNS (Bill)  Added  RefNo=B-100, Name=Flour Mill Supply Amt=170.50", run.Logged())
         End Using
     End Sub
 
@@ -48,7 +47,7 @@ Public Class PurchaseImportTests
             Dim vc = run.Entities(Realm, "VendorCredit").Single()
             Assert.Equal("VC-1 2026-01-15 Flour Mill Supply 25", Head(vc))
             Assert.Equal({"Office Expenses  20 Returned sacks", "Office Expenses  5 Fee"}, Lines(vc))
-            Assert.Contains("Transactions added=1, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=1, ", Logged(run))
+            Assert.Contains("Transactions added=1, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=1, ", run.Logged())
         End Using
     End Sub
 
@@ -66,8 +65,8 @@ Public Class PurchaseImportTests
             Assert.Equal("1001 2026-01-15 Flour Mill Supply 25 Check Checking ", Card(c))
             Assert.Equal({"Office Expenses  20 Paper", "Office Expenses  5 Pens"}, Lines(c))
             Assert.Single(run.Entities(Realm, "Vendor"))
-            Assert.Contains("Unable to determin check payee type name=Stranger", Logged(run))
-            Assert.Contains("Transactions added=1, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=1, ", Logged(run))
+            Assert.Contains("Unable to determin check payee type name=Stranger", run.Logged())
+            Assert.Contains("Transactions added=1, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=1, ", run.Logged())
         End Using
     End Sub
 
@@ -82,7 +81,7 @@ Public Class PurchaseImportTests
             Assert.Equal("PO-7 2026-01-20 Flour Mill Supply 56", Head(po))
             Assert.Equal({"Rye Flour 4 50 ", "Yeast 2 6 "}, Lines(po))
             Assert.Equal({"12.5", "3"}, po...<UnitPrice>.Select(Function(p) N(p.Value)))
-            Assert.Contains("Transactions added=1, Customers Added=0, Customers Changed=0, Items Added=2, Items Changed=0, Vendors Added=1, ", Logged(run))
+            Assert.Contains("Transactions added=1, Customers Added=0, Customers Changed=0, Items Added=2, Items Changed=0, Vendors Added=1, ", run.Logged())
         End Using
     End Sub
 
@@ -100,8 +99,8 @@ Public Class PurchaseImportTests
             Dim cc = run.Entities(Realm, "Purchase")
             Assert.Equal({"CC-1 2026-01-21 Flour Mill Supply 45 CreditCard Visa Card ", "CC-3 2026-01-22 Grain Traders 8 CreditCard Visa Card "}, cc.Select(AddressOf Card))
             Assert.Equal({"Office Expenses  42 Toner", "Office Expenses  3 Paper"}, Lines(cc(0)))
-            Assert.Contains("Vendor Stranger not found in QuickBooks", Logged(run))
-            Assert.Contains("Transactions added=2, ", Logged(run))
+            Assert.Contains("Vendor Stranger not found in QuickBooks", run.Logged())
+            Assert.Contains("Transactions added=2, ", run.Logged())
         End Using
     End Sub
 
@@ -115,7 +114,7 @@ Public Class PurchaseImportTests
                        "Flour Mill Supply,01/24/2026,R-2,Office Expenses,4.00,Rebate")
             Assert.Equal({"R-1 2026-01-23 Flour Mill Supply -12 CreditCard Visa Card true", "R-2 2026-01-24 Flour Mill Supply 4 CreditCard Visa Card "},
                          run.Entities(Realm, "Purchase").Select(AddressOf Card))
-            Assert.Contains("Transactions added=2, ", Logged(run))
+            Assert.Contains("Transactions added=2, ", run.Logged())
         End Using
     End Sub
 
@@ -130,8 +129,8 @@ Public Class PurchaseImportTests
             Assert.Equal({"Flour Mill Supply 2 Oak St Eugene OR 97401 555-0111 ", "Grain Traders 9 Silo Ave Salem OR 97301 555-0199 sales@grain.example"},
                          run.Entities(Realm, "Vendor").Select(Function(v) String.Join(" ", v.<DisplayName>.Value, v.<BillAddr>.<Line1>.Value, v.<BillAddr>.<City>.Value,
                              v.<BillAddr>.<CountrySubDivisionCode>.Value, v.<BillAddr>.<PostalCode>.Value, v.<PrimaryPhone>.<FreeFormNumber>.Value, v.<PrimaryEmailAddr>.<Address>.Value)))
-            Assert.Contains("Vendor Flour Mill Supply  Changed", Logged(run))
-            Assert.Contains("Transactions added=0, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=1, Vendors Changed=1, ", Logged(run))
+            Assert.Contains("Vendor Flour Mill Supply  Changed", run.Logged())
+            Assert.Contains("Transactions added=0, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=1, Vendors Changed=1, ", run.Logged())
         End Using
     End Sub
 
@@ -149,14 +148,5 @@ Public Class PurchaseImportTests
     Private Shared Function Lines(t As XElement) As String()
         Return t.<Line>.<Line>.Select(Function(l) String.Join(" ", If(l...<AccountRef>.<name>.Value, l...<ItemRef>.<name>.Value), N(l...<Qty>.Value),
                                                               N(l.<Amount>.Value), l.<Description>.Value)).ToArray()
-    End Function
-
-    Private Shared Function N(s As String) As String
-        Return If(s Is Nothing, "", Decimal.Parse(s, CultureInfo.InvariantCulture).ToString("0.##", CultureInfo.InvariantCulture))
-    End Function
-
-    'The error log: what was added, the errors and the counts.
-    Private Shared Function Logged(run As ProgramRun) As String
-        Return String.Join(vbLf, run.Errors())
     End Function
 End Class

@@ -1,4 +1,3 @@
-Imports System.Globalization
 Imports System.Xml.Linq
 
 'Importing a CSV file as each sales transaction type and as the customer and item lists, through the program as a user
@@ -14,7 +13,7 @@ Public Class SalesImportTests
     Public Sub InvoiceFileSelectedAndGoAddsOneInvoicePerRefNo()
         Using run As New ProgramRun
             run.Seed(Realm, {"Alder Street Cafe"}, {"Delivery Fee"}, {})
-            WriteFiles(run, "optInvoice=True|" & Mapped, "Sample_inv.csv", Header,
+            run.WriteInput("optInvoice=True|" & Mapped, "Sample_inv.csv", Header,
                        "Alder Street Cafe,12/01/2026,1001,Delivery Fee,2,10.50,21.00",
                        "Alder Street Cafe,12/01/2026,1001,Window Cleaning,1,""1,234.50"",""1,234.50""",
                        "Birch Road Books,12/02/2026,1002,Delivery Fee,1,$5,$5",
@@ -27,13 +26,13 @@ Public Class SalesImportTests
             Assert.True(run.WaitWindow("^Transactions=2  Customers=1  Items=1", 10))
             run.EndWith("^Quit \(Don't save Settings\)$")
 
-            Dim inv = Entities(run, "Invoice")
+            Dim inv = run.Entities(Realm, "Invoice")
             Assert.Equal({"1001 2026-12-01 Alder Street Cafe 1255.5", "1002 2026-12-02 Birch Road Books 3.5"}, inv.Select(AddressOf Head))
             Assert.Equal({"Delivery Fee 2 10.5 21", "Window Cleaning 1 1234.5 1234.5"}, Lines(inv(0)))
             Assert.Equal({"Delivery Fee 1 5 5", "Window Cleaning 1 -1.5 -1.5"}, Lines(inv(1)))
-            Assert.Equal({"Alder Street Cafe", "Birch Road Books"}, Entities(run, "Customer").Select(Function(c) c.<DisplayName>.Value))
-            Assert.Equal({"Delivery Fee", "Window Cleaning"}, Entities(run, "Item").Select(Function(c) c.<Name>.Value))
-            Assert.Contains("TRNS (Invoice)  Added  RefNo=1001, Name=Alder Street Cafe Amt=1255.50", Logged(run))
+            Assert.Equal({"Alder Street Cafe", "Birch Road Books"}, run.Entities(Realm, "Customer").Select(Function(c) c.<DisplayName>.Value))
+            Assert.Equal({"Delivery Fee", "Window Cleaning"}, run.Entities(Realm, "Item").Select(Function(c) c.<Name>.Value))
+            Assert.Contains("TRNS (Invoice)  Added  RefNo=1001, Name=Alder Street Cafe Amt=1255.50", run.Logged())
         End Using
     End Sub
 
@@ -44,14 +43,14 @@ Public Class SalesImportTests
     <InlineData("optEstimate=True", "Estimate")>
     Public Sub SalesFormFromTheCommandLine(settings As String, entity As String)
         Using run As New ProgramRun
-            Import(run, settings & "|" & Mapped, Header,
+            run.Import(settings & "|" & Mapped, Header,
                    "Cedar Lane Deli,11/30/2026,S-9,Sourdough Loaf,3,4.25,12.75",
                    "Cedar Lane Deli,11/30/2026,S-9,Rye Loaf,1,6,6")
-            Dim e = Entities(run, entity).Single()
+            Dim e = run.Entities(Realm, entity).Single()
             Assert.Equal("S-9 2026-11-30 Cedar Lane Deli 18.75", Head(e))
             Assert.Equal({"Sourdough Loaf 3 4.25 12.75", "Rye Loaf 1 6 6"}, Lines(e))
-            Assert.Contains("TRNS (" & entity & ")  Added  RefNo=S-9", Logged(run))
-            Assert.Contains("Transactions added=1, Customers Added=1, Customers Changed=0, Items Added=2, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=0, warnings=0", Logged(run))
+            Assert.Contains("TRNS (" & entity & ")  Added  RefNo=S-9", run.Logged())
+            Assert.Contains("Transactions added=1, Customers Added=1, Customers Changed=0, Items Added=2, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=0, warnings=0", run.Logged())
         End Using
     End Sub
 
@@ -60,32 +59,32 @@ Public Class SalesImportTests
     <Fact>
     Public Sub InvoicePlusPaymentThenReceivePayment()
         Using run As New ProgramRun
-            Import(run, "optInvoicePayment=True|cboCol(54)=H|" & Mapped, Header & ",Paid",
+            run.Import("optInvoicePayment=True|cboCol(54)=H|" & Mapped, Header & ",Paid",
                    "Alder Street Cafe,12/01/2026,1001,Delivery Fee,2,10.50,21.00,20.00",
                    "Birch Road Books,12/02/2026,1002,Delivery Fee,1,5,5,5")
-            Assert.Equal({"1001 1", "1002 0"}, Entities(run, "Invoice").Select(Function(i) i.<DocNumber>.Value & " " & N(i.<Balance>.Value)))
-            Dim ids = Entities(run, "Invoice").Select(Function(i) i.<Id>.Value).ToArray()
-            Assert.Equal({"20 " & ids(0), "5 " & ids(1)}, Entities(run, "Payment").Select(AddressOf PaidLine))
-            Assert.Contains("Transactions added=4, Customers Added=2, Customers Changed=0, Items Added=1, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=0, warnings=0", Logged(run))
+            Assert.Equal({"1001 1", "1002 0"}, run.Entities(Realm, "Invoice").Select(Function(i) i.<DocNumber>.Value & " " & N(i.<Balance>.Value)))
+            Dim ids = run.Entities(Realm, "Invoice").Select(Function(i) i.<Id>.Value).ToArray()
+            Assert.Equal({"20 " & ids(0), "5 " & ids(1)}, run.Entities(Realm, "Payment").Select(AddressOf PaidLine))
+            Assert.Contains("Transactions added=4, Customers Added=2, Customers Changed=0, Items Added=1, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=0, warnings=0", run.Logged())
 
-            Import(run, "optReceivePayment=True|cboCol(17)=A|cboCol(35)=B|cboCol(36)=C|cboCol(71)=D|cboCol(52)=E",
+            run.Import("optReceivePayment=True|cboCol(17)=A|cboCol(35)=B|cboCol(36)=C|cboCol(71)=D|cboCol(52)=E",
                    "Customer,Date,PayRef,Invoice,Amount", "Alder Street Cafe,12/05/2026,P-77,1001,1.00")
-            Dim rp = Entities(run, "Payment").Last()
+            Dim rp = run.Entities(Realm, "Payment").Last()
             Assert.Equal("P-77 2026-12-05 Alder Street Cafe 1 " & ids(0), String.Join(" ", rp.<PaymentRefNum>.Value, Left(rp.<TxnDate>.Value, 10), rp.<CustomerRef>.<name>.Value, PaidLine(rp)))
-            Assert.Equal("0", N(Entities(run, "Invoice")(0).<Balance>.Value))
+            Assert.Equal("0", N(run.Entities(Realm, "Invoice")(0).<Balance>.Value))
         End Using
     End Sub
 
     <Fact>
     Public Sub CustomersList()
         Using run As New ProgramRun
-            Import(run, "optSalesNone=True|optCustomers=True|chkConsolidatedInputNO=False|cboCol(17)=A|cboCol(76)=B|cboCol(74)=C|cboCol(23)=D|cboCol(24)=E|cboCol(25)=F",
+            run.Import("optSalesNone=True|optCustomers=True|chkConsolidatedInputNO=False|cboCol(17)=A|cboCol(76)=B|cboCol(74)=C|cboCol(23)=D|cboCol(24)=E|cboCol(25)=F",
                    "Name,Phone,Email,City,State,Zip", "Cedar Lane Deli,555-0101,deli@example.com,Springfield,IL,62701",
                    "Dogwood Florist,555-0102,flowers@example.com,Shelbyville,IL,62565")
             Assert.Equal({"Cedar Lane Deli 555-0101 deli@example.com Springfield IL 62701", "Dogwood Florist 555-0102 flowers@example.com Shelbyville IL 62565"},
-                         Entities(run, "Customer").Select(Function(c) String.Join(" ", c.<DisplayName>.Value, c.<PrimaryPhone>.<FreeFormNumber>.Value,
+                         run.Entities(Realm, "Customer").Select(Function(c) String.Join(" ", c.<DisplayName>.Value, c.<PrimaryPhone>.<FreeFormNumber>.Value,
                              c.<PrimaryEmailAddr>.<Address>.Value, c.<BillAddr>.<City>.Value, c.<BillAddr>.<CountrySubDivisionCode>.Value, c.<BillAddr>.<PostalCode>.Value)))
-            Assert.Contains("Transactions added=0, Customers Added=2, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=0, warnings=0", Logged(run))
+            Assert.Contains("Transactions added=0, Customers Added=2, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=0, warnings=0", run.Logged())
         End Using
     End Sub
 
@@ -94,11 +93,11 @@ Public Class SalesImportTests
     Public Sub ItemsList()
         Using run As New ProgramRun
             run.Seed(Realm, {}, {"Delivery Fee"}, {})
-            Import(run, "optSalesNone=True|optItems=True|chkConsolidatedInputNO=False|cboCol(1)=A|cboCol(7)=B|cboCol(2)=C",
+            run.Import("optSalesNone=True|optItems=True|chkConsolidatedInputNO=False|cboCol(1)=A|cboCol(7)=B|cboCol(2)=C",
                    "Item,Description,Price", "Delivery Fee,Van delivery,12.00", "Rye Loaf,Dark rye,""1,234.50""")
-            Assert.Equal({"Delivery Fee 12", "Rye Loaf 1234.5 Dark rye"}, Entities(run, "Item").Select(Function(i) (i.<Name>.Value & " " & N(i.<UnitPrice>.Value) & " " & i.<Description>.Value).Trim()))
-            Assert.Contains("Items Added=1, Items Changed=1, ", Logged(run))
-            Assert.Contains("Item Added  RefNo=, Name=Rye Loaf", Logged(run))
+            Assert.Equal({"Delivery Fee 12", "Rye Loaf 1234.5 Dark rye"}, run.Entities(Realm, "Item").Select(Function(i) (i.<Name>.Value & " " & N(i.<UnitPrice>.Value) & " " & i.<Description>.Value).Trim()))
+            Assert.Contains("Items Added=1, Items Changed=1, ", run.Logged())
+            Assert.Contains("Item Added  RefNo=, Name=Rye Loaf", run.Logged())
         End Using
     End Sub
 
@@ -108,12 +107,12 @@ Public Class SalesImportTests
     Public Sub MissingCustomerIsAnErrorWhenAddingIsOff()
         Using run As New ProgramRun
             run.Seed(Realm, {"Alder Street Cafe"}, {"Delivery Fee"}, {})
-            Import(run, "optInvoice=True|lstOptSettings[DON'T Add Customer if not in QuickBooks]=True|" & Mapped, Header,
+            run.Import("optInvoice=True|lstOptSettings[DON'T Add Customer if not in QuickBooks]=True|" & Mapped, Header,
                    "Alder Street Cafe,12/01/2026,1001,Delivery Fee,2,10.50,21.00", "Zed Missing,12/02/2026,1002,Delivery Fee,1,5,5")
-            Assert.Equal({"1001 2026-12-01 Alder Street Cafe 21"}, Entities(run, "Invoice").Select(AddressOf Head))
-            Assert.Equal({"Alder Street Cafe"}, Entities(run, "Customer").Select(Function(c) c.<DisplayName>.Value))
-            Assert.Contains("ERROR" & vbTab & "3" & vbTab & "Zed Missing" & vbTab & "1002" & vbTab & "Customer Zed Missing not found in QuickBooks", Logged(run))
-            Assert.Contains("Transactions added=1, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=1, ", Logged(run))
+            Assert.Equal({"1001 2026-12-01 Alder Street Cafe 21"}, run.Entities(Realm, "Invoice").Select(AddressOf Head))
+            Assert.Equal({"Alder Street Cafe"}, run.Entities(Realm, "Customer").Select(Function(c) c.<DisplayName>.Value))
+            Assert.Contains("ERROR" & vbTab & "3" & vbTab & "Zed Missing" & vbTab & "1002" & vbTab & "Customer Zed Missing not found in QuickBooks", run.Logged())
+            Assert.Contains("Transactions added=1, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=1, ", run.Logged())
         End Using
     End Sub
 
@@ -123,41 +122,13 @@ Public Class SalesImportTests
     Public Sub TrialStopsAtItsRowLimit()
         Using run As New ProgramRun
             run.Seed(Realm, {"Alder Street Cafe"}, {"Delivery Fee"}, {})
-            Import(run, "optInvoice=True|chkConsolidatedInputNO=False|" & Mapped,
+            run.Import("optInvoice=True|chkConsolidatedInputNO=False|" & Mapped,
                    {Header}.Concat(Enumerable.Repeat("Alder Street Cafe,12/01/2026,2001,Delivery Fee,1,1.00,1.00", 205)).ToArray())
-            Assert.Equal({"2001 2026-12-01 Alder Street Cafe 199"}, Entities(run, "Invoice").Select(AddressOf Head))
-            Assert.Equal(199, Entities(run, "Invoice")(0).<Line>.<Line>.Count())
+            Assert.Equal({"2001 2026-12-01 Alder Street Cafe 199"}, run.Entities(Realm, "Invoice").Select(AddressOf Head))
+            Assert.Equal(199, run.Entities(Realm, "Invoice")(0).<Line>.<Line>.Count())
             Assert.Contains("Max Free/Trial rows has been reached", run.Log())
         End Using
     End Sub
-
-    'Writes the settings (key=value|...) as the frmMain section of the ini and the rows as a CSV file in the working folder.
-    Private Shared Function WriteFiles(run As ProgramRun, settings As String, name As String, ParamArray rows As String()) As String
-        Directory.CreateDirectory(run.WorkDir)
-        File.WriteAllText(Path.Combine(run.WorkDir, "TransImporterQO.ini"), String.Join(vbCrLf, {";Ver=1.0.0.0", "[frmMain]"}.Concat(settings.Split("|"c)).Concat({"[]", ""})))
-        File.WriteAllText(Path.Combine(run.WorkDir, name), String.Join(vbCrLf, rows) & vbCrLf)
-        Return Path.Combine(run.WorkDir, name)
-    End Function
-
-    'Imports the rows given on the command line (a Windows path, which has no "/"; quoted for the start's argument
-    'parsing), connecting (first start) or picking the company (next starts); the program closes when done.
-    Private Shared Sub Import(run As ProgramRun, settings As String, ParamArray rows As String())
-        Dim again = File.Exists(Path.Combine(run.WorkDir, "TransImporterQOUser.dat"))
-        run.Start("'" & WriteFiles(run, settings, "in.csv", rows).Replace("/", "\") & "'")
-        If again Then
-            run.Click("^Which company to use$", 120, 80, 68)
-            run.Click("^Use Selected Company$")
-        Else
-            run.Click("^Connect$", 120)
-        End If
-        run.EndWith(Nothing)
-    End Sub
-
-    'The entities of a type in the company's store.
-    Private Shared Function Entities(run As ProgramRun, type As String) As XElement()
-        Dim f = Path.Combine(run.ProgDir, "LocalService", Realm, type & ".xml")
-        Return If(File.Exists(f), XDocument.Load(f).Root.Elements().ToArray(), {})
-    End Function
 
     'Ref no, date, customer and total of a transaction.
     Private Shared Function Head(t As XElement) As String
@@ -172,14 +143,5 @@ Public Class SalesImportTests
     'Amount and invoice of a payment's line.
     Private Shared Function PaidLine(p As XElement) As String
         Return String.Join(" ", N(p.<Line>.<Line>.<Amount>.Value), p.<Line>.<Line>...<TxnId>.Value)
-    End Function
-
-    Private Shared Function N(s As String) As String
-        Return If(s Is Nothing, "", Decimal.Parse(s, CultureInfo.InvariantCulture).ToString("0.##", CultureInfo.InvariantCulture))
-    End Function
-
-    'The error log: what was added, the errors and the counts.
-    Private Shared Function Logged(run As ProgramRun) As String
-        Return String.Join(vbLf, run.Errors())
     End Function
 End Class
