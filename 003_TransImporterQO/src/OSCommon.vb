@@ -948,4 +948,20 @@ crushNdie:
 
 
 
+    ''' <summary>
+    ''' The path written with this machine's separator. Mono's FileSystemWatcher watches no path written with
+    ''' backslashes, and Mono sets a started program's folder only from a path written with /.
+    ''' </summary>
+    Public Function MachinePath(ByVal pPath As String) As String
+        Return Replace(pPath, BackSlash, IO.Path.DirectorySeparatorChar)
+    End Function
+
+    ''' <summary>
+    ''' Hides the form; a form shown as a dialog is ended (Cancel) instead, as Mono re-enables the other forms
+    ''' only when a dialog closes.
+    ''' </summary>
+    Public Sub HideDialog(ByVal pForm As System.Windows.Forms.Form)
+        If pForm.Modal Then pForm.DialogResult = System.Windows.Forms.DialogResult.Cancel Else pForm.Hide()
+    End Sub
+
 End Module

@@ -11,7 +11,7 @@ Partial Friend Class frmCells
 	Private Sub cmdReturn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReturn.Click
 		
 		frmMain.SSTab1.SelectedIndex = 0
-		If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+		HideDialog(Me)
 	End Sub
 	
 	Private Sub cmdSaveSettings_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSaveSettings.Click
@@ -75,7 +75,7 @@ Partial Friend Class frmCells
         frmMain.SSTab1.SelectedIndex = 2
         iniChanged = True
 		SaveSettings(Nothing, False, "", "", True, True, 5, "")
-		If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+		HideDialog(Me)
 	End Sub
 
     Private Sub cmdQuit_Click()

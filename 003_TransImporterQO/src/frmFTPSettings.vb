@@ -156,11 +156,11 @@ Partial Public Class frmFTPSettings
         EncodePwIfEdited()
         CommonM.iniChanged = True
         CommonM.SaveSettings(Nothing, False, "", "", True, True, 5, "")
-        If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+        HideDialog(Me)
     End Sub
 
     Private Sub cmdReturn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReturn.Click
         EncodePwIfEdited()
-        If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+        HideDialog(Me)
     End Sub
 End Class

@@ -45,11 +45,11 @@ Partial Public Class frmInternal
         CommonM.iniChanged = True
         CommonM.SaveSettings(Nothing, False, "", "", True, True, 5, "")
         If txtDebugLevel.Text <> "" Then CommonM.DebugLevel = Val(txtDebugLevel.Text)
-        If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+        HideDialog(Me)
     End Sub
 
     Private Sub cmdReturn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReturn.Click
-        If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+        HideDialog(Me)
     End Sub
 
     Private Sub txtDebugLevel_Validating(ByVal eventSender As Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtDebugLevel.Validating

@@ -452,7 +452,7 @@ Fx:
                         End If
                         Dim tProg As String = ProgWOExt & tPrflParm & " restarting" & tPrflParm
                         fnDebug("Cbo profiles, Shelling " & tProg, 5, False, True, True)
-                        Shell(Replace(tProg, "\", IO.Path.DirectorySeparatorChar), AppWinStyle.NormalFocus) ' (Mono sets the new program's folder only from a path written with /)
+                        Shell(MachinePath(tProg), AppWinStyle.NormalFocus)
                         Call CloseEnd()
                     End If
                 End If

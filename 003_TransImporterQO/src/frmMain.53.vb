@@ -346,7 +346,7 @@ ERH1:
                     ' off while watching.
                     If FormMain.FSW.EnableRaisingEvents Then
                         FormMain.FSW.EnableRaisingEvents = False
-                        FormMain.FSW.Path = Replace(lblPath.Text, "\", IO.Path.DirectorySeparatorChar) ' (Mono watches no path written with backslashes)
+                        FormMain.FSW.Path = MachinePath(lblPath.Text)
                         FormMain.FSW.Filter = txtPattern.Text
                         lblMsg.Text = "Instant Montoring folder set to " & FormMain.FSW.Path
                         FormMain.FSW.NotifyFilter = IO.NotifyFilters.FileName Or IO.NotifyFilters.DirectoryName Or IO.NotifyFilters.LastAccess
@@ -370,7 +370,7 @@ ERH1:
                     lblPath.Text = filInput.Path & "\"
                     If FormMain.FSW.EnableRaisingEvents Then
                         FormMain.FSW.EnableRaisingEvents = False
-                        FormMain.FSW.Path = Replace(lblPath.Text, "\", IO.Path.DirectorySeparatorChar) ' (Mono watches no path written with backslashes)
+                        FormMain.FSW.Path = MachinePath(lblPath.Text)
                         FormMain.FSW.Filter = txtPattern.Text
                         lblMsg.Text = "Instant Montoring folder set to " & FormMain.FSW.Path
                         FormMain.FSW.NotifyFilter = IO.NotifyFilters.FileName Or IO.NotifyFilters.DirectoryName Or IO.NotifyFilters.LastAccess

@@ -320,7 +320,7 @@ WrapUp:
 
         Call fnDebug("cmd Manage Connection Click, Shelling " & myCmdMsg, 5, False, True, True)
 
-        Shell(Replace(myCmdMsg, "\", IO.Path.DirectorySeparatorChar), AppWinStyle.NormalFocus) ' (Mono sets the new program's folder only from a path written with /)
+        Shell(MachinePath(myCmdMsg), AppWinStyle.NormalFocus)
         Call CloseEnd()
 
     End Sub

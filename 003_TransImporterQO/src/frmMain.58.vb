@@ -33,7 +33,7 @@ Partial Friend Class frmMain
                     ' There is no error handler in this function. Setting Path to a folder that
                     ' does not exist throws ArgumentException out to the caller, after Filter has
                     ' already changed.
-                    FSW.Path = Replace(FormMain.filInput.Path, "\", IO.Path.DirectorySeparatorChar) ' (Mono watches no path written with backslashes)
+                    FSW.Path = MachinePath(FormMain.filInput.Path)
                     ' There is no LastWrite flag, so writes to existing files raise nothing. New
                     ' files are reported through the FileName flag.
                     FSW.NotifyFilter = NotifyFilters.FileName Or NotifyFilters.DirectoryName Or NotifyFilters.LastAccess
@@ -57,7 +57,7 @@ Partial Friend Class frmMain
                 If txtFolderMonitoringSecs.Text = "" Then
                     'blank time-use file watcher for instant monitor
                     FSW.Filter = FormMain.txtPattern.Text
-                    FSW.Path = Replace(FormMain.filInput.Path, "\", IO.Path.DirectorySeparatorChar) ' (Mono watches no path written with backslashes)
+                    FSW.Path = MachinePath(FormMain.filInput.Path)
                     FSW.NotifyFilter = NotifyFilters.FileName Or NotifyFilters.DirectoryName Or NotifyFilters.LastAccess
                     FSW.EnableRaisingEvents = True
                     Timer1.Enabled = False
@@ -67,7 +67,7 @@ Partial Friend Class frmMain
                 Else
                     'nan num time-use file watcher for instant monitor
                     FSW.Filter = FormMain.txtPattern.Text
-                    FSW.Path = Replace(FormMain.filInput.Path, "\", IO.Path.DirectorySeparatorChar) ' (Mono watches no path written with backslashes)
+                    FSW.Path = MachinePath(FormMain.filInput.Path)
                     FSW.NotifyFilter = NotifyFilters.FileName Or NotifyFilters.DirectoryName Or NotifyFilters.LastAccess
                     FSW.EnableRaisingEvents = True
                     Timer1.Enabled = False
@@ -109,7 +109,7 @@ Partial Friend Class frmMain
                 If txtFolderMonitoringSecs.Text = "0" Then
                     'use file watcher for instant monitor
                     FSW.Filter = FormMain.txtPattern.Text
-                    FSW.Path = Replace(FormMain.filInput.Path, "\", IO.Path.DirectorySeparatorChar) ' (Mono watches no path written with backslashes)
+                    FSW.Path = MachinePath(FormMain.filInput.Path)
                     FSW.NotifyFilter = NotifyFilters.FileName Or NotifyFilters.DirectoryName Or NotifyFilters.LastAccess
                     FSW.EnableRaisingEvents = True
                     Timer1.Enabled = False
@@ -129,7 +129,7 @@ Partial Friend Class frmMain
                 If txtFolderMonitoringSecs.Text = "" Then
                     'blank time-use file watcher for instant monitor
                     FSW.Filter = FormMain.txtPattern.Text
-                    FSW.Path = Replace(FormMain.filInput.Path, "\", IO.Path.DirectorySeparatorChar) ' (Mono watches no path written with backslashes)
+                    FSW.Path = MachinePath(FormMain.filInput.Path)
                     FSW.NotifyFilter = NotifyFilters.FileName Or NotifyFilters.DirectoryName Or NotifyFilters.LastAccess
                     FSW.EnableRaisingEvents = True
                     Timer1.Enabled = False
@@ -139,7 +139,7 @@ Partial Friend Class frmMain
                 Else
                     'nan num time-use file watcher for instant monitor
                     FSW.Filter = FormMain.txtPattern.Text
-                    FSW.Path = Replace(FormMain.filInput.Path, "\", IO.Path.DirectorySeparatorChar) ' (Mono watches no path written with backslashes)
+                    FSW.Path = MachinePath(FormMain.filInput.Path)
                     FSW.NotifyFilter = NotifyFilters.FileName Or NotifyFilters.DirectoryName Or NotifyFilters.LastAccess
                     FSW.EnableRaisingEvents = True
                     Timer1.Enabled = False

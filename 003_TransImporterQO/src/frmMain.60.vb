@@ -335,7 +335,7 @@ closingExit:
                         Timer1.Enabled = True
                     Else
                         Timer1.Enabled = False
-                        Me.FSW.Path = Replace(lblPath.Text, "\", IO.Path.DirectorySeparatorChar) ' (Mono watches no path written with backslashes)
+                        Me.FSW.Path = MachinePath(lblPath.Text)
                         Me.FSW.Filter = txtPattern.Text
                         lblMsg.Text = "Instant Montoring folder set to " & Me.FSW.Path
                         ' LastWrite is not in the filter, so content changes to an existing file

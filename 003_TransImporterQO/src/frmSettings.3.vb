@@ -53,7 +53,7 @@ Partial Friend Class frmSettings
         iniChanged = True
         ' Close saves the same way as Save, then hides rather than disposes the form.
         SaveSettings(Nothing, False, "", "", True, True, 5, "")
-        If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+        HideDialog(Me)
     End Sub
 
     Private Sub frmSettings_Click(eventSender As Object, eventArgs As EventArgs) Handles Me.Click
@@ -213,7 +213,7 @@ Err_:
 
     End Sub
     Private Sub cmdReturn_Click(eventSender As Object, eventArgs As EventArgs) Handles cmdReturn.Click
-        If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+        HideDialog(Me)
     End Sub
 
     Private Sub cmdSaveSettings_Click(eventSender As Object, eventArgs As EventArgs) Handles cmdSaveSettings.Click

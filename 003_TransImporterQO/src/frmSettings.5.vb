@@ -86,7 +86,7 @@ retyTI:
             FormMain.tabControlMappings.SelectTab(FormMain.tabItems)
             ' Hide keeps this form instance alive, so the ticked options and loaded tables stay
             ' for when it is shown again.
-            If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+            HideDialog(Me)
         Catch ex As Exception
             ' Err.Number is included beside the exception message, and the inner exception's
             ' message is appended when there is one.
@@ -211,7 +211,7 @@ retyN:
         ' then this form is hidden rather than closed.
         FormMain.SSTab1.SelectTab(FormMain.TabSettings)
         FormMain.TabControlSettings.SelectTab(FormMain.tabPControl)
-        If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+        HideDialog(Me)
     End Sub
 
 #Region " Lookup/Replace"

@@ -231,12 +231,12 @@ txtIterationMax_Validating_Error:
         ' Saves exactly as Save Settings does, then hides rather than closes. The instance is
         ' reused on the next Show.
         CommonM.SaveSettings(Nothing, False, "", "", True, True, 5, "")
-        If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+        HideDialog(Me)
     End Sub
     Private Sub cmdReturn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReturn.Click
         ' Hides without saving. Because Load runs only once, the edited values are still shown
         ' when the form is opened again.
-        If Me.Modal Then Me.DialogResult = System.Windows.Forms.DialogResult.Cancel Else Me.Hide() ' (Mono re-enables the other forms only when a dialog closes)
+        HideDialog(Me)
     End Sub
 
     Private Sub txtLastDateTimeNowLessSecs_Validating(ByVal eventSender As Object, ByVal eventArgs As CancelEventArgs) Handles txtLastDateTimeNowLessSecs.Validating
