@@ -133,8 +133,7 @@ Public Class InputFormatTests
             run.Click("^Save and Close$")
             run.EndWith("^Quit \(Don't save Settings\)$")
             run.Start()
-            run.Click("^Which company to use$", 120, 80, 68)
-            run.Click("^Use Selected Company$")
+            run.PickCompany()
             run.WaitReady()
             run.Click(ProgramRun.MainWindow, 10, 62, 217)
             Import(run, "Sample_rep.csv")
@@ -222,10 +221,8 @@ Public Class InputFormatTests
     'Ref no, date, customer and total of each invoice, then item (the company's item its reference points to), qty,
     'price and description of its lines.
     Private Shared Function Invoices(run As ProgramRun) As String()
-        Dim f = Path.Combine(run.ProgDir, "LocalService", Realm, "Invoice.xml")
-        If Not File.Exists(f) Then Return {}
-        Dim items = XDocument.Load(Path.Combine(run.ProgDir, "LocalService", Realm, "Item.xml")).Root.Elements().ToDictionary(Function(i) i.<Id>.Value, Function(i) i.<Name>.Value)
-        Return XDocument.Load(f).Root.Elements().Select(
+        Dim items = run.Entities(Realm, "Item").ToDictionary(Function(i) i.<Id>.Value, Function(i) i.<Name>.Value)
+        Return run.Entities(Realm, "Invoice").Select(
             Function(t) String.Join(" ", t.<DocNumber>.Value, Left(t.<TxnDate>.Value, 10), t.<CustomerRef>.<name>.Value, N(t.<TotalAmt>.Value)) & " | " &
                 String.Join(" / ", t.<Line>.<Line>.Select(Function(l) String.Join(" ", items(l...<ItemRef>.<Value>.Value), N(l...<Qty>.Value), N(l...<UnitPrice>.Value), l.<Description>.Value)))).ToArray()
     End Function

@@ -24,11 +24,8 @@ Public NotInheritable Class ProgramRun
             File.Copy(f, Path.Combine(ProgDir, Path.GetFileName(f)))
         Next
         'The sign-in relay (started by start.sh at the config's OAuth2URL) gets a free port of its own.
-        Dim port As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        port.Start()
         Dim cfg = Path.Combine(ProgDir, "TransImporterQO.exe.config")
-        File.WriteAllText(cfg, Text.RegularExpressions.Regex.Replace(File.ReadAllText(cfg), "http://127\.0\.0\.1:\d+/", "http://127.0.0.1:" & CType(port.LocalEndpoint, Net.IPEndPoint).Port & "/"))
-        port.Stop()
+        File.WriteAllText(cfg, Text.RegularExpressions.Regex.Replace(File.ReadAllText(cfg), "http://127\.0\.0\.1:\d+/", "http://127.0.0.1:" & FreePort() & "/"))
         For Each d In {"SignInRelay", "Browser"}
             Directory.CreateDirectory(Path.Combine(RunDir, d))
             File.Copy(Path.Combine(bin, d & ".exe"), Path.Combine(RunDir, d, d & ".exe"))
@@ -67,16 +64,36 @@ Public NotInheritable Class ProgramRun
     'Waits until the main window's load (Logical_Form_Load, which still checks for updates after it shows "Ready") has
     'ended: a click before that runs inside the load.
     Public Sub WaitReady()
-        Dim until = Now.AddSeconds(60)
-        Do Until Loads() > LoadsBefore OrElse Now > until
+        Assert.True(Until(Function() Loads() > LoadsBefore, 60), "not ready: " & Log())
+    End Sub
+
+    'True once the condition holds, False when it still does not after the seconds given.
+    Public Shared Function Until(condition As Func(Of Boolean), seconds As Integer) As Boolean
+        Dim limit = Now.AddSeconds(seconds)
+        Do Until condition()
+            If Now > limit Then Return False
             Threading.Thread.Sleep(250)
         Loop
-        Assert.True(Loads() > LoadsBefore, "not ready: " & Log())
-    End Sub
+        Return True
+    End Function
+
+    'A TCP port of this machine that nothing listens on.
+    Public Shared Function FreePort() As Integer
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        FreePort = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+    End Function
 
     Private Function Loads() As Integer
         Return Text.RegularExpressions.Regex.Matches(Log(), "-Main Completed ").Count
     End Function
+
+    'Picks the first of the saved user's companies when the program asks at start which one to use.
+    Public Sub PickCompany()
+        Click("^Which company to use$", 120, 80, 68)
+        Click("^Use Selected Company$")
+    End Sub
 
     'Runs xdotool; True when it ended in time with success.
     Public Shared Function Xdo(args As String, Optional seconds As Integer = 60) As Boolean
@@ -164,11 +181,16 @@ Public NotInheritable Class ProgramRun
         For Each name In a(5) : ds.Add(New Intuit.Ipp.Data.Employee With {.DisplayName = name}) : Next
     End Sub
 
-    'Writes the settings (key=value|...; "[]|[form]" starts another form's section) as the ini a user saved, and the rows
-    'as a CSV file in the working folder; returns the file as a Windows path (no "/").
-    Public Function WriteInput(settings As String, name As String, ParamArray rows As String()) As String
+    'Writes the settings (key=value|...; "[]|[form]" starts another form's section) as the ini a user saved.
+    Public Sub WriteIni(settings As String)
         Directory.CreateDirectory(WorkDir)
         File.WriteAllText(Path.Combine(WorkDir, "TransImporterQO.ini"), String.Join(vbCrLf, {";Ver=1.0.0.0", "[frmMain]"}.Concat(settings.Split("|"c)).Concat({"[]", ""})))
+    End Sub
+
+    'Writes the settings as WriteIni does, and the rows as a CSV file in the working folder; returns the file as a
+    'Windows path (no "/").
+    Public Function WriteInput(settings As String, name As String, ParamArray rows As String()) As String
+        WriteIni(settings)
         File.WriteAllText(Path.Combine(WorkDir, name), String.Join(vbCrLf, rows) & vbCrLf)
         Return Path.Combine(WorkDir, name).Replace("/", "\")
     End Function
@@ -179,8 +201,7 @@ Public NotInheritable Class ProgramRun
         Dim again = File.Exists(Path.Combine(WorkDir, "TransImporterQOUser.dat"))
         Start("'" & WriteInput(settings, "in.csv", rows) & "'")
         If again Then
-            Click("^Which company to use$", 120, 80, 68)
-            Click("^Use Selected Company$")
+            PickCompany()
         Else
             Click("^Connect$", 120)
         End If

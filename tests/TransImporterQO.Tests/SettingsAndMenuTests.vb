@@ -28,29 +28,8 @@ Public Class SettingsAndMenuTests
         Assert.True(ProgramRun.Xdo("type --delay 30 """ & text & """"))
     End Sub
 
-    Private Shared Sub WriteIni(run As ProgramRun, settings As String)
-        Directory.CreateDirectory(run.WorkDir)
-        File.WriteAllText(Path.Combine(run.WorkDir, "TransImporterQO.ini"), String.Join(vbCrLf, {";Ver=1.0.0.0", "[frmMain]"}.Concat(settings.Split("|"c)).Concat({"[]", ""})))
-    End Sub
-
     Private Shared Function Ini(run As ProgramRun, Optional name As String = "TransImporterQO.ini") As String
         Return File.ReadAllText(Path.Combine(run.WorkDir, name))
-    End Function
-
-    Private Shared Function Until(condition As Func(Of Boolean), seconds As Integer) As Boolean
-        Dim limit = Now.AddSeconds(seconds)
-        Do Until condition()
-            If Now > limit Then Return False
-            Threading.Thread.Sleep(500)
-        Loop
-        Return True
-    End Function
-
-    Private Shared Function FreePort() As Integer
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        FreePort = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
     End Function
 
     Private Shared Function DocNumbers(run As ProgramRun) As String()
@@ -73,18 +52,18 @@ Public Class SettingsAndMenuTests
             run.Menu(76, 3)
             ClickIn(run, "^Bypass Initial Account Query$", 6, 16)
             run.Click("^Base Settings for Performance", 10, 916, 38)
-            Assert.True(Until(Function() Ini(run).Contains("chkBypassAccntQuery=True"), 10))
+            Assert.True(ProgramRun.Until(Function() Ini(run).Contains("chkBypassAccntQuery=True"), 10))
 
             File.WriteAllText(Path.Combine(run.WorkDir, "Class.rep"), ";File" & vbTab & "QuickBooks Full Name" & vbLf & "EAST" & vbTab & "East Region" & vbLf & "WEST" & vbTab & "West Region" & vbLf)
             run.Menu(76, 6)
             ClickIn(run, "^Extra Settings$", 34, 58)
             Assert.True(run.WaitWindow("^Table Loaded Records=2 File=.*Class\.rep$", 10))
             run.Click("^Save and Close$")
-            Assert.True(Until(Function() Ini(run).Contains("lstOptLookupRep[Class]=True"), 10))
+            Assert.True(ProgramRun.Until(Function() Ini(run).Contains("lstOptLookupRep[Class]=True"), 10))
 
             run.Menu(128, 5)
             run.Click("^Save Settings$")
-            Assert.True(Until(Function() Ini(run).Contains("chkNormalMode=True"), 10))
+            Assert.True(ProgramRun.Until(Function() Ini(run).Contains("chkNormalMode=True"), 10))
             Assert.Empty(run.Errors())
         End Using
     End Sub
@@ -110,10 +89,10 @@ Public Class SettingsAndMenuTests
             run.Click("^Profile Delete$")
             run.Click("^Yes$")
             run.Click("^Yes$")
-            Assert.True(Until(Function() Not File.Exists(Path.Combine(run.WorkDir, "Spare.ini")), 10))
+            Assert.True(ProgramRun.Until(Function() Not File.Exists(Path.Combine(run.WorkDir, "Spare.ini")), 10))
             Assert.False(File.Exists(Path.Combine(run.WorkDir, "Spare.Apf")))
             run.Click("^Save Settings$")
-            Assert.True(Until(Function() File.Exists(Path.Combine(run.WorkDir, "TransImporterQO.ini")), 10))
+            Assert.True(ProgramRun.Until(Function() File.Exists(Path.Combine(run.WorkDir, "TransImporterQO.ini")), 10))
             Assert.False(File.Exists(Path.Combine(run.WorkDir, "Spare.ini")))
 
             run.Click("^Keep the Date to the right over program restarts$", 10, 6, 8)
@@ -128,19 +107,17 @@ Public Class SettingsAndMenuTests
             ClickIn(run, "^Which Profile$", 40, 56)
             run.Click("^Use Profile$")
             run.Click("^Yes$")
-            run.Click("^Which company to use$", 120, 80, 68)
-            run.Click("^Use Selected Company$")
+            run.PickCompany()
             Assert.True(run.WaitWindow(ProgramRun.MainWindow & ".* Gold Trial Profile=Sales for Harbor Lane Bakery$"), run.Log())
             File.Delete(Path.Combine(run.WorkDir, "Sales.ini"))
             run.Click("^Save Settings$")
-            Assert.True(Until(Function() File.Exists(Path.Combine(run.WorkDir, "Sales.ini")), 10))
+            Assert.True(ProgramRun.Until(Function() File.Exists(Path.Combine(run.WorkDir, "Sales.ini")), 10))
             Assert.Contains("chkKeepDate=True", Ini(run, "Sales.ini"))
             Assert.DoesNotContain("chkKeepDate=True", Ini(run))
             run.EndWith("^Quit \(Don't save Settings\)$")
 
             run.Start("/PROFILE=Sales")
-            run.Click("^Which company to use$", 120, 80, 68)
-            run.Click("^Use Selected Company$")
+            run.PickCompany()
             Assert.True(run.WaitWindow(ProgramRun.MainWindow & ".* Gold Trial Profile=Sales for Harbor Lane Bakery$"), run.Log())
         End Using
     End Sub
@@ -151,7 +128,7 @@ Public Class SettingsAndMenuTests
     <Fact>
     Public Sub FolderMonitorImportsNewFilesAlsoInTheBackground()
         Using run As New ProgramRun
-            WriteIni(run, Invoices & "|chkNormalMode=False|txtPattern=*.csv|optDispRenameFileDone=True|optStopOnNoneMonitoring=True|txtFolderMonitoringSecs=10")
+            run.WriteIni(Invoices & "|chkNormalMode=False|txtPattern=*.csv|optDispRenameFileDone=True|optStopOnNoneMonitoring=True|txtFolderMonitoringSecs=10")
             run.Start("/TIMER")
             run.Click("^Connect$", 120)
             Assert.True(run.WaitWindow(Trial), run.Log())
@@ -165,13 +142,13 @@ Public Class SettingsAndMenuTests
             ProgramRun.Xdo("key Tab")
             Assert.True(run.WaitWindow("^Instant Montoring folder set to ", 10))
             File.WriteAllText(Path.Combine(run.WorkDir, "Sample_b.csv"), Header & vbCrLf & "Birch Road Books,12/02/2026,3002,Delivery Fee,1,5,5" & vbCrLf)
-            Assert.True(Until(Function() File.Exists(Path.Combine(run.WorkDir, "Sample_b.csv.DONE")), 20), run.Log())
+            Assert.True(ProgramRun.Until(Function() File.Exists(Path.Combine(run.WorkDir, "Sample_b.csv.DONE")), 20), run.Log())
 
             run.Menu(128, 3)
             Assert.True(run.WaitWindow("^TransImporterQO running in background", 10))
             Assert.False(run.WaitWindow(ProgramRun.MainWindow, 2))
             File.WriteAllText(Path.Combine(run.WorkDir, "Sample_c.csv"), Header & vbCrLf & "Cedar Lane Deli,12/03/2026,3003,Delivery Fee,1,7,7" & vbCrLf)
-            Assert.True(Until(Function() File.Exists(Path.Combine(run.WorkDir, "Sample_c.csv.DONE")), 20), run.Log())
+            Assert.True(ProgramRun.Until(Function() File.Exists(Path.Combine(run.WorkDir, "Sample_c.csv.DONE")), 20), run.Log())
 
             Assert.Equal({"3001", "3002", "3003"}, DocNumbers(run))
             Assert.Empty(Directory.GetFiles(run.WorkDir, "*.csv"))
@@ -185,11 +162,11 @@ Public Class SettingsAndMenuTests
         Dim ftpDir = Path.Combine(Path.GetTempPath(), "tiqoftp" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(ftpDir)
         File.WriteAllText(Path.Combine(ftpDir, "Sample_ftp.csv"), Header & vbCrLf & "Alder Street Cafe,12/04/2026,4001,Delivery Fee,3,2,6" & vbCrLf)
-        Dim port = FreePort()
+        Dim port = ProgramRun.FreePort()
         Using run As New ProgramRun, ftp = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p " & port & " -w -u ftpuser -P ftppw -d " & ftpDir) With {.UseShellExecute = False, .RedirectStandardError = True})
             Try
                 ftp.BeginErrorReadLine()
-                WriteIni(run, Invoices & "|chkNormalMode=False")
+                run.WriteIni(Invoices & "|chkNormalMode=False")
                 run.StartAndConnect()
                 run.Menu(76, 5)
                 ClickIn(run, "^FTP Settings$", 300, 22)
@@ -200,7 +177,7 @@ Public Class SettingsAndMenuTests
                 Type("ftppw")
                 run.Click("^Renamed \(")
                 run.Click("^Save and Close$")
-                Assert.True(Until(Function() Ini(run).Contains("txtFTPURL=127.0.0.1:" & port), 10))
+                Assert.True(ProgramRun.Until(Function() Ini(run).Contains("txtFTPURL=127.0.0.1:" & port), 10))
                 Assert.Contains("txtFTPUser=ftpuser", Ini(run))
                 Assert.DoesNotContain("ftppw", Ini(run))
 
@@ -258,7 +235,7 @@ Public Class SettingsAndMenuTests
         smtp.Start()
         Using run As New ProgramRun
             Try
-                WriteIni(run, "chkNotificationsByBallon=True|chkNotificationsByEmail=True|chkAlertEmailActive=True|txtEmailFrom=importer@harbor.example|" &
+                run.WriteIni("chkNotificationsByBallon=True|chkNotificationsByEmail=True|chkAlertEmailActive=True|txtEmailFrom=importer@harbor.example|" &
                          "txtEmailTo=owner@harbor.example|txtEmailSMTPhost=127.0.0.1|txtEmailSMTPport=" & CType(smtp.LocalEndpoint, IPEndPoint).Port &
                          "|txtEmailUser=importer|txtEmailPassword=secret")
                 run.StartAndConnect()
@@ -273,7 +250,7 @@ Public Class SettingsAndMenuTests
                 Dim checks = Function() Text.RegularExpressions.Regex.Matches(run.Log(), "Product Update Get Ver Exit").Count
                 Dim atStart = checks()
                 MenuItem(run, 595, 81)
-                Assert.True(Until(Function() checks() > atStart, 10))
+                Assert.True(ProgramRun.Until(Function() checks() > atStart, 10))
                 run.Click("^OK$")
                 MenuItem(run, 595, 132)
                 Assert.True(run.WaitWindow("^Getting Help for LorveTor Products$", 10))
