@@ -293,14 +293,10 @@ Namespace Microsoft.Office.Interop.Excel
 
     ''' <summary>Excel's global object; Range gives an address without a sheet, used as a sort key.</summary>
     Public Class [Global]
-        Public ReadOnly Property Range(Cell1 As Object, Optional Cell2 As Object = Nothing) As Range
+        Public ReadOnly Property Range(Cell1 As Object) As Range
             Get
                 Dim a = Excel.Range.ParseAddress(CStr(Cell1), 1048576, 16384)
                 If a Is Nothing Then Throw New ArgumentException("Method 'Range' of object '_Global' failed: '" & CStr(Cell1) & "'")
-                If Cell2 IsNot Nothing Then
-                    Dim b = Excel.Range.ParseAddress(CStr(Cell2), 1048576, 16384)
-                    a = New Integer() {Math.Min(a(0), b(0)), Math.Min(a(1), b(1)), Math.Max(a(2), b(2)), Math.Max(a(3), b(3))}
-                End If
                 Return New Range(Nothing, a(0), a(1), a(2), a(3))
             End Get
         End Property

@@ -10,12 +10,10 @@ Namespace Intuit.Ipp.Core
     Partial Public Class ServiceContext
         Public Sub New(realmId As String, serviceType As IntuitServicesType, requestValidator As Global.Intuit.Ipp.Security.OAuth2RequestValidator)
             Me.RealmId = realmId
-            Me.ServiceType = serviceType
             Me.RequestValidator = requestValidator
             IppConfiguration = New Configuration.IppConfiguration()
         End Sub
         Public Property RealmId As String
-        Public Property ServiceType As IntuitServicesType
         Public Property RequestValidator As Global.Intuit.Ipp.Security.OAuth2RequestValidator
         Public Property IppConfiguration As Configuration.IppConfiguration
     End Class

@@ -459,7 +459,6 @@ Namespace Intuit.Ipp.Data
         Public Property ActiveSpecified As Boolean
         Public Property Taxable As Boolean
         Public Property TaxableSpecified As Boolean
-        Public Property TaxGroup As Boolean
     End Class
 
     Partial Public Class TaxRate

@@ -39,7 +39,6 @@ Namespace Intuit.Ipp.Data
     ''' <summary>A tax code with its tax rates, as the global tax service creates them.</summary>
     Partial Public Class TaxService
         Public Property TaxCode As String
-        Public Property TaxCodeId As String
         Public Property TaxRateDetails As TaxRateDetails()
     End Class
 
@@ -63,7 +62,7 @@ Namespace Intuit.Ipp.GlobalTaxService
             _context = context
         End Sub
 
-        ''' <summary>Adds each tax rate and then the tax code; returns the tax service with the new Ids filled in.</summary>
+        ''' <summary>Adds each tax rate and then the tax code; returns the tax service with the new rates' Ids filled in.</summary>
         Public Function AddTaxCode(taxCode As Global.Intuit.Ipp.Data.TaxService) As Global.Intuit.Ipp.Data.TaxService
             Dim ds As New Global.Intuit.Ipp.DataService.DataService(_context)
             For Each d In If(taxCode.TaxRateDetails, {})
@@ -71,7 +70,7 @@ Namespace Intuit.Ipp.GlobalTaxService
                                    .Active = True, .AgencyRef = If(String.IsNullOrEmpty(d.TaxAgencyId), Nothing, New Global.Intuit.Ipp.Data.ReferenceType With {.Value = d.TaxAgencyId})})
                 d.TaxRateId = r.Id
             Next
-            taxCode.TaxCodeId = ds.Add(New Global.Intuit.Ipp.Data.TaxCode With {.Name = taxCode.TaxCode, .Active = True, .Taxable = True}).Id
+            ds.Add(New Global.Intuit.Ipp.Data.TaxCode With {.Name = taxCode.TaxCode, .Active = True, .Taxable = True})
             Return taxCode
         End Function
     End Class
