@@ -119,7 +119,7 @@ Namespace Global.QBOAPIV3DT
             Public Detail As Object
         End Class
 
-        ''' <summary>Add, Update or Delete through the data service; Nothing with the reason when it fails. The returned
+        ''' <summary>Add, Update or Delete through the data service; Nothing with the reason (also the program's StatusMessage) when it fails. The returned
         ''' entity becomes the program's Response.Detail.</summary>
         Friend Shared Function Send(Of T As IEntity)(ByVal pObj As T, ByVal pOp As String, ByRef pOutReason As String) As T
             If Ds() Is Nothing Then
@@ -137,6 +137,7 @@ Namespace Global.QBOAPIV3DT
                 Return lRet
             Catch ex As Exception
                 pOutReason = ErrText(ex)
+                Global.TransImporterQO.qbCommonQBOV3.StatusMessage = pOutReason
                 Return Nothing
             End Try
         End Function

@@ -593,7 +593,8 @@ PitExit: 'j 083115
 
                             ' A failed add aborts on Cancel (2) or No (7). Otherwise, with option
                             ' 21 set and a status message containing "already", the customer is
-                            ' sent again as a change using CustomerRet's Id and SyncToken. The
+                            ' looked up by name into CustomerRet and sent again as a change using
+                            ' its Id and SyncToken. The
                             ' service rejects updates that lack the current SyncToken. A t of M is
                             ' logged as Changed.
                             If AddModTheCustomer(False, "", "", "", t, True, "", -44, pOutReason) = False Then
@@ -609,6 +610,7 @@ PitExit: 'j 083115
                                     If lstOptSettings.GetItemChecked(21) = True Then ' y2myThing
                                         If InStr(LCase(qbCommonQBOV3.StatusMessage), "already") Then
 
+                                            QBOAPIV3DT.QBAPIV3Cl.GetCustomerNdx(TheName, True, False, "", True, "", "", CustomerRet)
                                             n = CustomerRet.Id
 
                                             o = CustomerRet.SyncToken

@@ -53,7 +53,7 @@ Partial Friend Class frmMain
     ''' (or by cache index pCustNdx) when pDoMod is True; the customer twin of AddModTheVendor. The name
     ''' is pName, else TheName, else the Name or Contact column; pParent makes it a job "Parent:Name".
     ''' Returns True only when the whole Try block runs; pOutAddOrMod is "A" or "M", retB 2 means Stop;
-    ''' pReportErr False leaves a blank name or key unreported (pOutReason only).
+    ''' pReportErr False leaves a blank name or key, or a failed add, unreported (pOutReason only).
     ''' </summary>
     Public Function AddModTheCustomer(Optional pDoMod As Boolean = False, Optional pListID As String = "", Optional pEditSequence As String = "",
                                       Optional pName As String = "", Optional ByRef pOutAddOrMod As String = "", Optional pReportErr As Boolean = True,
@@ -123,7 +123,10 @@ Partial Friend Class frmMain
                     Date.MinValue, tTaxIDNum, tTaxIDNum, Nothing, "", "",
                     "", "", "", "", "", "", "", "", "",
                     Nothing, False, False, True, "", "", "", "", -49, "", pOutReason)
-                If allfine = False Then Exit Try
+                If allfine = False Then
+                    If pReportErr Then Call DoErrorsNoReturnCancel(pOutReason, "ERROR" & vbTab & InCntWorkingOn & vbTab & tPName & vbTab & pOutReason, "Hit YES to continue, NO to terminate, Cancel to cancel operation", MsgBoxStyle.YesNo, 7, False, False, True, Nothing)
+                    Exit Try
+                End If
                 TheCountsAR(6) += 1
                 Call DoWriteLog(tPName, "", "", "", "Customer", qbCommonQBOV3.ListID, Nothing, "Added", "")
                 allfine = DoCustomFldsLists(qbCommonQBOV3.CustomerRet, pOutReason)

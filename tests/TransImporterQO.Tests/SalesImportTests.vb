@@ -88,6 +88,20 @@ Public Class SalesImportTests
         End Using
     End Sub
 
+    'With "Update Customer Always" a customer already in the company is changed (its phone) once its add has failed
+    '(reported).
+    <Fact>
+    Public Sub CustomerInTheCompanyUpdated()
+        Using run As New ProgramRun
+            run.Seed(Realm, {"Cedar Lane Deli"}, {}, {})
+            run.Import("optSalesNone=True|optCustomers=True|chkConsolidatedInputNO=False|lstOptSettings[Update Customer Always]=True|cboCol(17)=A|cboCol(76)=B",
+                   "Name,Phone", "Cedar Lane Deli,555-0101")
+            Assert.Equal({"Cedar Lane Deli 555-0101 1"}, run.Entities(Realm, "Customer").Select(Function(c) String.Join(" ", c.<DisplayName>.Value, c.<PrimaryPhone>.<FreeFormNumber>.Value, c.<SyncToken>.Value)))
+            Assert.Contains("Cedar Lane Deli" & vbTab & "BadRequest Validation Exception was thrown. Duplicate Name Exists", run.Logged())
+            Assert.Contains("Customers Added=0, Customers Changed=1, ", run.Logged())
+        End Using
+    End Sub
+
     'An item already in the company is changed (its price), a new one is added.
     <Fact>
     Public Sub ItemsList()
