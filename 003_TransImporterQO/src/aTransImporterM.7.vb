@@ -108,6 +108,9 @@ SkipTrans:
             RunningPaymentAmtDbl = RunningPaymentAmtDbl - PayThisAmt
             RPTotalSoFarDbl = RPTotalSoFarDbl + PayThisAmt
             WhereAT = "DRP, wwww "
+            ' The payment's header is made with its first line; TotalAmt is set on it below.
+            If ReceivePaymentAdd Is Nothing AndAlso aQBCom.ReceivePaymentAddSub(ReceivePaymentAdd, pName, "", TheDate, pRefNo, pAmt, "", PaymentMethod, Memo, Accnt2, "", True, "", "",
+                    MyUsePaymentARAccnt, "", Nothing, "", "", False, "", False, True, True, True, False, False, "", "", Date.MinValue, False, "", False, pOutReason) = False Then GoTo Except1
             If aQBCom.ReceivePaymentLineAddSub(IPPLineAR, ReceivePaymentAdd _
                     , pName, "", "", MyUsePaymentARAccnt, "", CStr(PayThisAmt), Format(PayThisAmt, FormatAmt) _
                     , "", True, "" _

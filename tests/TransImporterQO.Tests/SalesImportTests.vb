@@ -75,6 +75,19 @@ Public Class SalesImportTests
         End Using
     End Sub
 
+    'Receive Payment by an invoice number that is not numeric: the customer's invoices are looked up and it is paid.
+    <Fact>
+    Public Sub ReceivePaymentOfANonNumericInvoiceNumber()
+        Using run As New ProgramRun
+            run.Import("optInvoice=True|" & Mapped, Header, "Cedar Lane Deli,12/01/2026,INV-201,Delivery Fee,2,10.50,21.00")
+            run.Import("optReceivePayment=True|cboCol(17)=A|cboCol(35)=B|cboCol(36)=C|cboCol(71)=D|cboCol(52)=E",
+                   "Customer,Date,PayRef,Invoice,Amount", "Cedar Lane Deli,12/05/2026,P-78,INV-201,21.00")
+            Dim rp = run.Entities(Realm, "Payment").Single()
+            Assert.Equal("P-78 2026-12-05 Cedar Lane Deli 21 " & run.Entities(Realm, "Invoice")(0).<Id>.Value, String.Join(" ", rp.<PaymentRefNum>.Value, Left(rp.<TxnDate>.Value, 10), rp.<CustomerRef>.<name>.Value, PaidLine(rp)))
+            Assert.Equal("0", N(run.Entities(Realm, "Invoice")(0).<Balance>.Value))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CustomersList()
         Using run As New ProgramRun
