@@ -945,8 +945,9 @@ Step2:
                                     End If
                                     bSkipOrder = True
                                 Else
+                                    ' A skip the header set (GetHdrData: an invalid date, for
+                                    ' example) is kept for the break.
                                     bDoHdrPurchase = False
-                                    bSkipOrder = False
                                     SkipSPLs = False
                                 End If
                             End If

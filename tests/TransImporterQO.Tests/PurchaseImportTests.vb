@@ -37,6 +37,17 @@ Public Class PurchaseImportTests
         End Using
     End Sub
 
+    'A bill whose date does not parse is reported and skipped; the bill after it is posted.
+    <Fact>
+    Public Sub BillWithAnInvalidDateIsSkipped()
+        Using run As New ProgramRun
+            run.Import("OptBill=True|" & Mapped, Header, "Flour Mill Supply,13/45/2026,B-200,Office Expenses,20.00,Paper",
+                       "Flour Mill Supply,01/16/2026,B-201,Office Expenses,30.00,Pens")
+            Assert.Equal({"B-201 2026-01-16 Flour Mill Supply 30"}, run.Entities(Realm, "Bill").Select(AddressOf Head))
+            Assert.Contains("Trns date is invalid (13/45/2026)", run.Logged())
+        End Using
+    End Sub
+
     'A vendor credit with "Make ALL Credits numbers always positive": the negative amounts of the file are posted positive.
     <Fact>
     Public Sub VendorCreditWithCreditsMadePositive()
