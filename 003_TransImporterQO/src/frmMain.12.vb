@@ -92,10 +92,10 @@ Partial Friend Class frmMain
                         Missed = Missed
                     End If
                     If Ern = 0 Then
-                        ' The first combo whose heading equals the program name takes the column
-                        ' and the search stops. Each program name fills at most one combo, even if
-                        ' later headings repeat it.
-                        If FoundPgmName = FoundDefinedHeading Then
+                        ' The first combo whose heading equals the program name, spaces aside
+                        ' ("Ref #" is Ref#), takes the column and the search stops. Each program
+                        ' name fills at most one combo, even if later headings repeat it.
+                        If Replace(FoundPgmName, " ", "") = Replace(FoundDefinedHeading, " ", "") Then
                             '---- find the first one that matches
                             If Strings.Left(FoundDefinedHeading, 4) = "DESC" Then
                                 '******

@@ -142,20 +142,23 @@ Public Class InputFormatTests
     End Sub
 
     'Uses Column Heading Row and Map File (chks(0)): the map's program names bound to the file's own headings, which come
-    'in another order; the drop-downs are set from the map.
+    'in another order; the drop-downs are set from the map. The ref nos (7721, 7722) are not the company's next numbers.
     <Fact>
     Public Sub HeadingMapFileBindsTheFileHeadings()
         Using run As New ProgramRun
             run.Seed(Realm, {}, {"Delivery Fee", "Window Cleaning"}, {})
             Dim order = {6, 2, 0, 3, 4, 5, 1}
             Dim headings = {"Client", "Invoice Date", "Number", "Product", "Units", "Rate", "Notes"}
-            run.WriteInput("chkNormalMode=False|chks(0)=True", "Sample_map.csv", {headings}.Concat(Data).Select(Function(r) CsvLine(order.Select(Function(i) r(i)).ToArray())).ToArray())
+            Dim rows = Data.Select(Function(r) r.ToArray()).ToArray()
+            rows(0)(2) = "7721"
+            rows(1)(2) = "7722"
+            run.WriteInput("chkNormalMode=False|chks(0)=True", "Sample_map.csv", {headings}.Concat(rows).Select(Function(r) CsvLine(order.Select(Function(i) r(i)).ToArray())).ToArray())
             File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Program name" & vbTab & "File heading"}.Concat(
                 {"Name", "Date", "Ref#", "Item Name", "Quantity", "Price", "Desc"}.Select(Function(p, i) p & vbTab & headings(i))))
             run.StartAndConnect()
             run.Click(ProgramRun.MainWindow, 10, 62, 217)
             Import(run, "Sample_map.csv")
-            Assert.Equal(Expected, Invoices(run))
+            Assert.Equal(Expected.Select(Function(e) Regex.Replace(e, "^100", "772")), Invoices(run))
         End Using
     End Sub
 
