@@ -75,6 +75,19 @@ Public Class SalesImportTests
         End Using
     End Sub
 
+    'Receive Payment by an invoice number that is not numeric: the customer's invoices are looked up and it is paid.
+    <Fact>
+    Public Sub ReceivePaymentOfANonNumericInvoiceNumber()
+        Using run As New ProgramRun
+            run.Import("optInvoice=True|" & Mapped, Header, "Cedar Lane Deli,12/01/2026,INV-201,Delivery Fee,2,10.50,21.00")
+            run.Import("optReceivePayment=True|cboCol(17)=A|cboCol(35)=B|cboCol(36)=C|cboCol(71)=D|cboCol(52)=E",
+                   "Customer,Date,PayRef,Invoice,Amount", "Cedar Lane Deli,12/05/2026,P-78,INV-201,21.00")
+            Dim rp = run.Entities(Realm, "Payment").Single()
+            Assert.Equal("P-78 2026-12-05 Cedar Lane Deli 21 " & run.Entities(Realm, "Invoice")(0).<Id>.Value, String.Join(" ", rp.<PaymentRefNum>.Value, Left(rp.<TxnDate>.Value, 10), rp.<CustomerRef>.<name>.Value, PaidLine(rp)))
+            Assert.Equal("0", N(run.Entities(Realm, "Invoice")(0).<Balance>.Value))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CustomersList()
         Using run As New ProgramRun
@@ -85,6 +98,20 @@ Public Class SalesImportTests
                          run.Entities(Realm, "Customer").Select(Function(c) String.Join(" ", c.<DisplayName>.Value, c.<PrimaryPhone>.<FreeFormNumber>.Value,
                              c.<PrimaryEmailAddr>.<Address>.Value, c.<BillAddr>.<City>.Value, c.<BillAddr>.<CountrySubDivisionCode>.Value, c.<BillAddr>.<PostalCode>.Value)))
             Assert.Contains("Transactions added=0, Customers Added=2, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=0, warnings=0", run.Logged())
+        End Using
+    End Sub
+
+    'With "Update Customer Always" a customer already in the company is changed (its phone) once its add has failed
+    '(reported).
+    <Fact>
+    Public Sub CustomerInTheCompanyUpdated()
+        Using run As New ProgramRun
+            run.Seed(Realm, {"Cedar Lane Deli"}, {}, {})
+            run.Import("optSalesNone=True|optCustomers=True|chkConsolidatedInputNO=False|lstOptSettings[Update Customer Always]=True|cboCol(17)=A|cboCol(76)=B",
+                   "Name,Phone", "Cedar Lane Deli,555-0101")
+            Assert.Equal({"Cedar Lane Deli 555-0101 1"}, run.Entities(Realm, "Customer").Select(Function(c) String.Join(" ", c.<DisplayName>.Value, c.<PrimaryPhone>.<FreeFormNumber>.Value, c.<SyncToken>.Value)))
+            Assert.Contains("Cedar Lane Deli" & vbTab & "BadRequest Validation Exception was thrown. Duplicate Name Exists", run.Logged())
+            Assert.Contains("Customers Added=0, Customers Changed=1, ", run.Logged())
         End Using
     End Sub
 
