@@ -169,8 +169,9 @@ ErrRestart:
             Num16 = InStr(MyCommand, "/")
             Str = "XX"
             ' With no slash anywhere, the whole command line is taken as the file name, and its
-            ' surrounding double quotes are removed so names with spaces work.
-            If Num16 = 0 Then 'starts with filename
+            ' surrounding double quotes are removed so names with spaces work. Import=, which
+            ' Logical_Form_Load imports itself, is left to the keyword scan.
+            If Num16 = 0 AndAlso UCase(Strings.Left(MyCommand, Len("Import="))) <> UCase("Import=") Then 'starts with filename
                 FileToImport = MyCommand
                 If FileToImport <> "" Then 'multi word names
                     If FileToImport.StartsWith("""") Then 'starts with quote

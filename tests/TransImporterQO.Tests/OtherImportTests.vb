@@ -102,6 +102,18 @@ Public Class OtherImportTests
         End Using
     End Sub
 
+    'Import=<file> on the command line points the file list at the file, imports it at start, then the program closes.
+    <Fact>
+    Public Sub ImportSwitchImportsTheFileAtStart()
+        Using run As New ProgramRun
+            run.Start("'Import=" & run.WriteInput("cboCol(17)=A|cboCol(35)=B|cboCol(36)=C|cboCol(1)=D|cboCol(4)=E|cboCol(2)=F", "in.csv",
+                                                  "Customer,Date,Ref,Item,Qty,Price", "Alder Street Cafe,12/07/2026,1001,Delivery Fee,2,10") & "'")
+            run.Click("^Connect$", 120)
+            run.EndWith(Nothing)
+            Assert.Equal({"1001 20"}, run.Entities(Realm, "Invoice").Select(Function(i) i.<DocNumber>.Value & " " & N(i.<TotalAmt>.Value)))
+        End Using
+    End Sub
+
     'Entry no, date and its lines (posting, account, amount).
     Private Shared Function Entry(j As XElement) As String
         Return j.<DocNumber>.Value & " " & Left(j.<TxnDate>.Value, 10) & " " &
