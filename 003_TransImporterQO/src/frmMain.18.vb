@@ -437,7 +437,14 @@ ErrHand:
             ' The log is opened for append before DoFileDisp and WriteLog write to it.
             OpenErrLog("APPEND", True, True) 'make sure open else file not found if cannot open on append and will not be able to write to file - deos not seem to have a problem with file already open else will be closed by error trap
 
-            If Not DoFileDisp(pOutReason) Then ndx = ndx
+            If chkConsolidatedInputNO.Checked Then
+                If Not DoFileDisp(pOutReason) Then ndx = ndx
+            Else
+                ' Consolidated input imports every selected file, so each one gets the disposition.
+                For ndx = 0 To filInput.Items.Count - 1
+                    If filInput.GetSelected(ndx) Then InputFFn = SlashAdd((filInput.Path), "\") & filInput.Items(ndx) : DoFileDisp(pOutReason)
+                Next
+            End If
 
 
             CompCur = " Transactions added=" & Format(TheCountsAR(4), "#,##0") &

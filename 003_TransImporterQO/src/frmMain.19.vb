@@ -25,7 +25,7 @@ Partial Friend Class frmMain
 
             '2019-02-21 Do file disposition
             fnDebug("Do File Disp Entered " & InputFFn, 5, False, True, True)
-            Fn = InputFN
+            Fn = Mid(InputFFn, InStrRev(InputFFn, "\") + 1)
             pOutF1 = Pth & Fn : pOutF1 = InputFFn
             WhereAT = "DFD Entry "
             sAR = Split(Fn, ".") : UBoundsar1 = UBound(sAR) : sOutFFn = Fn

@@ -155,6 +155,21 @@ Public Class SettingsAndMenuTests
         End Using
     End Sub
 
+    'E4: the files waiting when monitoring starts are imported in one run (consolidated input), each renamed to its own .DONE.
+    <Fact>
+    Public Sub FolderMonitorRenamesEachFileOfARunToItsOwnDone()
+        Using run As New ProgramRun
+            run.WriteIni(Invoices & "|chkNormalMode=False|chkConsolidatedInputNO=False|txtPattern=*.csv|optDispRenameFileDone=True|optStopOnNoneMonitoring=True|txtFolderMonitoringSecs=10")
+            Dim rows = {"Alder Street Cafe,12/01/2026,3001,Delivery Fee,2,10.50,21.00", "Birch Road Books,12/02/2026,3002,Delivery Fee,1,5,5"}
+            For i = 0 To 1 : File.WriteAllText(Path.Combine(run.WorkDir, "Sample_" & i & ".csv"), Header & vbCrLf & rows(i) & vbCrLf) : Next
+            run.Start("/TIMER")
+            run.Click("^Connect$", 120)
+            Assert.True(ProgramRun.Until(Function() File.Exists(Path.Combine(run.WorkDir, "Sample_1.csv.DONE")), 60), run.Log())
+            For i = 0 To 1 : Assert.Contains(rows(i), File.ReadAllText(Path.Combine(run.WorkDir, "Sample_" & i & ".csv.DONE"))) : Next
+            Assert.Equal({"3001", "3002"}, DocNumbers(run))
+        End Using
+    End Sub
+
     'E5: the FTP settings entered (password kept encoded) are saved; FTP Download and Import fetches the files of the
     'FTP folder into the data folder, imports them and renames them on the server.
     <Fact>
