@@ -175,11 +175,12 @@ Partial Friend Class frmMain
 					nxtFlds(C - 1) = Trim(War(Row + 1, C))
 				Next
 			Else
-				' The first text line only fills nxtFlds and skips the merge logic; from the next
+				' The first text line fills nxtFlds and PrevFlds and skips the merge logic; from the next
 				' pass on, Flds holds the earlier line and nxtFlds the one just read.
 				If Row = 1 Then
 					lRec = LineInput(FI1)
                     ParseCSV(lRec, nxtFlds, deli, True, 90, True, 0, iFlds)
+                    PrevFlds = VB6CopyArray(nxtFlds)
                     GoTo BReadPrev
                 End If
 

@@ -159,6 +159,21 @@ Public Class InputFormatTests
         End Using
     End Sub
 
+    'E6 Special Convert (shown with SpecialConvert.ini in the working folder) writes the selected text file to .tdt, a line
+    'with an empty first column merged into the one before (its column J appended after \l), the first line too.
+    <Fact>
+    Public Sub SpecialConvertMergesContinuationLines()
+        Using run As New ProgramRun
+            run.WriteInput("txtPattern=*.txt", "conv.txt", "1001" & StrDup(9, vbTab) & "first", StrDup(9, vbTab) & "more", "1002" & StrDup(9, vbTab) & "second")
+            File.WriteAllText(Path.Combine(run.WorkDir, "SpecialConvert.ini"), "")
+            run.StartAndConnect()
+            run.Click(ProgramRun.MainWindow, 10, 1020, 615)
+            Dim tdt = Path.Combine(run.WorkDir, "conv.txt.tdt")
+            Assert.True(ProgramRun.Until(Function() File.Exists(tdt) AndAlso ProgramRun.ReadShared(tdt).Contains("second"), 20), run.Log())
+            Assert.Equal({"1001" & StrDup(9, vbTab) & "first\lmore", "1002" & StrDup(9, vbTab) & "second"}, File.ReadAllLines(tdt).Select(Function(l) l.TrimEnd(vbTab(0))))
+        End Using
+    End Sub
+
     'Types the file list's pattern and selects the one file it lists.
     Private Shared Sub Pattern(run As ProgramRun, pattern As String)
         run.Click(ProgramRun.MainWindow, 10, 135, 375)
