@@ -73,14 +73,14 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
-        ''' <summary>The non-blank values of the custom field array, named as the company's sales form custom fields of the same position.</summary>
+        ''' <summary>The non-blank entries of the custom field array (name, tab, value) as their values, named as the company's sales form custom fields of the same position.</summary>
         Private Shared Sub SetCustomFields(ByVal pTx As Transaction, ByVal pCFTrnsAR As String())
             If pCFTrnsAR Is Nothing Then Return
             Dim lL As New List(Of CustomField)
             For i = 0 To Math.Min(UBound(pCFTrnsAR), cf4Cndx - 1)
                 If NonBlank(pCFTrnsAR(i)) IsNot Nothing Then
                     lL.Add(New CustomField With {.DefinitionId = CStr(i + 1), .Name = CustFld4CustAR(i), .Type = CustomFieldTypeEnum.StringType,
-                                                 .TypeSpecified = True, .AnyIntuitObject = pCFTrnsAR(i).Trim})
+                                                 .TypeSpecified = True, .AnyIntuitObject = pCFTrnsAR(i).Substring(pCFTrnsAR(i).IndexOf(vbTab) + 1).Trim})
                 End If
             Next
             If lL.Count > 0 Then pTx.CustomField = lL.ToArray

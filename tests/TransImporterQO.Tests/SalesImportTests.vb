@@ -54,6 +54,22 @@ Public Class SalesImportTests
         End Using
     End Sub
 
+    'Custom Fld 1-2 mapped to columns H and I, named as the company's sales form custom fields: the invoice carries
+    'each column's value under its field's name.
+    <Fact>
+    Public Sub InvoiceCustomFieldsCarryTheColumnValues()
+        Using run As New ProgramRun
+            'The company (its store made by Seed) defines the sales form custom fields Region and Crew in its preferences.
+            run.Seed(Realm, {}, {}, {})
+            Dim prefs = Path.Combine(run.ProgDir, "LocalService", Realm, "Preferences.xml")
+            File.WriteAllText(prefs, File.ReadAllText(prefs).Replace("</SalesFormsPrefs>", "<CustomField>" & String.Concat({"Region", "Crew"}.Select(
+                Function(n) "<CustomField><Type>StringType</Type><AnyIntuitObject xsi:type=""xsd:string"">" & n & "</AnyIntuitObject></CustomField>")) & "</CustomField></SalesFormsPrefs>"))
+            run.Import("optInvoice=True|cboCol(146)=H|cboCol(147)=I|cboCFCust(0)=Region|cboCFCust(1)=Crew|" & Mapped, Header & ",Region,Crew",
+                   "Alder Street Cafe,12/01/2026,1001,Delivery Fee,2,10.50,21.00,North,Team A")
+            Assert.Equal({"Region=North", "Crew=Team A"}, run.Entities(Realm, "Invoice").Single().<CustomField>.<CustomField>.Select(Function(c) c.<Name>.Value & "=" & c.<AnyIntuitObject>.Value))
+        End Using
+    End Sub
+
     'Invoice + Payment pays each invoice as it is added (Paid column H); Receive Payment then pays what is left by its
     'invoice number (Paying # column D).
     <Fact>
