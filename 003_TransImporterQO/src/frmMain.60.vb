@@ -425,14 +425,14 @@ closingExit:
             ' The folder comes from the first file, with a trailing backslash kept. "C:\In\a.csv"
             ' gives "C:\In\". All dropped files are then listed by leaf name under that one
             ' folder.
-            sAR = fn.Split("\")
+            sAR = MachinePath(fn).Split(IO.Path.DirectorySeparatorChar)
             sAR(sAR.Length - 1) = ""
             Pth = Join(sAR, "\")
 
             filInput.Path = Pth
             I = 0
             For Each fn In fileNamesAR
-                filInput.Items.Add(fn.Split("\").Last())
+                filInput.Items.Add(MachinePath(fn).Split(IO.Path.DirectorySeparatorChar).Last())
                 ' Each added file is selected, so all dropped files stay selected when PreDoIt
                 ' runs.
                 filInput.SetSelected(I, True)
