@@ -111,36 +111,36 @@ Namespace Global.QBOAPIV3DT
             Return Ref(lId, AccountFNAR(Find(lId, AccountNdx, AccountIDAR)))
         End Function
 
-        Public Shared Function QBAPICustomerAddSub(ByVal pName As String, Optional pString As String = "", Optional pObject As Object = Nothing, Optional pObject4 As Object = Nothing,
-                Optional pObject5 As Object = Nothing, Optional pObject6 As Object = Nothing, Optional pString7 As String = "", Optional pString8 As String = "",
-                Optional pObject9 As Object = Nothing, Optional pObject10 As Object = Nothing, Optional pObject11 As Object = Nothing, Optional pObject12 As Object = Nothing,
-                Optional pObject13 As Object = Nothing, Optional pObject14 As Object = Nothing, Optional pObject15 As Object = Nothing, Optional pObject16 As Object = Nothing,
-                Optional pObject17 As Object = Nothing, Optional pObject18 As Object = Nothing, Optional pObject19 As Object = Nothing, Optional pObject20 As Object = Nothing,
-                Optional pObject21 As Object = Nothing, Optional pObject22 As Object = Nothing, Optional pObject23 As Object = Nothing, Optional pObject24 As Object = Nothing,
-                Optional pString25 As String = "", Optional pObject26 As Object = Nothing, Optional pBoolean As Boolean = False, Optional pBoolean28 As Boolean = False,
-                Optional pObject29 As Object = Nothing, Optional pObject30 As Object = Nothing, Optional pObject31 As Object = Nothing, Optional pObject32 As Object = Nothing,
-                Optional pObject33 As Object = Nothing, Optional pObject34 As Object = Nothing, Optional pObject35 As Object = Nothing, Optional pString36 As String = "",
-                Optional pString37 As String = "", Optional pString38 As String = "", Optional pString39 As String = "", Optional pObject40 As Object = Nothing,
-                Optional pString41 As String = "", Optional pString42 As String = "", Optional pBoolean43 As Boolean = False, Optional pBoolean44 As Boolean = False,
-                Optional pBoolean45 As Boolean = False, Optional pString46 As String = "", Optional pString47 As String = "", Optional pString48 As String = "",
-                Optional pInteger As Integer = 9, Optional pInteger50 As Integer = -11, Optional ByRef pOutReason As String = "") As Boolean
+        Public Shared Function QBAPICustomerAddSub(ByVal pName As String, Optional p2 As String = "", Optional p3 As Object = Nothing, Optional p4 As Object = Nothing,
+                Optional p5 As Object = Nothing, Optional p6 As Object = Nothing, Optional p7 As String = "", Optional p8 As String = "",
+                Optional p9 As Object = Nothing, Optional p10 As Object = Nothing, Optional p11 As Object = Nothing, Optional p12 As Object = Nothing,
+                Optional p13 As Object = Nothing, Optional p14 As Object = Nothing, Optional p15 As Object = Nothing, Optional p16 As Object = Nothing,
+                Optional p17 As Object = Nothing, Optional p18 As Object = Nothing, Optional p19 As Object = Nothing, Optional p20 As Object = Nothing,
+                Optional p21 As Object = Nothing, Optional p22 As Object = Nothing, Optional p23 As Object = Nothing, Optional p24 As Object = Nothing,
+                Optional p25 As String = "", Optional p26 As Object = Nothing, Optional p27 As Boolean = False, Optional p28 As Boolean = False,
+                Optional p29 As Object = Nothing, Optional p30 As Object = Nothing, Optional p31 As Object = Nothing, Optional p32 As Object = Nothing,
+                Optional p33 As Object = Nothing, Optional p34 As Object = Nothing, Optional p35 As Object = Nothing, Optional p36 As String = "",
+                Optional p37 As String = "", Optional p38 As String = "", Optional p39 As String = "", Optional p40 As Object = Nothing,
+                Optional p41 As String = "", Optional p42 As String = "", Optional p43 As Boolean = False, Optional p44 As Boolean = False,
+                Optional p45 As Boolean = False, Optional p46 As String = "", Optional p47 As String = "", Optional p48 As String = "",
+                Optional p49 As Integer = 9, Optional p50 As Integer = -11, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If If(pName, "").Trim = "" Then pOutReason = "Customer name is blank" : Return False
             Return SendCustomer(New Customer With {.DisplayName = pName.Trim}, pOutReason) IsNot Nothing
         End Function
 
-        Public Shared Function QBAPIVendorAddSub(ByVal pName As String, Optional pString As String = "", Optional pObject As Object = Nothing, Optional pObject4 As Object = Nothing,
-                Optional pObject5 As Object = Nothing, Optional pString6 As String = "", Optional pString7 As String = "", Optional pString8 As String = "",
-                Optional pObject9 As Object = Nothing, Optional pObject10 As Object = Nothing, Optional pObject11 As Object = Nothing, Optional pObject12 As Object = Nothing,
-                Optional pObject13 As Object = Nothing, Optional pObject14 As Object = Nothing, Optional pObject15 As Object = Nothing, Optional pObject16 As Object = Nothing,
-                Optional pObject17 As Object = Nothing, Optional pObject18 As Object = Nothing, Optional pObject19 As Object = Nothing, Optional pObject20 As Object = Nothing,
-                Optional pObject21 As Object = Nothing, Optional pObject22 As Object = Nothing, Optional pObject23 As Object = Nothing, Optional pObject24 As Object = Nothing,
-                Optional pObject25 As Object = Nothing, Optional pObject26 As Object = Nothing, Optional pBoolean As Boolean = False, Optional pBoolean28 As Boolean = False,
-                Optional pObject29 As Object = Nothing, Optional pObject30 As Object = Nothing, Optional pObject31 As Object = Nothing, Optional pObject32 As Object = Nothing,
-                Optional pObject33 As Object = Nothing, Optional pObject34 As Object = Nothing, Optional pObject35 As Object = Nothing, Optional pString36 As String = "",
-                Optional pObject37 As Object = Nothing, Optional pString38 As String = "", Optional pString39 As String = "", Optional pString40 As String = "",
-                Optional pObject41 As Object = Nothing, Optional pObject42 As Object = Nothing, Optional pObject43 As Object = Nothing, Optional pBoolean44 As Boolean = False,
-                Optional pBoolean45 As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
+        Public Shared Function QBAPIVendorAddSub(ByVal pName As String, Optional p2 As String = "", Optional p3 As Object = Nothing, Optional p4 As Object = Nothing,
+                Optional p5 As Object = Nothing, Optional p6 As String = "", Optional p7 As String = "", Optional p8 As String = "",
+                Optional p9 As Object = Nothing, Optional p10 As Object = Nothing, Optional p11 As Object = Nothing, Optional p12 As Object = Nothing,
+                Optional p13 As Object = Nothing, Optional p14 As Object = Nothing, Optional p15 As Object = Nothing, Optional p16 As Object = Nothing,
+                Optional p17 As Object = Nothing, Optional p18 As Object = Nothing, Optional p19 As Object = Nothing, Optional p20 As Object = Nothing,
+                Optional p21 As Object = Nothing, Optional p22 As Object = Nothing, Optional p23 As Object = Nothing, Optional p24 As Object = Nothing,
+                Optional p25 As Object = Nothing, Optional p26 As Object = Nothing, Optional p27 As Boolean = False, Optional p28 As Boolean = False,
+                Optional p29 As Object = Nothing, Optional p30 As Object = Nothing, Optional p31 As Object = Nothing, Optional p32 As Object = Nothing,
+                Optional p33 As Object = Nothing, Optional p34 As Object = Nothing, Optional p35 As Object = Nothing, Optional p36 As String = "",
+                Optional p37 As Object = Nothing, Optional p38 As String = "", Optional p39 As String = "", Optional p40 As String = "",
+                Optional p41 As Object = Nothing, Optional p42 As Object = Nothing, Optional p43 As Object = Nothing, Optional p44 As Boolean = False,
+                Optional p45 As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If If(pName, "").Trim = "" Then pOutReason = "Vendor name is blank" : Return False
             Return SendVendor(New Vendor With {.DisplayName = pName.Trim}, pOutReason) IsNot Nothing
@@ -225,16 +225,16 @@ Namespace Global.QBOAPIV3DT
 #Region "transaction builders"
         ''' <summary>Builds the purchase order header (vendor, date, number, memo, addresses, dates, AP account, terms) into pOutPO and the
         ''' program's PurchaseOrderAdd; the program adds the lines and sends it.</summary>
-        Public Shared Function QBAPIPurchaseOrderAddSub(ByRef pOutPO As PurchaseOrder, Optional pObject As Object = Nothing, Optional ByRef pVendor As String = "",
-                Optional ByRef pDate As String = "", Optional pRefNo As String = "", Optional pBoolean As Boolean = False, Optional pMemo As String = "",
+        Public Shared Function QBAPIPurchaseOrderAddSub(ByRef pOutPO As PurchaseOrder, Optional p2 As Object = Nothing, Optional ByRef pVendor As String = "",
+                Optional ByRef pDate As String = "", Optional pRefNo As String = "", Optional p6 As Boolean = False, Optional pMemo As String = "",
                 Optional pVendorMsg As String = "", Optional ByRef pBAddrAR As String() = Nothing, Optional ByRef pSAddrAR As String() = Nothing,
-                Optional pObject11 As Object = Nothing, Optional ByRef pDueDateStr As String = "", Optional pObject13 As Object = Nothing,
+                Optional p11 As Object = Nothing, Optional ByRef pDueDateStr As String = "", Optional p13 As Object = Nothing,
                 Optional ByRef pShipDateStr As String = "", Optional pForceBillShipDates As Boolean = False, Optional pForceShipDatesR As Boolean = False,
-                Optional pAccnt As String = "", Optional pString As String = "", Optional pBoolean19 As Boolean = False, Optional pObject20 As Object = Nothing,
-                Optional pBoolean21 As Boolean = False, Optional pObject22 As Object = Nothing, Optional pObject23 As Object = Nothing, Optional pTerms As String = "",
-                Optional pObject25 As Object = Nothing, Optional pObject26 As Object = Nothing, Optional pObject27 As Object = Nothing, Optional pInteger As Integer = 0,
-                Optional pBoolean29 As Boolean = False, Optional pObject30 As Object = Nothing, Optional pObject31 As Object = Nothing, Optional pObject32 As Object = Nothing,
-                Optional pObject33 As Object = Nothing, Optional pObject34 As Object = Nothing, Optional pBoolean35 As Boolean = False, Optional pObject36 As Object = Nothing,
+                Optional pAccnt As String = "", Optional p18 As String = "", Optional p19 As Boolean = False, Optional p20 As Object = Nothing,
+                Optional p21 As Boolean = False, Optional p22 As Object = Nothing, Optional p23 As Object = Nothing, Optional pTerms As String = "",
+                Optional p25 As Object = Nothing, Optional p26 As Object = Nothing, Optional p27 As Object = Nothing, Optional p28 As Integer = 0,
+                Optional p29 As Boolean = False, Optional p30 As Object = Nothing, Optional p31 As Object = Nothing, Optional p32 As Object = Nothing,
+                Optional p33 As Object = Nothing, Optional p34 As Object = Nothing, Optional p35 As Boolean = False, Optional p36 As Object = Nothing,
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lPO As New PurchaseOrder
@@ -292,11 +292,11 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         Public Shared Function QBAPIJournalEntryLineAddSub(ByVal pJE As JournalEntry, Optional ByRef pAlLines As List(Of Line) = Nothing, Optional pAmt As String = "",
-                Optional pPosting As PostingTypeEnum = CType(0, PostingTypeEnum), Optional pAccount As Object = Nothing, Optional pObject As Object = Nothing,
-                Optional pObject7 As Object = Nothing, Optional pObject8 As Object = Nothing, Optional pObject9 As Object = Nothing, Optional pObject10 As Object = Nothing,
-                Optional pObject11 As Object = Nothing, Optional pObject12 As Object = Nothing, Optional pObject13 As Object = Nothing, Optional pObject14 As Object = Nothing,
-                Optional pObject15 As Object = Nothing, Optional pObject16 As Object = Nothing, Optional pObject17 As Object = Nothing, Optional pObject18 As Object = Nothing,
-                Optional pDesc As String = "", Optional pBoolean As Boolean = False, Optional pBoolean21 As Boolean = False, Optional pBoolean22 As Boolean = False,
+                Optional pPosting As PostingTypeEnum = CType(0, PostingTypeEnum), Optional pAccount As Object = Nothing, Optional p6 As Object = Nothing,
+                Optional p7 As Object = Nothing, Optional p8 As Object = Nothing, Optional p9 As Object = Nothing, Optional p10 As Object = Nothing,
+                Optional p11 As Object = Nothing, Optional p12 As Object = Nothing, Optional p13 As Object = Nothing, Optional p14 As Object = Nothing,
+                Optional p15 As Object = Nothing, Optional p16 As Object = Nothing, Optional p17 As Object = Nothing, Optional p18 As Object = Nothing,
+                Optional pDesc As String = "", Optional p20 As Boolean = False, Optional p21 As Boolean = False, Optional p22 As Boolean = False,
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If pAlLines Is Nothing Then pAlLines = New List(Of Line)
