@@ -99,9 +99,9 @@ Namespace Global.QBOAPIV3DT
 
 #Region "list readers"
         ''' <summary>Reads the accounts (only active ones when pActive is "true") into the account arrays and AccountCollection.</summary>
-        Public Function AccountQuerySub(pObject As Object, Optional pString As String = "", Optional pString3 As String = "", Optional pString4 As String = "",
-                Optional pFields As String = "", Optional pBoolean As Boolean = False, Optional pBoolean7 As Boolean = False, Optional pString8 As String = "",
-                Optional pBoolean9 As Boolean = False, Optional pString10 As String = "", Optional pString11 As String = "", Optional pActive As String = "",
+        Public Function AccountQuerySub(p1 As Object, Optional p2 As String = "", Optional p3 As String = "", Optional p4 As String = "",
+                Optional pFields As String = "", Optional pIncludeRetElSupported As Boolean = False, Optional p7 As Boolean = False, Optional p8 As String = "",
+                Optional p9 As Boolean = False, Optional p10 As String = "", Optional p11 As String = "", Optional pActive As String = "",
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lL = Qry(Of Account)("SELECT * FROM Account" & If(Upper(pActive) = "TRUE", "", " WHERE Active IN (true, false)"), pOutReason, True)
@@ -118,11 +118,11 @@ Namespace Global.QBOAPIV3DT
         ''' customer with that Id, full name or name into pCustomer and pListID.</summary>
         Public Function CustomerQuerySub(pName As String, Optional pTO4 As String = "", Optional ByRef pListID As String = "", Optional pFullName As String = "",
                 Optional pJob1 As String = "", Optional pName2 As String = "", Optional pJob2 As String = "", Optional pTO48 As String = "", Optional pIterate As Boolean = False,
-                Optional pMax As Integer = 500, Optional ByRef pCustomerCollection As Collection = Nothing, Optional pBoolean12 As Boolean = False,
-                Optional pString As String = "", Optional pBoolean14 As Boolean = False, Optional pString15 As String = "", Optional pString16 As String = "",
-                Optional ByRef pCustomer As Customer = Nothing, Optional pBoolean18 As Boolean = False, Optional pString19 As String = "", Optional pString20 As String = "",
-                Optional pBoolean21 As Boolean = False, Optional pString22 As String = "", Optional pFromDate As Date = Nothing, Optional pToDate As Date = Nothing,
-                Optional pString25 As String = "", Optional pBoolean26 As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
+                Optional pMax As Integer = 500, Optional ByRef pCustomerCollection As Collection = Nothing, Optional p12 As Boolean = False,
+                Optional p13 As String = "", Optional p14 As Boolean = False, Optional p15 As String = "", Optional p16 As String = "",
+                Optional ByRef pCustomer As Customer = Nothing, Optional p18 As Boolean = False, Optional p19 As String = "", Optional p20 As String = "",
+                Optional p21 As Boolean = False, Optional p22 As String = "", Optional pFromDate As Date = Nothing, Optional pToDate As Date = Nothing,
+                Optional p25 As String = "", Optional p26 As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If If(pName, "").Trim = "" AndAlso If(pListID, "").Trim = "" Then
                 Dim lL = Qry(Of Customer)("SELECT * FROM Customer" & Where(DateCond("MetaData.LastUpdatedTime", ">=", pFromDate), DateCond("MetaData.LastUpdatedTime", "<=", pToDate)),
@@ -149,12 +149,12 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         ''' <summary>All vendors (blank name) into the vendor arrays and pVendorCollection; else the vendor of that name into pVendorRet.</summary>
-        Public Function VendorQuerySub(pTheName As String, Optional pString As String = "", Optional pString3 As String = "", Optional pObject As Object = Nothing,
-                Optional ByRef pVendorCollection As Collection = Nothing, Optional pObject6 As Object = Nothing, Optional pIterate As Boolean = False,
-                Optional pMax As Integer = 100, Optional pString9 As String = "", Optional pString10 As String = "", Optional pString11 As String = "",
-                Optional pString12 As String = "", Optional ByRef pVendorRet As Vendor = Nothing, Optional pString14 As String = "", Optional pString15 As String = "",
-                Optional pBoolean16 As Boolean = False, Optional pBoolean17 As Boolean = False, Optional pString18 As String = "", Optional pString19 As String = "",
-                Optional pObject20 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
+        Public Function VendorQuerySub(pTheName As String, Optional p2 As String = "", Optional p3 As String = "", Optional p4 As Object = Nothing,
+                Optional ByRef pVendorCollection As Collection = Nothing, Optional p6 As Object = Nothing, Optional pIterate As Boolean = False,
+                Optional pMax As Integer = 100, Optional p9 As String = "", Optional p10 As String = "", Optional p11 As String = "",
+                Optional p12 As String = "", Optional ByRef pVendorRet As Vendor = Nothing, Optional p14 As String = "", Optional p15 As String = "",
+                Optional p16 As Boolean = False, Optional p17 As Boolean = False, Optional p18 As String = "", Optional p19 As String = "",
+                Optional p20 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If If(pTheName, "").Trim = "" Then
                 Dim lL = Qry(Of Vendor)("SELECT * FROM Vendor", pOutReason, True, If(pIterate AndAlso pMax > 0, pMax, 1000))
@@ -170,18 +170,18 @@ Namespace Global.QBOAPIV3DT
 
         ''' <summary>All items (blank name and Id) into the item arrays and ItemCollection; else the item of that Id or name (by the match
         ''' criterion and active status) into pQBOItem/pQBOWd with its type, Id, price and cost. Found items are not cached here.</summary>
-        Public Function ItemQuerySub(ByRef pName As String, Optional pActive As ENActiveStatus = CType(0, ENActiveStatus), Optional pString As String = "",
-                Optional pString4 As String = "", Optional pString5 As String = "", Optional pString6 As String = "", Optional pInteger As Integer = -9,
-                Optional pString8 As String = "", Optional pObject As Object = Nothing, Optional ByRef pThisItemListID As String = "", Optional pBoolean As Boolean = False,
-                Optional pBoolean12 As Boolean = False, Optional pPage As Integer = 100, Optional pString14 As String = "", Optional ByRef pQBOItem As Object = Nothing,
-                Optional ByRef pQBOWd As Item = Nothing, Optional ByRef pQBOItemType As ItemTypeEnum = CType(-3, ItemTypeEnum), Optional pBoolean18 As Boolean = False,
-                Optional pString19 As String = "", Optional pString20 As String = "", Optional ByRef pItemCollection As Object = Nothing, Optional pBoolean22 As Boolean = False,
-                Optional pString23 As String = "", Optional pString24 As String = "", Optional pMatch As ENMatchCriterion = CType(-4, ENMatchCriterion),
-                Optional pBoolean26 As Boolean = False, Optional pInteger27 As Integer = -5, Optional ByRef pItemPriceStr As String = "", Optional ByRef pItemCostStr As String = "",
-                Optional pObject30 As Object = Nothing, Optional pObject31 As Object = Nothing, Optional pObject32 As Object = Nothing, Optional pInteger33 As Integer = -33,
-                Optional pObject34 As Object = Nothing, Optional pObject35 As Object = Nothing, Optional pBoolean36 As Boolean = False, Optional pInteger37 As Integer = 0,
-                Optional pBoolean38 As Boolean = False, Optional pBoolean39 As Boolean = False, Optional pString40 As String = "", Optional pBoolean41 As Boolean = False,
-                Optional pBoolean42 As Boolean = False, Optional pBoolean43 As Boolean = False, Optional pObject44 As Object = Nothing, Optional pBoolean45 As Boolean = False,
+        Public Function ItemQuerySub(ByRef pName As String, Optional pActive As ENActiveStatus = CType(0, ENActiveStatus), Optional p3 As String = "",
+                Optional p4 As String = "", Optional p5 As String = "", Optional p6 As String = "", Optional p7 As Integer = -9,
+                Optional p8 As String = "", Optional p9 As Object = Nothing, Optional ByRef pThisItemListID As String = "", Optional p11 As Boolean = False,
+                Optional p12 As Boolean = False, Optional pPage As Integer = 100, Optional p14 As String = "", Optional ByRef pQBOItem As Object = Nothing,
+                Optional ByRef pQBOWd As Item = Nothing, Optional ByRef pQBOItemType As ItemTypeEnum = CType(-3, ItemTypeEnum), Optional p18 As Boolean = False,
+                Optional p19 As String = "", Optional p20 As String = "", Optional ByRef pItemCollection As Object = Nothing, Optional p22 As Boolean = False,
+                Optional p23 As String = "", Optional p24 As String = "", Optional pMatch As ENMatchCriterion = CType(-4, ENMatchCriterion),
+                Optional p26 As Boolean = False, Optional p27 As Integer = -5, Optional ByRef pItemPriceStr As String = "", Optional ByRef pItemCostStr As String = "",
+                Optional p30 As Object = Nothing, Optional p31 As Object = Nothing, Optional p32 As Object = Nothing, Optional p33 As Integer = -33,
+                Optional p34 As Object = Nothing, Optional p35 As Object = Nothing, Optional p36 As Boolean = False, Optional p37 As Integer = 0,
+                Optional p38 As Boolean = False, Optional p39 As Boolean = False, Optional p40 As String = "", Optional p41 As Boolean = False,
+                Optional p42 As Boolean = False, Optional p43 As Boolean = False, Optional p44 As Object = Nothing, Optional p45 As Boolean = False,
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If If(pName, "").Trim = "" AndAlso If(pThisItemListID, "").Trim = "" Then
@@ -226,10 +226,10 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         ''' <summary>All classes into pClassCollection and the class arrays.</summary>
-        Public Function ClassQuerySub(ByRef pClassCollection As Collection, Optional pString As String = "", Optional pString3 As String = "", Optional pString4 As String = "",
-                Optional pString5 As String = "", Optional pObject As Object = Nothing, Optional pObject7 As Object = Nothing, Optional pObject8 As Object = Nothing,
-                Optional pString9 As String = "", Optional pObject10 As Object = Nothing, Optional ByRef pClassFNAR As String() = Nothing,
-                Optional ByRef pClassNameAR As String() = Nothing, Optional pString13 As String = "") As Boolean
+        Public Function ClassQuerySub(ByRef pClassCollection As Collection, Optional p2 As String = "", Optional p3 As String = "", Optional p4 As String = "",
+                Optional p5 As String = "", Optional p6 As Object = Nothing, Optional p7 As Object = Nothing, Optional p8 As Object = Nothing,
+                Optional p9 As String = "", Optional p10 As Object = Nothing, Optional ByRef pClassFNAR As String() = Nothing,
+                Optional ByRef pClassNameAR As String() = Nothing, Optional p13 As String = "") As Boolean
             Dim lR As String = ""
             Dim lL = Qry(Of [Class])("SELECT * FROM Class", lR, True)
             If lL Is Nothing Then Return False
@@ -244,8 +244,8 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         ''' <summary>The company: country, tax and custom field settings, and the program's CompanyRet (parsed by the program).</summary>
-        Public Function CompanyQuerySub(pObject As Object, Optional pObject2 As Object = Nothing, Optional pString As String = "", Optional pObject4 As Object = Nothing,
-                Optional pObject5 As Object = Nothing, Optional pObject6 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
+        Public Function CompanyQuerySub(p1 As Object, Optional p2 As Object = Nothing, Optional p3 As String = "", Optional p4 As Object = Nothing,
+                Optional p5 As Object = Nothing, Optional p6 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If Not ReadCompanySettings(pOutReason) Then Return False
             Dim lL = Qry(Of Company)("SELECT * FROM Company", pOutReason)
@@ -260,8 +260,8 @@ Namespace Global.QBOAPIV3DT
         ''' slot more than there are currencies.</summary>
         Public Function CurrencyQuerySub(pO As String, Optional pSOR As String = "", Optional ByRef pDR As String() = Nothing, Optional ByRef pCurrencyNameAR As String() = Nothing,
                 Optional ByRef pCurrencyCodeAR As String() = Nothing, Optional ByRef pCurrencyDecPlacesIntAR As Short() = Nothing, Optional ByRef pCurrencySymbolAR As String() = Nothing,
-                Optional pObject As Object = Nothing, Optional pObject9 As Object = Nothing, Optional ByRef pCurrencyXRateAR As Double() = Nothing, Optional pObject11 As Object = Nothing,
-                Optional pObject12 As Object = Nothing, Optional pObject13 As Object = Nothing, Optional pObject14 As Object = Nothing, Optional pObject15 As Object = Nothing,
+                Optional p8 As Object = Nothing, Optional p9 As Object = Nothing, Optional ByRef pCurrencyXRateAR As Double() = Nothing, Optional p11 As Object = Nothing,
+                Optional p12 As Object = Nothing, Optional p13 As Object = Nothing, Optional p14 As Object = Nothing, Optional p15 As Object = Nothing,
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lPrefs = Qry(Of Preferences)("SELECT * FROM Preferences", pOutReason)
@@ -295,8 +295,8 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
-        Public Function SalesTaxCodeQuerySub(ByRef pOutReason As String, Optional pString As String = "", Optional pObject As Object = Nothing, Optional pObject4 As Object = Nothing,
-                Optional pObject5 As Object = Nothing, Optional pObject6 As Object = Nothing, Optional pString7 As String = "", Optional pString8 As String = "",
+        Public Function SalesTaxCodeQuerySub(ByRef pOutReason As String, Optional p2 As String = "", Optional p3 As Object = Nothing, Optional p4 As Object = Nothing,
+                Optional p5 As Object = Nothing, Optional p6 As Object = Nothing, Optional p7 As String = "", Optional p8 As String = "",
                 Optional ByRef pOutReason9 As String = "") As Boolean
             Dim lR As String = ""
             Dim lOk = LoadTaxCodes(lR)
@@ -305,8 +305,8 @@ Namespace Global.QBOAPIV3DT
             Return lOk
         End Function
 
-        Public Function TermsQuerySub(ByRef pTermsCollection As Collection, Optional pString As String = "", Optional pString3 As String = "", Optional pString4 As String = "",
-                Optional pObject As Object = Nothing, Optional pString6 As String = "", Optional pString7 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+        Public Function TermsQuerySub(ByRef pTermsCollection As Collection, Optional p2 As String = "", Optional p3 As String = "", Optional p4 As String = "",
+                Optional p5 As Object = Nothing, Optional p6 As String = "", Optional p7 As String = "", Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lL = Qry(Of Term)("SELECT * FROM Term WHERE Active IN (true, false)", pOutReason, True)
             If lL Is Nothing Then Return False
@@ -315,8 +315,8 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         ''' <summary>All payment methods into this object's and the program's PaymentMethodCollection.</summary>
-        Public Function PaymentMethodQuerySub(pString As String, Optional pString2 As String = "", Optional pString3 As String = "", Optional pString4 As String = "",
-                Optional pString5 As String = "") As Boolean
+        Public Function PaymentMethodQuerySub(p1 As String, Optional p2 As String = "", Optional p3 As String = "", Optional p4 As String = "",
+                Optional p5 As String = "") As Boolean
             Dim lR As String = ""
             Dim lL = Qry(Of PaymentMethod)("SELECT * FROM PaymentMethod", lR, True)
             If lL Is Nothing Then Return False
@@ -326,10 +326,10 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         ''' <summary>Finds which list (Vendor, Customer or Employee) holds the name: the entity, its type, its prefix letter and Id.</summary>
-        Public Function EntityQuerySub(pName As String, Optional pString As String = "", Optional pString3 As String = "", Optional ByRef pEntityObj As Object = Nothing,
-                Optional pObject As Object = Nothing, Optional ByRef pTypeNameStr As String = "", Optional ByRef pTypePreFix As String = "", Optional ByRef pOutID As String = "",
-                Optional pBoolean As Boolean = False, Optional pBoolean10 As Boolean = False, Optional pString11 As String = "", Optional ByRef pErrCount As Integer = 0,
-                Optional pObject13 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
+        Public Function EntityQuerySub(pName As String, Optional p2 As String = "", Optional p3 As String = "", Optional ByRef pEntityObj As Object = Nothing,
+                Optional p5 As Object = Nothing, Optional ByRef pTypeNameStr As String = "", Optional ByRef pTypePreFix As String = "", Optional ByRef pOutID As String = "",
+                Optional p9 As Boolean = False, Optional p10 As Boolean = False, Optional p11 As String = "", Optional ByRef pErrCount As Integer = 0,
+                Optional p13 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If If(pName, "").Trim = "" Then pOutReason = "Name is blank" : Return False
             Dim lR As String = ""
@@ -360,14 +360,14 @@ Namespace Global.QBOAPIV3DT
 
 #Region "transaction readers"
         ''' <summary>Invoices by customer, number, date range and paid status into pCol; the first one also into the program's InvoiceRet.</summary>
-        Public Function InvoiceQuerySub(pCustName As String, Optional pInvNoStr As String = "", Optional pBoolean As Boolean = False, Optional pString As String = "",
-                Optional pString5 As String = "", Optional pBoolean6 As Boolean = False, Optional pDaysBack As String = "", Optional pToDate As String = "",
-                Optional pString9 As String = "", Optional pString10 As String = "", Optional pString11 As String = "", Optional pString12 As String = "",
-                Optional pString13 As String = "", Optional pObject As Object = Nothing, Optional pBoolean15 As Boolean = False, Optional pPage As Integer = 500,
-                Optional pObject17 As Object = Nothing, Optional pString18 As String = "", Optional pBoolean19 As Boolean = False, Optional pBoolean20 As Boolean = False,
-                Optional ByRef pCol As Collection = Nothing, Optional pBoolean22 As Boolean = False, Optional pPaid As Object = Nothing, Optional pObject24 As Object = Nothing,
-                Optional pString25 As String = "", Optional pString26 As String = "", Optional pObject27 As Object = Nothing, Optional pObject28 As Object = Nothing,
-                Optional pOrderBy As String = "", Optional pBoolean30 As Boolean = False, Optional pString31 As String = "", Optional pBoolean32 As Boolean = False,
+        Public Function InvoiceQuerySub(pCustName As String, Optional pInvNoStr As String = "", Optional p3 As Boolean = False, Optional p4 As String = "",
+                Optional p5 As String = "", Optional p6 As Boolean = False, Optional pDaysBack As String = "", Optional pToDate As String = "",
+                Optional p9 As String = "", Optional p10 As String = "", Optional p11 As String = "", Optional p12 As String = "",
+                Optional p13 As String = "", Optional p14 As Object = Nothing, Optional p15 As Boolean = False, Optional pPage As Integer = 500,
+                Optional p17 As Object = Nothing, Optional p18 As String = "", Optional p19 As Boolean = False, Optional p20 As Boolean = False,
+                Optional ByRef pCol As Collection = Nothing, Optional p22 As Boolean = False, Optional pPaid As Object = Nothing, Optional p24 As Object = Nothing,
+                Optional p25 As String = "", Optional p26 As String = "", Optional p27 As Object = Nothing, Optional p28 As Object = Nothing,
+                Optional pOrderBy As String = "", Optional p30 As Boolean = False, Optional p31 As String = "", Optional p32 As Boolean = False,
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lCust = CustIdCond(pCustName, pOutReason)
@@ -381,11 +381,11 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
-        Public Function SalesReceiptQuerySub(pCustName As String, Optional pNo As String = "", Optional pBoolean As Boolean = False, Optional pString4 As String = "",
-                Optional pString5 As String = "", Optional pBoolean6 As Boolean = False, Optional pFromDate As String = "", Optional pToDate As String = "",
-                Optional pString9 As String = "", Optional pString10 As String = "", Optional pString11 As String = "", Optional pString12 As String = "",
-                Optional pString13 As String = "", Optional pBoolean14 As Boolean = False, Optional pObject As Object = Nothing, Optional pString16 As String = "",
-                Optional ByRef pSalesReceiptCollection As Collection = Nothing, Optional pObject18 As Object = Nothing, Optional ByRef pErrString As String = "") As Boolean
+        Public Function SalesReceiptQuerySub(pCustName As String, Optional pNo As String = "", Optional p3 As Boolean = False, Optional p4 As String = "",
+                Optional p5 As String = "", Optional p6 As Boolean = False, Optional pFromDate As String = "", Optional pToDate As String = "",
+                Optional p9 As String = "", Optional p10 As String = "", Optional p11 As String = "", Optional p12 As String = "",
+                Optional p13 As String = "", Optional p14 As Boolean = False, Optional p15 As Object = Nothing, Optional p16 As String = "",
+                Optional ByRef pSalesReceiptCollection As Collection = Nothing, Optional p18 As Object = Nothing, Optional ByRef pErrString As String = "") As Boolean
             pErrString = ""
             Dim lCust = CustIdCond(pCustName, pErrString)
             If lCust Is Nothing Then Return False
@@ -396,12 +396,12 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
-        Public Function BillQuerySub(pVendor As String, Optional pNo As String = "", Optional pString3 As String = "", Optional pString4 As String = "",
-                Optional pString5 As String = "", Optional pString6 As String = "", Optional pString7 As String = "", Optional pString8 As String = "",
-                Optional pString9 As String = "", Optional pString10 As String = "", Optional pString11 As String = "", Optional pBoolean As Boolean = False,
-                Optional pBoolean13 As Boolean = False, Optional pObject As Object = Nothing, Optional pBoolean15 As Boolean = False, Optional pBoolean16 As Boolean = False,
-                Optional pPage As Integer = 200, Optional pPaid As Object = Nothing, Optional pObject19 As Object = Nothing, Optional pObject20 As Object = Nothing,
-                Optional pObject21 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
+        Public Function BillQuerySub(pVendor As String, Optional pNo As String = "", Optional p3 As String = "", Optional p4 As String = "",
+                Optional p5 As String = "", Optional p6 As String = "", Optional p7 As String = "", Optional p8 As String = "",
+                Optional p9 As String = "", Optional p10 As String = "", Optional p11 As String = "", Optional p12 As Boolean = False,
+                Optional p13 As Boolean = False, Optional p14 As Object = Nothing, Optional p15 As Boolean = False, Optional p16 As Boolean = False,
+                Optional pPage As Integer = 200, Optional pPaid As Object = Nothing, Optional p19 As Object = Nothing, Optional p20 As Object = Nothing,
+                Optional p21 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lV = VendIdCond(pVendor, pOutReason)
             If lV Is Nothing Then Return False
@@ -411,11 +411,11 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
-        Public Function VendorCreditQuerySub(pVendor As String, Optional pNo As String = "", Optional pString3 As String = "", Optional pString4 As String = "",
-                Optional pString5 As String = "", Optional pString6 As String = "", Optional pString7 As String = "", Optional pString8 As String = "",
-                Optional pString9 As String = "", Optional pString10 As String = "", Optional pString11 As String = "", Optional pBoolean As Boolean = False,
-                Optional pBoolean13 As Boolean = False, Optional pObject As Object = Nothing, Optional pBoolean15 As Boolean = False, Optional pBoolean16 As Boolean = False,
-                Optional pPage As Integer = 200, Optional pAll As Object = Nothing, Optional pObject19 As Object = Nothing, Optional pOutReason As String = "") As Boolean
+        Public Function VendorCreditQuerySub(pVendor As String, Optional pNo As String = "", Optional p3 As String = "", Optional p4 As String = "",
+                Optional p5 As String = "", Optional p6 As String = "", Optional p7 As String = "", Optional p8 As String = "",
+                Optional p9 As String = "", Optional p10 As String = "", Optional p11 As String = "", Optional p12 As Boolean = False,
+                Optional p13 As Boolean = False, Optional p14 As Object = Nothing, Optional p15 As Boolean = False, Optional p16 As Boolean = False,
+                Optional pPage As Integer = 200, Optional pAll As Object = Nothing, Optional p19 As Object = Nothing, Optional pOutReason As String = "") As Boolean
             Dim lV = VendIdCond(pVendor, pOutReason)
             If lV Is Nothing Then Return False
             Dim lL = TxnQuery(Of VendorCredit)("VendorCredit", Where(lV, Eq("DocNumber", pNo)), "", pPage, Nothing, pOutReason)
@@ -431,14 +431,14 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         ''' <summary>The purchase order with the number pNo (of the vendor pVendor when given) into pOutObj.</summary>
-        Public Function PurchaseOrderQuerySub(pVendor As String, Optional pString2 As String = "", Optional pNo As String = "", Optional pString4 As String = "",
-                Optional pString5 As String = "", Optional pString6 As String = "", Optional pString7 As String = "", Optional pString8 As String = "",
-                Optional pString9 As String = "", Optional pString10 As String = "", Optional pString11 As String = "", Optional pBoolean As Boolean = False,
-                Optional pBoolean13 As Boolean = False, Optional pString14 As String = "", Optional pString15 As String = "", Optional pString16 As String = "",
-                Optional pString17 As String = "", Optional pObject As Object = Nothing, Optional pBoolean19 As Boolean = False, Optional pBoolean20 As Boolean = False,
-                Optional pObject21 As Object = Nothing, Optional pBoolean22 As Boolean = False, Optional pString23 As String = "", Optional pString24 As String = "",
-                Optional pObject25 As Object = Nothing, Optional ByRef pOutObj As Object = Nothing, Optional pString27 As String = "", Optional pString28 As String = "",
-                Optional pBoolean29 As Boolean = False, Optional pPage As Integer = 500, Optional pObject31 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
+        Public Function PurchaseOrderQuerySub(pVendor As String, Optional p2 As String = "", Optional pNo As String = "", Optional p4 As String = "",
+                Optional p5 As String = "", Optional p6 As String = "", Optional p7 As String = "", Optional p8 As String = "",
+                Optional p9 As String = "", Optional p10 As String = "", Optional p11 As String = "", Optional p12 As Boolean = False,
+                Optional p13 As Boolean = False, Optional p14 As String = "", Optional p15 As String = "", Optional p16 As String = "",
+                Optional p17 As String = "", Optional p18 As Object = Nothing, Optional p19 As Boolean = False, Optional p20 As Boolean = False,
+                Optional p21 As Object = Nothing, Optional p22 As Boolean = False, Optional p23 As String = "", Optional p24 As String = "",
+                Optional p25 As Object = Nothing, Optional ByRef pOutObj As Object = Nothing, Optional p27 As String = "", Optional p28 As String = "",
+                Optional p29 As Boolean = False, Optional pPage As Integer = 500, Optional p31 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lV = VendIdCond(pVendor, pOutReason)
             If lV Is Nothing Then Return False
@@ -449,10 +449,10 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         ''' <summary>Payments of the customer with the Id or reference number pRef into pCol; the first into pRet.</summary>
-        Public Function ReceivePaymentQuerySub(pTheName As String, Optional ByRef pRef As String = "", Optional pString As String = "", Optional pString4 As String = "",
-                Optional pString5 As String = "", Optional pString6 As String = "", Optional pString7 As String = "", Optional ByRef pCol As Collection = Nothing,
-                Optional pBoolean As Boolean = False, Optional pObject As Object = Nothing, Optional pString11 As String = "", Optional pString12 As String = "",
-                Optional pString13 As String = "", Optional pString14 As String = "", Optional ByRef pRet As Payment = Nothing, Optional pTCount As Integer = -3,
+        Public Function ReceivePaymentQuerySub(pTheName As String, Optional ByRef pRef As String = "", Optional p3 As String = "", Optional p4 As String = "",
+                Optional p5 As String = "", Optional p6 As String = "", Optional p7 As String = "", Optional ByRef pCol As Collection = Nothing,
+                Optional p9 As Boolean = False, Optional p10 As Object = Nothing, Optional p11 As String = "", Optional p12 As String = "",
+                Optional p13 As String = "", Optional p14 As String = "", Optional ByRef pRet As Payment = Nothing, Optional pTCount As Integer = -3,
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lCust = CustIdCond(pTheName, pOutReason)
