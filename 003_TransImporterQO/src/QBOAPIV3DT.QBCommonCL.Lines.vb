@@ -86,49 +86,49 @@ Namespace Global.QBOAPIV3DT
 
 #Region "sales lines"
         Public Function InvoiceLineAddSub(pName As String, Optional ByRef pIPPLineAR As List(Of Line) = Nothing, Optional pDate As String = "", Optional pServiceDate As String = "",
-                Optional pString As String = "", Optional pString6 As String = "", Optional pItem As String = "", Optional pBoolean As Boolean = False,
+                Optional p5 As String = "", Optional p6 As String = "", Optional pItem As String = "", Optional p8 As Boolean = False,
                 Optional ByRef pQty As String = "", Optional ByRef pPrice As String = "", Optional ByRef pAmt As String = "", Optional pDesc As String = "",
                 Optional pUOMName As String = "", Optional pDoTaxL As Boolean = False, Optional pB As String = "", Optional pShipMethod As String = "",
-                Optional pString17 As String = "", Optional pString18 As String = "", Optional pString19 As String = "", Optional pString20 As String = "",
-                Optional pClassSalesLine As String = "", Optional pString22 As String = "", Optional pGroup As Boolean = False, Optional pString24 As String = "",
-                Optional pString25 As String = "", Optional pString26 As String = "", Optional pBoolean27 As Boolean = False, Optional pString28 As String = "",
-                Optional ByRef pCFData1PerLineAR As String() = Nothing, Optional pString30 As String = "", Optional pTaxCode As String = "", Optional pString32 As String = "",
-                Optional pSearchStr As String = "", Optional pBoolean34 As Boolean = False, Optional pS As String = "", Optional pAccnt As String = "",
-                Optional pString37 As String = "", Optional pBlankLine As Boolean = False, Optional pBoolean39 As Boolean = False, Optional pObject As Object = Nothing,
-                Optional pString41 As String = "", Optional pString42 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+                Optional p17 As String = "", Optional p18 As String = "", Optional p19 As String = "", Optional p20 As String = "",
+                Optional pClassSalesLine As String = "", Optional p22 As String = "", Optional pGroup As Boolean = False, Optional p24 As String = "",
+                Optional p25 As String = "", Optional p26 As String = "", Optional p27 As Boolean = False, Optional p28 As String = "",
+                Optional ByRef pCFData1PerLineAR As String() = Nothing, Optional p30 As String = "", Optional pTaxCode As String = "", Optional p32 As String = "",
+                Optional pSearchStr As String = "", Optional p34 As Boolean = False, Optional pS As String = "", Optional pAccnt As String = "",
+                Optional p37 As String = "", Optional pBlankLine As Boolean = False, Optional p39 As Boolean = False, Optional p40 As Object = Nothing,
+                Optional p41 As String = "", Optional p42 As String = "", Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             AddSalesLine(pIPPLineAR, pItem, pQty, pPrice, pAmt, pDesc, pDoTaxL, pTaxCode, pClassSalesLine, pServiceDate, pBlankLine)
             Return True
         End Function
 
         Public Function EstimateLineAddSub(pCustomerNm As String, Optional ByRef pIPPLineAR As List(Of Line) = Nothing, Optional pSTrnsDate As String = "",
-                Optional pServiceDate As String = "", Optional pString5 As String = "", Optional pString6 As String = "", Optional pItem As String = "",
-                Optional pBoolean As Boolean = False, Optional ByRef pQtyStr As String = "", Optional pThisValStr As String = "", Optional ByRef pLineAmtStr As String = "",
-                Optional pDesc As String = "", Optional pUOMName As String = "", Optional pDoTaxL As Boolean = False, Optional pString15 As String = "",
-                Optional pString16 As String = "", Optional pString17 As String = "", Optional pString18 As String = "", Optional pString19 As String = "",
-                Optional pString20 As String = "", Optional pClassSalesLine As String = "", Optional pString22 As String = "", Optional pBoolean23 As Boolean = False,
-                Optional pString24 As String = "", Optional pString25 As String = "", Optional pString26 As String = "", Optional pBoolean27 As Boolean = False,
-                Optional pString28 As String = "", Optional pObject As Object = Nothing, Optional pString30 As String = "", Optional pTaxCode As String = "",
-                Optional pString32 As String = "", Optional pSearchStr As String = "", Optional pBoolean34 As Boolean = False, Optional pString35 As String = "",
-                Optional pString36 As String = "", Optional pString37 As String = "", Optional pBlankLine As Boolean = False, Optional pBoolean39 As Boolean = False,
-                Optional pObject40 As Object = Nothing, Optional pString41 As String = "", Optional pString42 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+                Optional pServiceDate As String = "", Optional p5 As String = "", Optional p6 As String = "", Optional pItem As String = "",
+                Optional p8 As Boolean = False, Optional ByRef pQtyStr As String = "", Optional pThisValStr As String = "", Optional ByRef pLineAmtStr As String = "",
+                Optional pDesc As String = "", Optional pUOMName As String = "", Optional pDoTaxL As Boolean = False, Optional p15 As String = "",
+                Optional p16 As String = "", Optional p17 As String = "", Optional p18 As String = "", Optional p19 As String = "",
+                Optional p20 As String = "", Optional pClassSalesLine As String = "", Optional p22 As String = "", Optional p23 As Boolean = False,
+                Optional p24 As String = "", Optional p25 As String = "", Optional p26 As String = "", Optional p27 As Boolean = False,
+                Optional p28 As String = "", Optional p29 As Object = Nothing, Optional p30 As String = "", Optional pTaxCode As String = "",
+                Optional p32 As String = "", Optional pSearchStr As String = "", Optional p34 As Boolean = False, Optional p35 As String = "",
+                Optional p36 As String = "", Optional p37 As String = "", Optional pBlankLine As Boolean = False, Optional p39 As Boolean = False,
+                Optional p40 As Object = Nothing, Optional p41 As String = "", Optional p42 As String = "", Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             AddSalesLine(pIPPLineAR, pItem, pQtyStr, pThisValStr, pLineAmtStr, pDesc, pDoTaxL, pTaxCode, pClassSalesLine, pServiceDate, pBlankLine)
             Return True
         End Function
 
         Public Function SalesReceiptLineAddSub(pName As String, Optional ByRef pIPPLineAR As List(Of Line) = Nothing, Optional pDate As String = "",
-                Optional pString As String = "", Optional pString5 As String = "", Optional pItem As String = "", Optional ByRef pQty As String = "",
+                Optional p4 As String = "", Optional p5 As String = "", Optional pItem As String = "", Optional ByRef pQty As String = "",
                 Optional ByRef pPrice As String = "", Optional ByRef pAmt As String = "", Optional pDesc As String = "", Optional pDoTaxL As Boolean = False,
-                Optional pPending As String = "", Optional pShipMethod As String = "", Optional pTemplate As String = "", Optional pString15 As String = "",
-                Optional pString16 As String = "", Optional pClass As String = "", Optional pString18 As String = "", Optional pClassSalesLine As String = "",
-                Optional pString20 As String = "", Optional pServiceDate As String = "", Optional pBoolean As Boolean = False, Optional pString23 As String = "",
-                Optional pObject As Object = Nothing, Optional ByRef pListID As String = "", Optional pTaxCode As String = "", Optional pString27 As String = "",
-                Optional pString28 As String = "", Optional pBoolean29 As Boolean = False, Optional pString30 As String = "", Optional pBoolean31 As Boolean = False,
-                Optional pString32 As String = "", Optional pSearchStr As String = "", Optional pString34 As String = "", Optional pBoolean35 As Boolean = False,
-                Optional pString36 As String = "", Optional pAccnt As String = "", Optional pString38 As String = "", Optional pString39 As String = "",
-                Optional pString40 As String = "", Optional pString41 As String = "", Optional pString42 As String = "", Optional pUOMName As String = "",
-                Optional pBoolean44 As Boolean = False, Optional pObject45 As Object = Nothing, Optional pBoolean46 As Boolean = False,
+                Optional pPending As String = "", Optional pShipMethod As String = "", Optional pTemplate As String = "", Optional p15 As String = "",
+                Optional p16 As String = "", Optional pClass As String = "", Optional p18 As String = "", Optional pClassSalesLine As String = "",
+                Optional p20 As String = "", Optional pServiceDate As String = "", Optional p22 As Boolean = False, Optional p23 As String = "",
+                Optional p24 As Object = Nothing, Optional ByRef pListID As String = "", Optional pTaxCode As String = "", Optional p27 As String = "",
+                Optional p28 As String = "", Optional p29 As Boolean = False, Optional p30 As String = "", Optional p31 As Boolean = False,
+                Optional p32 As String = "", Optional pSearchStr As String = "", Optional p34 As String = "", Optional p35 As Boolean = False,
+                Optional p36 As String = "", Optional pAccnt As String = "", Optional p38 As String = "", Optional p39 As String = "",
+                Optional p40 As String = "", Optional p41 As String = "", Optional p42 As String = "", Optional pUOMName As String = "",
+                Optional p44 As Boolean = False, Optional p45 As Object = Nothing, Optional p46 As Boolean = False,
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lL = AddSalesLine(pIPPLineAR, pItem, pQty, pPrice, pAmt, pDesc, pDoTaxL, pTaxCode, If(NonBlank(pClass), pClassSalesLine), pServiceDate, False)
@@ -139,12 +139,12 @@ Namespace Global.QBOAPIV3DT
 
         Public Function CreditMemoLineAddSub(ByRef pIPPLineAR As List(Of Line), Optional pName As String = "", Optional pDate As String = "", Optional pServiceDate As String = "",
                 Optional pItem As String = "", Optional ByRef pQty As String = "", Optional ByRef pPrice As String = "", Optional ByRef pAmt As String = "",
-                Optional pDesc As String = "", Optional pDoTaxL As Boolean = False, Optional pString As String = "", Optional pPending As String = "",
+                Optional pDesc As String = "", Optional pDoTaxL As Boolean = False, Optional p11 As String = "", Optional pPending As String = "",
                 Optional pShipMethod As String = "", Optional pTemplate As String = "", Optional pRep As String = "", Optional pClass As String = "",
-                Optional pString17 As String = "", Optional pString18 As String = "", Optional pString19 As String = "", Optional pGroup As Boolean = False,
-                Optional pPONum As String = "", Optional pString22 As String = "", Optional ByRef pListID As String = "", Optional pBoolean As Boolean = False,
-                Optional pDescription As String = "", Optional pObject As Object = Nothing, Optional ByRef pItemListID As String = "", Optional pTaxCode As String = "",
-                Optional pString29 As String = "", Optional pString30 As String = "", Optional pString31 As String = "", Optional pBoolean32 As Boolean = False,
+                Optional p17 As String = "", Optional p18 As String = "", Optional p19 As String = "", Optional pGroup As Boolean = False,
+                Optional pPONum As String = "", Optional p22 As String = "", Optional ByRef pListID As String = "", Optional p24 As Boolean = False,
+                Optional pDescription As String = "", Optional p26 As Object = Nothing, Optional ByRef pItemListID As String = "", Optional pTaxCode As String = "",
+                Optional p29 As String = "", Optional p30 As String = "", Optional p31 As String = "", Optional pAllowBlankRefNo As Boolean = False,
                 Optional pUOMName As String = "", Optional ByRef pMyTransLineObj As Object = Nothing, Optional pInventorySite As String = "",
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
@@ -159,9 +159,9 @@ Namespace Global.QBOAPIV3DT
         Public Function TrnsSalesTaxLineAddSub(pATransObject As Object, Optional pCust As String = "", Optional pDate As String = "", Optional pItem As String = "",
                 Optional ByRef pQty As String = "", Optional ByRef pPrice As String = "", Optional ByRef pAmt As String = "", Optional pDesc As String = "",
                 Optional pDoTax As Boolean = False, Optional pPending As String = "", Optional pShipMethod As String = "", Optional pTemplate As String = "",
-                Optional pRep As String = "", Optional pClass As String = "", Optional ByRef pClassListID As String = "", Optional pString As String = "",
-                Optional pString17 As String = "", Optional pServiceDate As String = "", Optional pGroup As Boolean = False, Optional pString20 As String = "",
-                Optional pBoolean As Boolean = False, Optional pPONum As String = "", Optional pString23 As String = "") As Boolean
+                Optional pRep As String = "", Optional pClass As String = "", Optional ByRef pClassListID As String = "", Optional p16 As String = "",
+                Optional p17 As String = "", Optional pServiceDate As String = "", Optional pGroup As Boolean = False, Optional p20 As String = "",
+                Optional p21 As Boolean = False, Optional pPONum As String = "", Optional p23 As String = "") As Boolean
             Dim lTx = TryCast(pATransObject, Transaction)
             If lTx Is Nothing Then Return False
             If lTx.TxnTaxDetail Is Nothing Then lTx.TxnTaxDetail = New TxnTaxDetail
@@ -175,37 +175,37 @@ Namespace Global.QBOAPIV3DT
 
 #Region "purchase lines"
         Public Function PurchaseLineAddSub(ByRef pIPPLineAR As List(Of Line), Optional pVendor As String = "", Optional pSTrnsDate As String = "", Optional pItem As String = "",
-                Optional pString As String = "", Optional ByRef pQtyStr As String = "", Optional ByRef pCostStr As String = "", Optional ByRef pLineAmtStr As String = "",
-                Optional pDesc As String = "", Optional pCustNm As String = "", Optional pString11 As String = "", Optional pClassPurchaseLine As String = "",
-                Optional pString13 As String = "", Optional pColHHH As String = "", Optional pAccount As String = "", Optional pTmpStrA2 As String = "",
-                Optional pLineTax As String = "", Optional pTmpTax As String = "", Optional pObject As Object = Nothing, Optional ByRef pItemAdd As Object = Nothing,
-                Optional pBoolean As Boolean = False, Optional pF As Boolean = False, Optional pBoolean23 As Boolean = False, Optional ByRef pHdrAdd As Object = Nothing,
+                Optional p5 As String = "", Optional ByRef pQtyStr As String = "", Optional ByRef pCostStr As String = "", Optional ByRef pLineAmtStr As String = "",
+                Optional pDesc As String = "", Optional pCustNm As String = "", Optional p11 As String = "", Optional pClassPurchaseLine As String = "",
+                Optional p13 As String = "", Optional pColHHH As String = "", Optional pAccount As String = "", Optional pTmpStrA2 As String = "",
+                Optional pLineTax As String = "", Optional pTmpTax As String = "", Optional p19 As Object = Nothing, Optional ByRef pItemAdd As Object = Nothing,
+                Optional p21 As Boolean = False, Optional pF As Boolean = False, Optional p23 As Boolean = False, Optional ByRef pHdrAdd As Object = Nothing,
                 Optional pTmpStrA As String = "", Optional ByRef pOutReason As String = "") As Boolean
             Return AddExpenseLine(pIPPLineAR, pItem, pQtyStr, pCostStr, pLineAmtStr, pDesc, pCustNm, pClassPurchaseLine, pAccount, If(NonBlank(pLineTax), pTmpTax), pOutReason)
         End Function
 
         Public Function CreditCardCreditLineAddSub(ByRef pIPPLineAR As List(Of Line), Optional pCustomerNm As String = "", Optional pSDate As String = "", Optional pItem As String = "",
-                Optional pString As String = "", Optional ByRef pQtyStr As String = "", Optional ByRef pCostStr As String = "", Optional ByRef pLineAmtStr As String = "",
-                Optional pDesc As String = "", Optional pString10 As String = "", Optional pString11 As String = "", Optional pClassCreditCardLine As String = "",
-                Optional pString13 As String = "", Optional pString14 As String = "", Optional pAccnt As String = "", Optional pString16 As String = "",
-                Optional pString17 As String = "", Optional pString18 As String = "", Optional pObject As Object = Nothing, Optional pObject20 As Object = Nothing,
-                Optional pBoolean As Boolean = False, Optional pBoolean22 As Boolean = False, Optional pBoolean23 As Boolean = False, Optional pObject24 As Object = Nothing,
+                Optional p5 As String = "", Optional ByRef pQtyStr As String = "", Optional ByRef pCostStr As String = "", Optional ByRef pLineAmtStr As String = "",
+                Optional pDesc As String = "", Optional p10 As String = "", Optional p11 As String = "", Optional pClassCreditCardLine As String = "",
+                Optional p13 As String = "", Optional p14 As String = "", Optional pAccnt As String = "", Optional p16 As String = "",
+                Optional p17 As String = "", Optional p18 As String = "", Optional p19 As Object = Nothing, Optional p20 As Object = Nothing,
+                Optional p21 As Boolean = False, Optional p22 As Boolean = False, Optional p23 As Boolean = False, Optional p24 As Object = Nothing,
                 Optional pNud As String = "", Optional ByRef pOutReason As String = "") As Boolean
             Return AddExpenseLine(pIPPLineAR, pItem, pQtyStr, pCostStr, pLineAmtStr, pDesc, pCustomerNm, pClassCreditCardLine, pAccnt, "", pOutReason)
         End Function
 
         Public Function ExpenseLineAddSub(ByRef pAmt As String, Optional ByRef pIPPLineAR As List(Of Line) = Nothing, Optional pDesc As String = "",
-                Optional pExpenseAccountName As String = "", Optional pString As String = "", Optional pClass As String = "", Optional pString7 As String = "",
-                Optional pCustomerNm As String = "", Optional pString9 As String = "", Optional pString10 As String = "", Optional pString11 As String = "",
-                Optional pString12 As String = "", Optional ByRef pHdrAdd As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
+                Optional pExpenseAccountName As String = "", Optional p5 As String = "", Optional pClass As String = "", Optional p7 As String = "",
+                Optional pCustomerNm As String = "", Optional p9 As String = "", Optional p10 As String = "", Optional p11 As String = "",
+                Optional p12 As String = "", Optional ByRef pHdrAdd As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
             Return AddExpenseLine(pIPPLineAR, "", "", "", pAmt, pDesc, pCustomerNm, pClass, pExpenseAccountName, "", pOutReason)
         End Function
 
-        Public Function ItemLineAddSub(pItem As String, Optional ByRef pIPPLineAR As List(Of Line) = Nothing, Optional pString As String = "", Optional ByRef pQty As String = "",
-                Optional ByRef pAmt As String = "", Optional pDesc As String = "", Optional pString7 As String = "", Optional pClass As String = "",
-                Optional pString9 As String = "", Optional pString10 As String = "", Optional pString11 As String = "", Optional pString12 As String = "",
-                Optional pGroup As Boolean = False, Optional pString14 As String = "", Optional pString15 As String = "", Optional pString16 As String = "",
-                Optional pString17 As String = "", Optional pBoolean As Boolean = False, Optional ByRef pTrnsAddObj As Object = Nothing, Optional pString20 As String = "") As Boolean
+        Public Function ItemLineAddSub(pItem As String, Optional ByRef pIPPLineAR As List(Of Line) = Nothing, Optional p3 As String = "", Optional ByRef pQty As String = "",
+                Optional ByRef pAmt As String = "", Optional pDesc As String = "", Optional p7 As String = "", Optional pClass As String = "",
+                Optional p9 As String = "", Optional p10 As String = "", Optional p11 As String = "", Optional p12 As String = "",
+                Optional pGroup As Boolean = False, Optional p14 As String = "", Optional p15 As String = "", Optional p16 As String = "",
+                Optional p17 As String = "", Optional p18 As Boolean = False, Optional ByRef pTrnsAddObj As Object = Nothing, Optional p20 As String = "") As Boolean
             If NonBlank(pItem) Is Nothing Then Return False
             Return AddExpenseLine(pIPPLineAR, pItem, pQty, "", pAmt, pDesc, "", pClass, "", "", "")
         End Function
@@ -215,11 +215,11 @@ Namespace Global.QBOAPIV3DT
         ''' <summary>Appends a journal entry line: a negative amount (or "Credit" in pDebitCredit) credits the account, else it is debited;
         ''' the entity (customer, vendor or employee by Id or name) and class are set when given.</summary>
         Public Function JournalEntryLineAddSub(pTXAmount As String, Optional ByRef pIPPLineAR As List(Of Line) = Nothing, Optional pAccount As String = "",
-                Optional pString As String = "", Optional pSDate As String = "", Optional pDesc As String = "", Optional pEntity As String = "",
-                Optional pString8 As String = "", Optional pString9 As String = "", Optional pRefnum As String = "", Optional pClassName As String = "",
-                Optional pString12 As String = "", Optional pDebitCredit As String = "", Optional ByRef pJournalEntryAdd As JournalEntry = Nothing,
-                Optional pGetTransStr As String = "", Optional pString16 As String = "", Optional pBoolean As Boolean = False, Optional pString18 As String = "",
-                Optional pString19 As String = "", Optional pString20 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+                Optional p4 As String = "", Optional pSDate As String = "", Optional pDesc As String = "", Optional pEntity As String = "",
+                Optional p8 As String = "", Optional p9 As String = "", Optional pRefnum As String = "", Optional pClassName As String = "",
+                Optional p12 As String = "", Optional pDebitCredit As String = "", Optional ByRef pJournalEntryAdd As JournalEntry = Nothing,
+                Optional pGetTransStr As String = "", Optional p16 As String = "", Optional p17 As Boolean = False, Optional p18 As String = "",
+                Optional p19 As String = "", Optional p20 As String = "", Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If pIPPLineAR Is Nothing Then pIPPLineAR = New List(Of Line)
             Dim lAmt = Amt(pTXAmount)
@@ -259,13 +259,13 @@ Namespace Global.QBOAPIV3DT
         ''' <summary>Appends a payment line applying the amount (p19, else p8) to the invoice pTxnID; without an invoice the amount stays
         ''' unapplied and no line is added.</summary>
         Public Function ReceivePaymentLineAddSub(ByRef pIPPLineAR As List(Of Line), Optional ByRef pReceivePaymentAdd As Payment = Nothing, Optional pCustName As String = "",
-                Optional pString As String = "", Optional pTrnsDate As String = "", Optional pUsePaymentARAccnt As String = "", Optional pString7 As String = "",
-                Optional ByRef pAmt As String = "", Optional ByRef pAmt9 As String = "", Optional pString10 As String = "", Optional pBoolean As Boolean = False,
-                Optional pString12 As String = "", Optional pPayMemo As String = "", Optional pString14 As String = "", Optional pBoolean15 As Boolean = False,
-                Optional pRefNo As String = "", Optional pObject As Object = Nothing, Optional pBoolean18 As Boolean = False, Optional ByRef pAmt19 As String = "",
-                Optional pString20 As String = "", Optional pString21 As String = "", Optional pBoolean22 As Boolean = False, Optional pPaymentMethod As String = "",
-                Optional pAccnt2 As String = "", Optional pString25 As String = "", Optional ByRef pTxnID As String = "", Optional pObject27 As Object = Nothing,
-                Optional pBoolean28 As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
+                Optional p4 As String = "", Optional pTrnsDate As String = "", Optional pUsePaymentARAccnt As String = "", Optional p7 As String = "",
+                Optional ByRef pAmt As String = "", Optional ByRef pAmt9 As String = "", Optional p10 As String = "", Optional p11 As Boolean = False,
+                Optional p12 As String = "", Optional pPayMemo As String = "", Optional p14 As String = "", Optional p15 As Boolean = False,
+                Optional pRefNo As String = "", Optional p17 As Object = Nothing, Optional p18 As Boolean = False, Optional ByRef pAmt19 As String = "",
+                Optional p20 As String = "", Optional p21 As String = "", Optional p22 As Boolean = False, Optional pPaymentMethod As String = "",
+                Optional pAccnt2 As String = "", Optional p25 As String = "", Optional ByRef pTxnID As String = "", Optional p27 As Object = Nothing,
+                Optional p28 As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If pIPPLineAR Is Nothing Then pIPPLineAR = New List(Of Line)
             If NonBlank(pTxnID) Is Nothing Then Return True
