@@ -11,9 +11,9 @@ Namespace Global.QBOAPIV3DT
 
         ''' <summary>Adds the account of type pType (or of the type named in pAType), returns it in pAccountRet and caches it.</summary>
         Public Function AccountAddSub(pName As String, Optional ByRef pType As AccountTypeEnum = CType(0, AccountTypeEnum), Optional pAccNum As String = "",
-                Optional pDesc As String = "", Optional pString As String = "", Optional pString6 As String = "", Optional ByRef pAType As String = "",
-                Optional pString8 As String = "", Optional pString9 As String = "", Optional pString10 As String = "", Optional ByRef pAccountRet As Account = Nothing,
-                Optional pString12 As String = "", Optional pString13 As String = "", Optional pBoolean As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
+                Optional pDesc As String = "", Optional p5 As String = "", Optional p6 As String = "", Optional ByRef pAType As String = "",
+                Optional p8 As String = "", Optional p9 As String = "", Optional p10 As String = "", Optional ByRef pAccountRet As Account = Nothing,
+                Optional p12 As String = "", Optional p13 As String = "", Optional p14 As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If If(pName, "").Trim = "" Then pOutReason = "Account name is blank" : Return False
             Dim lT As AccountTypeEnum = pType
@@ -28,21 +28,21 @@ Namespace Global.QBOAPIV3DT
         ''' <summary>Adds the customer (name, phones, e-mail, address, fax, web site, contact, terms, account number, tax and resale numbers),
         ''' caches it and sets the program's CustomerRet and ListID.</summary>
         Public Function CustomerAddSub(pName As String, Optional pPhone1 As String = "", Optional pEmlAddr As String = "", Optional pPhone4 As String = "",
-                Optional pString As String = "", Optional pString6 As String = "", Optional pAddrLine4 As String = "", Optional pObject As Object = Nothing,
-                Optional pObject9 As Object = Nothing, Optional pCityStr As String = "", Optional pStateStr As String = "", Optional pObject12 As Object = Nothing,
-                Optional pZipStr As String = "", Optional ByRef pBAddrAR As String() = Nothing, Optional pObject15 As Object = Nothing, Optional pCountryStr As String = "",
-                Optional pObject17 As Object = Nothing, Optional pObject18 As Object = Nothing, Optional pFaxStr As String = "", Optional pWebStr As String = "",
-                Optional pContactStr As String = "", Optional pObject22 As Object = Nothing, Optional pAltPhoneStr As String = "", Optional pObject24 As Object = Nothing,
-                Optional pBoolean As Boolean = False, Optional pBoolean26 As Boolean = False, Optional pObject27 As Object = Nothing, Optional pObject28 As Object = Nothing,
-                Optional pTerms As String = "", Optional pObject30 As Object = Nothing, Optional pObject31 As Object = Nothing, Optional pObject32 As Object = Nothing,
-                Optional pAcctNumStr As String = "", Optional pString34 As String = "", Optional pString35 As String = "", Optional pString36 As String = "",
-                Optional pMinValue As Date = Nothing, Optional pTaxIdStr As String = "", Optional pResaleNumStr As String = "", Optional pObject40 As Object = Nothing,
-                Optional pString41 As String = "", Optional pString42 As String = "", Optional pString43 As String = "", Optional pString44 As String = "",
-                Optional pString45 As String = "", Optional pString46 As String = "", Optional pString47 As String = "", Optional pString48 As String = "",
-                Optional pString49 As String = "", Optional pString50 As String = "", Optional pString51 As String = "", Optional pObject52 As Object = Nothing,
-                Optional pBoolean53 As Boolean = False, Optional pBoolean54 As Boolean = False, Optional pBoolean55 As Boolean = False, Optional pString56 As String = "",
-                Optional pString57 As String = "", Optional pString58 As String = "", Optional pString59 As String = "", Optional pInteger As Integer = -49,
-                Optional pString61 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+                Optional p5 As String = "", Optional p6 As String = "", Optional pAddrLine4 As String = "", Optional p8 As Object = Nothing,
+                Optional p9 As Object = Nothing, Optional pCityStr As String = "", Optional pStateStr As String = "", Optional p12 As Object = Nothing,
+                Optional pZipStr As String = "", Optional ByRef pBAddrAR As String() = Nothing, Optional p15 As Object = Nothing, Optional pCountryStr As String = "",
+                Optional p17 As Object = Nothing, Optional p18 As Object = Nothing, Optional pFaxStr As String = "", Optional pWebStr As String = "",
+                Optional pContactStr As String = "", Optional p22 As Object = Nothing, Optional pAltPhoneStr As String = "", Optional p24 As Object = Nothing,
+                Optional p25 As Boolean = False, Optional p26 As Boolean = False, Optional p27 As Object = Nothing, Optional p28 As Object = Nothing,
+                Optional pTerms As String = "", Optional p30 As Object = Nothing, Optional p31 As Object = Nothing, Optional p32 As Object = Nothing,
+                Optional pAcctNumStr As String = "", Optional p34 As String = "", Optional p35 As String = "", Optional p36 As String = "",
+                Optional pMinValue As Date = Nothing, Optional pTaxIdStr As String = "", Optional pResaleNumStr As String = "", Optional p40 As Object = Nothing,
+                Optional p41 As String = "", Optional p42 As String = "", Optional p43 As String = "", Optional p44 As String = "",
+                Optional p45 As String = "", Optional p46 As String = "", Optional p47 As String = "", Optional p48 As String = "",
+                Optional p49 As String = "", Optional p50 As String = "", Optional p51 As String = "", Optional p52 As Object = Nothing,
+                Optional p53 As Boolean = False, Optional p54 As Boolean = False, Optional p55 As Boolean = False, Optional p56 As String = "",
+                Optional p57 As String = "", Optional p58 As String = "", Optional p59 As String = "", Optional p60 As Integer = -49,
+                Optional p61 As String = "", Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             If If(pName, "").Trim = "" Then pOutReason = "Customer name is blank" : Return False
             Dim lC As New Customer With {.DisplayName = pName.Trim}
@@ -101,14 +101,14 @@ Namespace Global.QBOAPIV3DT
 
         ''' <summary>Adds the vendor, returns it in pVendorRet (with its Id and SyncToken) and caches it.</summary>
         Public Function VendorAddSub(pVendorName As String, Optional pPhone1 As String = "", Optional pEmlAddr As String = "", Optional pPhone4 As String = "",
-                Optional pTCrLimit As String = "", Optional pString As String = "", Optional pTcustField4 As String = "", Optional pAddrLine4 As String = "",
-                Optional pObject As Object = Nothing, Optional pObject10 As Object = Nothing, Optional pCityStr As String = "", Optional pStateStr As String = "",
-                Optional pObject13 As Object = Nothing, Optional pObject14 As Object = Nothing, Optional pZipStr As String = "", Optional ByRef pNoteLines As String() = Nothing,
-                Optional pCountryStr As String = "", Optional pObject18 As Object = Nothing, Optional pObject19 As Object = Nothing, Optional pFaxStr As String = "",
-                Optional pWebStr As String = "", Optional pObject22 As Object = Nothing, Optional pObject23 As Object = Nothing, Optional pBoolean As Boolean = False,
-                Optional pBoolean25 As Boolean = False, Optional pObject26 As Object = Nothing, Optional pObject27 As Object = Nothing, Optional pTerms As String = "",
-                Optional pObject29 As Object = Nothing, Optional pObject30 As Object = Nothing, Optional pTPTel As String = "", Optional pAcctNumStr As String = "",
-                Optional pString33 As String = "", Optional pMinValue As Object = Nothing, Optional pTcustField3 As String = "", Optional pString36 As String = "",
+                Optional pTCrLimit As String = "", Optional p6 As String = "", Optional pTcustField4 As String = "", Optional pAddrLine4 As String = "",
+                Optional p9 As Object = Nothing, Optional p10 As Object = Nothing, Optional pCityStr As String = "", Optional pStateStr As String = "",
+                Optional p13 As Object = Nothing, Optional p14 As Object = Nothing, Optional pZipStr As String = "", Optional ByRef pNoteLines As String() = Nothing,
+                Optional pCountryStr As String = "", Optional p18 As Object = Nothing, Optional p19 As Object = Nothing, Optional pFaxStr As String = "",
+                Optional pWebStr As String = "", Optional p22 As Object = Nothing, Optional p23 As Object = Nothing, Optional p24 As Boolean = False,
+                Optional p25 As Boolean = False, Optional p26 As Object = Nothing, Optional p27 As Object = Nothing, Optional pTerms As String = "",
+                Optional p29 As Object = Nothing, Optional p30 As Object = Nothing, Optional pTPTel As String = "", Optional pAcctNumStr As String = "",
+                Optional p33 As String = "", Optional pMinValue As Object = Nothing, Optional pTcustField3 As String = "", Optional p36 As String = "",
                 Optional ByRef pTaxIdStr As Object = Nothing, Optional ByRef pVendorRet As Object = Nothing, Optional ByRef pEditSequence As String = "",
                 Optional ByRef pVendorAdd As Object = Nothing, Optional ByRef pAddObj As Object = Nothing, Optional pUseCustTaxCode As String = "",
                 Optional pUseCustTaxItem As String = "", Optional pTCountry As String = "", Optional pTcustField5 As String = "", Optional pOutReason As String = "",
@@ -144,17 +144,17 @@ Namespace Global.QBOAPIV3DT
         ''' <summary>Changes the vendor with that Id and SyncToken: the given name, tax id, note, address, account number, terms, phones and
         ''' e-mail replace the stored ones (blank ones are left as they are).</summary>
         Public Function VendorModSub(ByRef pListID As String, Optional ByRef pEditSequence As String = "", Optional pTPName As String = "", Optional pTTaxIDNum As String = "",
-                Optional pTPayMeth As String = "", Optional pTNote As String = "", Optional pTCrLimit As String = "", Optional pString As String = "",
-                Optional pTcustField2 As String = "", Optional pTCustField1 As String = "", Optional pObject As Object = Nothing, Optional pObject12 As Object = Nothing,
-                Optional pTAddress1 As String = "", Optional pTCity As String = "", Optional pObject15 As Object = Nothing, Optional pObject16 As Object = Nothing,
-                Optional pTState As String = "", Optional ByRef pBAddrAR As String() = Nothing, Optional pTZip As String = "", Optional pObject20 As Object = Nothing,
-                Optional pObject21 As Object = Nothing, Optional pTBankAcct As String = "", Optional pTAcctNum As String = "", Optional pObject24 As Object = Nothing,
-                Optional pObject25 As Object = Nothing, Optional pObject26 As Object = Nothing, Optional pBoolean As Boolean = False, Optional pObject28 As Object = Nothing,
-                Optional pObject29 As Object = Nothing, Optional pTerms As String = "", Optional pObject31 As Object = Nothing, Optional pObject32 As Object = Nothing,
-                Optional pTPTel As String = "", Optional pTEMailAddr As String = "", Optional pString35 As String = "", Optional pMinValue As Date = Nothing,
-                Optional pTcustField3 As String = "", Optional pString38 As String = "", Optional pTPTel2 As String = "", Optional pObject40 As Object = Nothing,
-                Optional pTheAddOrModVendErr As String = "", Optional pString42 As String = "", Optional pObject43 As Object = Nothing, Optional pString44 As String = "",
-                Optional pString45 As String = "", Optional pTCountry As String = "", Optional pTcustField5 As String = "", Optional pBoolean48 As Boolean = False,
+                Optional pTPayMeth As String = "", Optional pTNote As String = "", Optional pTCrLimit As String = "", Optional p8 As String = "",
+                Optional pTcustField2 As String = "", Optional pTCustField1 As String = "", Optional p11 As Object = Nothing, Optional p12 As Object = Nothing,
+                Optional pTAddress1 As String = "", Optional pTCity As String = "", Optional p15 As Object = Nothing, Optional p16 As Object = Nothing,
+                Optional pTState As String = "", Optional ByRef pBAddrAR As String() = Nothing, Optional pTZip As String = "", Optional p20 As Object = Nothing,
+                Optional p21 As Object = Nothing, Optional pTBankAcct As String = "", Optional pTAcctNum As String = "", Optional p24 As Object = Nothing,
+                Optional p25 As Object = Nothing, Optional p26 As Object = Nothing, Optional p27 As Boolean = False, Optional p28 As Object = Nothing,
+                Optional p29 As Object = Nothing, Optional pTerms As String = "", Optional p31 As Object = Nothing, Optional p32 As Object = Nothing,
+                Optional pTPTel As String = "", Optional pTEMailAddr As String = "", Optional p35 As String = "", Optional pMinValue As Date = Nothing,
+                Optional pTcustField3 As String = "", Optional p38 As String = "", Optional pTPTel2 As String = "", Optional p40 As Object = Nothing,
+                Optional pTheAddOrModVendErr As String = "", Optional p42 As String = "", Optional p43 As Object = Nothing, Optional p44 As String = "",
+                Optional p45 As String = "", Optional pTCountry As String = "", Optional pTcustField5 As String = "", Optional p48 As Boolean = False,
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lL = Qry(Of Vendor)("SELECT * FROM Vendor WHERE Id = '" & Esc(pListID) & "'", pOutReason)
@@ -184,15 +184,15 @@ Namespace Global.QBOAPIV3DT
         ''' <summary>Adds the employee (display name p8 or p2; with p8 given p3-p5 are family, given and middle name, else phone, e-mail and
         ''' phone), address, account number as employee number; returns it in pEmployeeRet and caches it.</summary>
         Public Function EmployeeAddSub(ByRef pEmployeeRet As Employee, Optional pName As String = "", Optional pPhone1 As String = "", Optional pEmlAddr As String = "",
-                Optional pPhone5 As String = "", Optional pString As String = "", Optional pString7 As String = "", Optional pNewName As String = "",
-                Optional pObject As Object = Nothing, Optional pObject10 As Object = Nothing, Optional pObject11 As Object = Nothing, Optional pCityStr As String = "",
-                Optional pStateStr As String = "", Optional pObject14 As Object = Nothing, Optional pZipStr As String = "", Optional ByRef pBAddrAR As String() = Nothing,
-                Optional pCountryStr As String = "", Optional pObject18 As Object = Nothing, Optional pObject19 As Object = Nothing, Optional pObject20 As Object = Nothing,
-                Optional pObject21 As Object = Nothing, Optional pObject22 As Object = Nothing, Optional pObject23 As Object = Nothing, Optional pObject24 As Object = Nothing,
-                Optional pBoolean As Boolean = False, Optional pBoolean26 As Boolean = False, Optional pObject27 As Object = Nothing, Optional pObject28 As Object = Nothing,
-                Optional pObject29 As Object = Nothing, Optional pObject30 As Object = Nothing, Optional pObject31 As Object = Nothing, Optional pObject32 As Object = Nothing,
-                Optional pObject33 As Object = Nothing, Optional pString34 As String = "", Optional pMinValue As Date = Nothing, Optional pAcctNumStr As String = "",
-                Optional pString37 As String = "", Optional pString38 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+                Optional pPhone5 As String = "", Optional p6 As String = "", Optional p7 As String = "", Optional pNewName As String = "",
+                Optional p9 As Object = Nothing, Optional p10 As Object = Nothing, Optional p11 As Object = Nothing, Optional pCityStr As String = "",
+                Optional pStateStr As String = "", Optional p14 As Object = Nothing, Optional pZipStr As String = "", Optional ByRef pBAddrAR As String() = Nothing,
+                Optional pCountryStr As String = "", Optional p18 As Object = Nothing, Optional p19 As Object = Nothing, Optional p20 As Object = Nothing,
+                Optional p21 As Object = Nothing, Optional p22 As Object = Nothing, Optional p23 As Object = Nothing, Optional p24 As Object = Nothing,
+                Optional p25 As Boolean = False, Optional p26 As Boolean = False, Optional p27 As Object = Nothing, Optional p28 As Object = Nothing,
+                Optional p29 As Object = Nothing, Optional p30 As Object = Nothing, Optional p31 As Object = Nothing, Optional p32 As Object = Nothing,
+                Optional p33 As Object = Nothing, Optional p34 As String = "", Optional pMinValue As Date = Nothing, Optional pAcctNumStr As String = "",
+                Optional p37 As String = "", Optional p38 As String = "", Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lE As New Employee With {.PrimaryAddr = If(Addr(pBAddrAR), Addr(Nothing, pCityStr, pStateStr, pZipStr, pCountryStr)), .EmployeeNumber = NonBlank(pAcctNumStr)}
             If NonBlank(pNewName) IsNot Nothing Then
@@ -230,11 +230,11 @@ Namespace Global.QBOAPIV3DT
             Return lI
         End Function
 
-        Public Function ItemInventoryAddSub(pMyItem As String, Optional pString As String = "", Optional pDesc As String = "", Optional pString4 As String = "",
-                Optional ByRef pPrice As String = "", Optional pAI As String = "", Optional pString7 As String = "", Optional pAC As String = "", Optional pString9 As String = "",
-                Optional pAA As String = "", Optional pString11 As String = "", Optional pString12 As String = "", Optional pString13 As String = "", Optional ByRef pCost As String = "",
-                Optional pString15 As String = "", Optional pMyStartDate As String = "", Optional pObject As Object = Nothing, Optional pString18 As String = "",
-                Optional pString19 As String = "", Optional pTheSKU As String = "", Optional pMyTaxCode As String = "", Optional pBoolean As Boolean = False,
+        Public Function ItemInventoryAddSub(pMyItem As String, Optional p2 As String = "", Optional pDesc As String = "", Optional p4 As String = "",
+                Optional ByRef pPrice As String = "", Optional pAI As String = "", Optional p7 As String = "", Optional pAC As String = "", Optional p9 As String = "",
+                Optional pAA As String = "", Optional p11 As String = "", Optional p12 As String = "", Optional p13 As String = "", Optional ByRef pCost As String = "",
+                Optional p15 As String = "", Optional pMyStartDate As String = "", Optional p17 As Object = Nothing, Optional p18 As String = "",
+                Optional p19 As String = "", Optional pTheSKU As String = "", Optional pMyTaxCode As String = "", Optional p22 As Boolean = False,
                 Optional ByRef pOutReason As String = "") As Boolean
             Dim lI = NewItem(ItemTypeEnum.Inventory, pMyItem, pDesc, pDesc, pPrice, pCost, pAI, pAC, pAA, pTheSKU, pMyTaxCode, pOutReason)
             lI.TrackQtyOnHand = True : lI.TrackQtyOnHandSpecified = True
@@ -244,21 +244,21 @@ Namespace Global.QBOAPIV3DT
             Return SendItem(lI, pOutReason) IsNot Nothing
         End Function
 
-        Public Function ItemNonInventoryAddSub(pMyItem As String, Optional pMyItemExp As String = "", Optional pDesc As String = "", Optional pString As String = "",
-                Optional ByRef pPriceStr As String = "", Optional pAI As String = "", Optional pString7 As String = "", Optional pAE As String = "", Optional pString9 As String = "",
-                Optional pString10 As String = "", Optional pString11 As String = "", Optional ByRef pCost As String = "", Optional pObject As Object = Nothing,
-                Optional pString14 As String = "", Optional pString15 As String = "", Optional pTheSKU As String = "", Optional pMyTaxCode As String = "",
-                Optional pBoolean As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
+        Public Function ItemNonInventoryAddSub(pMyItem As String, Optional pMyItemExp As String = "", Optional pDesc As String = "", Optional p4 As String = "",
+                Optional ByRef pPriceStr As String = "", Optional pAI As String = "", Optional p7 As String = "", Optional pAE As String = "", Optional p9 As String = "",
+                Optional p10 As String = "", Optional p11 As String = "", Optional ByRef pCost As String = "", Optional p13 As Object = Nothing,
+                Optional p14 As String = "", Optional p15 As String = "", Optional pTheSKU As String = "", Optional pMyTaxCode As String = "",
+                Optional p18 As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
             Return SendItem(NewItem(ItemTypeEnum.NonInventory, pMyItem, pDesc, If(NonBlank(pMyItemExp), pDesc), pPriceStr, pCost, pAI, pAE, "", pTheSKU, pMyTaxCode, pOutReason),
                             pOutReason) IsNot Nothing
         End Function
 
         Public Function ItemServiceAddSub(pMyItem As String, Optional pDesc As String = "", Optional ByRef pPrice As String = "", Optional pAI As String = "",
-                Optional pString As String = "", Optional pAE As String = "", Optional pString7 As String = "", Optional pString8 As String = "", Optional pString9 As String = "",
-                Optional pMyItemExp As String = "", Optional pDesc11 As String = "", Optional pString12 As String = "", Optional ByRef pCost As String = "",
-                Optional pVendor As String = "", Optional ByRef pItemServiceRet As Item = Nothing, Optional pMyTaxCode As String = "", Optional pString17 As String = "",
-                Optional pUOM As String = "", Optional pString19 As String = "", Optional pString20 As String = "", Optional pString21 As String = "",
-                Optional pTheSKU As String = "", Optional pBoolean As Boolean = False, Optional pString24 As String = "", Optional pString25 As String = "",
+                Optional p5 As String = "", Optional pAE As String = "", Optional p7 As String = "", Optional p8 As String = "", Optional p9 As String = "",
+                Optional pMyItemExp As String = "", Optional pDesc11 As String = "", Optional p12 As String = "", Optional ByRef pCost As String = "",
+                Optional pVendor As String = "", Optional ByRef pItemServiceRet As Item = Nothing, Optional pMyTaxCode As String = "", Optional p17 As String = "",
+                Optional pUOM As String = "", Optional p19 As String = "", Optional p20 As String = "", Optional p21 As String = "",
+                Optional pTheSKU As String = "", Optional p23 As Boolean = False, Optional p24 As String = "", Optional p25 As String = "",
                 Optional ByRef pOutReason As String = "") As Boolean
             pItemServiceRet = SendItem(NewItem(ItemTypeEnum.Service, pMyItem, pDesc, If(NonBlank(pMyItemExp), pDesc11), pPrice, pCost, pAI, pAE, "", pTheSKU, pMyTaxCode,
                                                pOutReason), pOutReason)
@@ -284,9 +284,9 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
-        Public Function ItemInventoryModSub(ByRef pItemPriceStr As String, Optional ByRef pItemCostStr As String = "", Optional pString As String = "",
-                Optional pString4 As String = "", Optional pString5 As String = "", Optional pString6 As String = "", Optional pString7 As String = "",
-                Optional pObject As Object = Nothing, Optional pString9 As String = "", Optional pString10 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+        Public Function ItemInventoryModSub(ByRef pItemPriceStr As String, Optional ByRef pItemCostStr As String = "", Optional p3 As String = "",
+                Optional p4 As String = "", Optional p5 As String = "", Optional p6 As String = "", Optional p7 As String = "",
+                Optional p8 As Object = Nothing, Optional p9 As String = "", Optional p10 As String = "", Optional ByRef pOutReason As String = "") As Boolean
             Return ItemModSub(pItemPriceStr, pItemCostStr, pOutReason)
         End Function
 
@@ -294,12 +294,12 @@ Namespace Global.QBOAPIV3DT
             Return ItemModSub(pItemPriceStr, pItemCostStr, pOutReason)
         End Function
 
-        Public Function ItemServiceModSub(ByRef pItemPriceStr As String, Optional ByRef pItemCostStr As String = "", Optional pString As String = "",
-                Optional pString4 As String = "", Optional pString5 As String = "", Optional pString6 As String = "", Optional pString7 As String = "",
-                Optional pString8 As String = "", Optional pString9 As String = "", Optional pString10 As String = "", Optional pString11 As String = "",
-                Optional pString12 As String = "", Optional pString13 As String = "", Optional pString14 As String = "", Optional pString15 As String = "",
-                Optional pString16 As String = "", Optional pObject As Object = Nothing, Optional pString18 As String = "", Optional pString19 As String = "",
-                Optional pString20 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+        Public Function ItemServiceModSub(ByRef pItemPriceStr As String, Optional ByRef pItemCostStr As String = "", Optional p3 As String = "",
+                Optional p4 As String = "", Optional p5 As String = "", Optional p6 As String = "", Optional p7 As String = "",
+                Optional p8 As String = "", Optional p9 As String = "", Optional p10 As String = "", Optional p11 As String = "",
+                Optional p12 As String = "", Optional p13 As String = "", Optional p14 As String = "", Optional p15 As String = "",
+                Optional p16 As String = "", Optional p17 As Object = Nothing, Optional p18 As String = "", Optional p19 As String = "",
+                Optional p20 As String = "", Optional ByRef pOutReason As String = "") As Boolean
             Return ItemModSub(pItemPriceStr, pItemCostStr, pOutReason)
         End Function
 #End Region
@@ -308,8 +308,8 @@ Namespace Global.QBOAPIV3DT
         ''' customer (billable), class, department and description. Returns it with its Id and SyncToken.</summary>
         Public Function TimeTrackingAddSub(ByRef pTypeOfEnt As String, Optional pTheName As String = "", Optional pItem As String = "", Optional ByRef pTHours As Short() = Nothing,
                 Optional pDate As String = "", Optional ByRef pTAmt As String = "", Optional pCustNm As String = "", Optional pClassName As String = "", Optional pVv As String = "",
-                Optional pDesc As String = "", Optional ByRef pTID As String = "", Optional pTClass As String = "", Optional pObject As Object = Nothing,
-                Optional pObject14 As Object = Nothing, Optional ByRef pTSJournEntryRet As TimeActivity = Nothing, Optional pObject16 As Object = Nothing,
+                Optional pDesc As String = "", Optional ByRef pTID As String = "", Optional pTClass As String = "", Optional p13 As Object = Nothing,
+                Optional p14 As Object = Nothing, Optional ByRef pTSJournEntryRet As TimeActivity = Nothing, Optional p16 As Object = Nothing,
                 Optional ByRef pListID As String = "", Optional ByRef pEditSequence As String = "", Optional pTheDepartment As String = "", Optional pTt As String = "",
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
@@ -357,10 +357,10 @@ Namespace Global.QBOAPIV3DT
 #Region "changes of transactions"
         ''' <summary>Applies the credit memo pCreditTxnID to the invoice pTxnID for pCreditAmt: a payment of 0 whose lines link both. The
         ''' invoice as it is afterwards goes to the program's InvoiceRet, with its SyncToken in pEditSeq.</summary>
-        Public Function InvoiceModSub(ByRef pTxnID As String, Optional ByRef pEditSeq As String = "", Optional pString As String = "", Optional pString4 As String = "",
-                Optional pString5 As String = "", Optional pString6 As String = "", Optional pString7 As String = "", Optional pString8 As String = "",
-                Optional pString9 As String = "", Optional pString10 As String = "", Optional pString11 As String = "", Optional pString12 As String = "",
-                Optional pString13 As String = "", Optional pBoolean As Boolean = False, Optional pDoNow As Boolean = False, Optional pBoolean16 As Boolean = False,
+        Public Function InvoiceModSub(ByRef pTxnID As String, Optional ByRef pEditSeq As String = "", Optional p3 As String = "", Optional p4 As String = "",
+                Optional p5 As String = "", Optional p6 As String = "", Optional p7 As String = "", Optional p8 As String = "",
+                Optional p9 As String = "", Optional p10 As String = "", Optional p11 As String = "", Optional p12 As String = "",
+                Optional p13 As String = "", Optional p14 As Boolean = False, Optional pDoNow As Boolean = False, Optional p16 As Boolean = False,
                 Optional ByRef pCreditAmt As Double = 0, Optional ByRef pCreditTxnID As String = "", Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lInv = Qry(Of Invoice)("SELECT * FROM Invoice WHERE Id = '" & Esc(pTxnID) & "'", pOutReason)
@@ -386,9 +386,9 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         ''' <summary>Changes the existing payment (Id, SyncToken) so that it also applies pAmt to the invoice pInvoiceId.</summary>
-        Public Function ReceivePaymentModSub(ByRef pExistingId As String, Optional ByRef pExistingSyncToken As String = "", Optional pString As String = "",
-                Optional pString4 As String = "", Optional pString5 As String = "", Optional pString6 As String = "", Optional pString7 As String = "",
-                Optional pString8 As String = "", Optional pBoolean As Boolean = False, Optional ByRef pInvoiceId As String = "", Optional pAmt As String = "",
+        Public Function ReceivePaymentModSub(ByRef pExistingId As String, Optional ByRef pExistingSyncToken As String = "", Optional p3 As String = "",
+                Optional p4 As String = "", Optional p5 As String = "", Optional p6 As String = "", Optional p7 As String = "",
+                Optional p8 As String = "", Optional p9 As Boolean = False, Optional ByRef pInvoiceId As String = "", Optional pAmt As String = "",
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lL = Qry(Of Payment)("SELECT * FROM Payment WHERE Id = '" & Esc(pExistingId) & "'", pOutReason)
