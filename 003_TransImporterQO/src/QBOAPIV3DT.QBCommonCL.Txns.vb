@@ -88,18 +88,18 @@ Namespace Global.QBOAPIV3DT
 
 #Region "sales forms"
         Public Function InvoiceAddSub(pName As String, Optional pSTrnsDate As String = "", Optional pMemo As String = "", Optional pHdrMsg As String = "",
-                Optional pString5 As String = "", Optional pString As String = "", Optional pTemplate As String = "", Optional pString8 As String = "",
+                Optional pMarkPending As String = "", Optional p6 As String = "", Optional pTemplate As String = "", Optional p8 As String = "",
                 Optional pShipMethod As String = "", Optional pSCustMemo As String = "", Optional pRep As String = "", Optional pClassSales As String = "",
-                Optional pString13 As String = "", Optional pPORef As String = "", Optional pTerms As String = "", Optional pSRefNo As String = "",
-                Optional pBoolean As Boolean = False, Optional pPrint As String = "", Optional pEmail As String = "", Optional pString20 As String = "",
-                Optional pString21 As String = "", Optional ByRef pBAddrAR As String() = Nothing, Optional ByRef pSAddrAR As String() = Nothing,
-                Optional ByRef pInvoiceAdd As Invoice = Nothing, Optional pBoolean25 As Boolean = False, Optional pShipDateStr As String = "",
-                Optional pSDueDate As String = "", Optional pUseRcvblAccount As String = "", Optional pString29 As String = "", Optional pUseTaxCodeFrmFlFld As String = "",
-                Optional pString31 As String = "", Optional pUseTaxItemFrmFlFld As String = "", Optional pDecimal As Decimal = 0D, Optional pUseCalcTaxes As Boolean = False,
-                Optional pString35 As String = "", Optional pBoolean36 As Boolean = False, Optional ByRef pCFTrnsAR As String() = Nothing, Optional pBoolean38 As Boolean = False,
-                Optional pObject As Object = Nothing, Optional pBoolean40 As Boolean = False, Optional pString41 As String = "", Optional pSCustStDiv As String = "",
-                Optional pString43 As String = "", Optional pString44 As String = "", Optional pString45 As String = "", Optional pMinValue As Date = Nothing,
-                Optional pAltNameForDisplay As String = "", Optional pBoolean48 As Boolean = False, Optional pBoolean49 As Boolean = False, Optional pBoolean50 As Boolean = False,
+                Optional p13 As String = "", Optional pPORef As String = "", Optional pTerms As String = "", Optional pSRefNo As String = "",
+                Optional pAllowBlankRefNo As Boolean = False, Optional pPrint As String = "", Optional pEmail As String = "", Optional p20 As String = "",
+                Optional p21 As String = "", Optional ByRef pBAddrAR As String() = Nothing, Optional ByRef pSAddrAR As String() = Nothing,
+                Optional ByRef pInvoiceAdd As Invoice = Nothing, Optional p25 As Boolean = False, Optional pShipDateStr As String = "",
+                Optional pSDueDate As String = "", Optional pUseRcvblAccount As String = "", Optional p29 As String = "", Optional pUseTaxCodeFrmFlFld As String = "",
+                Optional p31 As String = "", Optional pUseTaxItemFrmFlFld As String = "", Optional p33 As Decimal = 0D, Optional pUseCalcTaxes As Boolean = False,
+                Optional p35 As String = "", Optional p36 As Boolean = False, Optional ByRef pCFTrnsAR As String() = Nothing, Optional p38 As Boolean = False,
+                Optional p39 As Object = Nothing, Optional p40 As Boolean = False, Optional p41 As String = "", Optional pSCustStDiv As String = "",
+                Optional p43 As String = "", Optional p44 As String = "", Optional p45 As String = "", Optional pMinValue As Date = Nothing,
+                Optional pAltNameForDisplay As String = "", Optional p48 As Boolean = False, Optional p49 As Boolean = False, Optional p50 As Boolean = False,
                 Optional ByRef pOutReason As String = "") As Boolean
             Dim lInv As New Invoice
             If Not SalesHeader(lInv, pName, pSTrnsDate, pMemo, If(NonBlank(pSCustMemo), pHdrMsg), pTemplate, pShipMethod, pClassSales, pTerms, pSRefNo, pPrint, pEmail,
@@ -110,18 +110,18 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         Public Function CreditMemoAddSub(pName As String, Optional pSTrnsDate As String = "", Optional pMemo As String = "", Optional pHdrMsg As String = "",
-                Optional pString5 As String = "", Optional pString As String = "", Optional pTemplateSales As String = "", Optional pString8 As String = "",
-                Optional pShipMethod As String = "", Optional pRep As String = "", Optional pClassSales As String = "", Optional pString12 As String = "",
-                Optional pPORef As String = "", Optional pString14 As String = "", Optional pSRefNo As String = "", Optional pBoolean As Boolean = False,
-                Optional pPrint As Boolean = False, Optional pEmail As Boolean = False, Optional pString19 As String = "", Optional pString20 As String = "",
-                Optional ByRef pBAddrAR As String() = Nothing, Optional ByRef pSAddrAR As String() = Nothing, Optional pAccntRec As String = "", Optional pString24 As String = "",
-                Optional ByRef pCreditMemoAdd As CreditMemo = Nothing, Optional pBoolean26 As Boolean = False, Optional pBoolean27 As Boolean = False,
-                Optional pString28 As String = "", Optional pString29 As String = "", Optional pString30 As String = "", Optional pString31 As String = "",
-                Optional pString32 As String = "", Optional pString33 As String = "", Optional ByRef pCFTrnsAR As String() = Nothing, Optional pString35 As String = "",
-                Optional pString36 As String = "", Optional pMinValue As Date = Nothing, Optional pString38 As String = "", Optional pString39 As String = "",
-                Optional pBoolean40 As Boolean = False, Optional pDecimal As Decimal = 0D, Optional pString42 As String = "", Optional pBoolean43 As Boolean = False,
-                Optional pString44 As String = "", Optional pString45 As String = "", Optional pString46 As String = "", Optional pString47 As String = "",
-                Optional pString48 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+                Optional pMarkPending As String = "", Optional p6 As String = "", Optional pTemplateSales As String = "", Optional p8 As String = "",
+                Optional pShipMethod As String = "", Optional pRep As String = "", Optional pClassSales As String = "", Optional p12 As String = "",
+                Optional pPORef As String = "", Optional p14 As String = "", Optional pSRefNo As String = "", Optional pAllowBlankRefNo As Boolean = False,
+                Optional pPrint As Boolean = False, Optional pEmail As Boolean = False, Optional p19 As String = "", Optional p20 As String = "",
+                Optional ByRef pBAddrAR As String() = Nothing, Optional ByRef pSAddrAR As String() = Nothing, Optional pAccntRec As String = "", Optional p24 As String = "",
+                Optional ByRef pCreditMemoAdd As CreditMemo = Nothing, Optional p26 As Boolean = False, Optional p27 As Boolean = False,
+                Optional p28 As String = "", Optional p29 As String = "", Optional p30 As String = "", Optional p31 As String = "",
+                Optional p32 As String = "", Optional p33 As String = "", Optional ByRef pCFTrnsAR As String() = Nothing, Optional p35 As String = "",
+                Optional p36 As String = "", Optional pMinValue As Date = Nothing, Optional p38 As String = "", Optional p39 As String = "",
+                Optional p40 As Boolean = False, Optional p41 As Decimal = 0D, Optional p42 As String = "", Optional p43 As Boolean = False,
+                Optional p44 As String = "", Optional p45 As String = "", Optional p46 As String = "", Optional p47 As String = "",
+                Optional p48 As String = "", Optional ByRef pOutReason As String = "") As Boolean
             Dim lCm As New CreditMemo
             If Not SalesHeader(lCm, pName, pSTrnsDate, pMemo, pHdrMsg, pTemplateSales, pShipMethod, pClassSales, "", pSRefNo, pPrint, pEmail,
                                pBAddrAR, pSAddrAR, "", "", pAccntRec, "", pCFTrnsAR, pOutReason) Then Return False
@@ -131,17 +131,17 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         Public Function EstimateAddSub(ByRef pInOutName As String, Optional pSTrnsDate As String = "", Optional pHdrMemo As String = "", Optional pHdrMsg As String = "",
-                Optional pGetItemChecked As String = "", Optional pString As String = "", Optional pTemplateSales As String = "", Optional pString8 As String = "",
+                Optional pGetItemChecked As String = "", Optional p6 As String = "", Optional pTemplateSales As String = "", Optional p8 As String = "",
                 Optional pShipMethod As String = "", Optional pSCustMemo As String = "", Optional pRep As String = "", Optional pClassSales As String = "",
-                Optional pString13 As String = "", Optional pPORef As String = "", Optional pTerms As String = "", Optional pSRefNo As String = "", Optional pBoolean As Boolean = False,
-                Optional pPrint As String = "", Optional pEmail As String = "", Optional pString20 As String = "", Optional pString21 As String = "",
+                Optional p13 As String = "", Optional pPORef As String = "", Optional pTerms As String = "", Optional pSRefNo As String = "", Optional p17 As Boolean = False,
+                Optional pPrint As String = "", Optional pEmail As String = "", Optional p20 As String = "", Optional p21 As String = "",
                 Optional ByRef pBAddrAR As String() = Nothing, Optional ByRef pSAddrAR As String() = Nothing, Optional ByRef pEstimateAdd As Estimate = Nothing,
-                Optional pBoolean25 As Boolean = False, Optional pShipDateStr As String = "", Optional pSDueDate As String = "", Optional pUseTaxCodeFrmFlFld As String = "",
-                Optional pString29 As String = "", Optional pUseTaxItemFrmFlFld As String = "", Optional pDecimal As Decimal = 0D, Optional pBoolean32 As Boolean = False,
-                Optional pString33 As String = "", Optional pBoolean34 As Boolean = False, Optional ByRef pCFldsO As String() = Nothing, Optional pBoolean36 As Boolean = False,
-                Optional pObject As Object = Nothing, Optional pBoolean38 As Boolean = False, Optional pString39 As String = "", Optional pSCustStDiv As String = "",
-                Optional pString41 As String = "", Optional pString42 As String = "", Optional pString43 As String = "", Optional pMinValue As Date = Nothing,
-                Optional pString45 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+                Optional p25 As Boolean = False, Optional pShipDateStr As String = "", Optional pSDueDate As String = "", Optional pUseTaxCodeFrmFlFld As String = "",
+                Optional p29 As String = "", Optional pUseTaxItemFrmFlFld As String = "", Optional p31 As Decimal = 0D, Optional p32 As Boolean = False,
+                Optional p33 As String = "", Optional p34 As Boolean = False, Optional ByRef pCFldsO As String() = Nothing, Optional p36 As Boolean = False,
+                Optional p37 As Object = Nothing, Optional p38 As Boolean = False, Optional p39 As String = "", Optional pSCustStDiv As String = "",
+                Optional p41 As String = "", Optional p42 As String = "", Optional p43 As String = "", Optional pMinValue As Date = Nothing,
+                Optional p45 As String = "", Optional ByRef pOutReason As String = "") As Boolean
             Dim lEst As New Estimate
             If Not SalesHeader(lEst, pInOutName, pSTrnsDate, pHdrMemo, If(NonBlank(pSCustMemo), pHdrMsg), pTemplateSales, pShipMethod, pClassSales, pTerms, pSRefNo,
                                pPrint, pEmail, pBAddrAR, pSAddrAR, pShipDateStr, pSDueDate, "", If(NonBlank(pUseTaxCodeFrmFlFld), pUseTaxItemFrmFlFld), pCFldsO, pOutReason) Then Return False
@@ -151,18 +151,18 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         Public Function SalesReceiptAddSub(pName As String, Optional pSTrnsDate As String = "", Optional pMemo As String = "", Optional ByRef pBAddrAR As String() = Nothing,
-                Optional ByRef pSAddrAR As String() = Nothing, Optional pGetItemChecked As String = "", Optional pString As String = "", Optional pTemplate As String = "",
-                Optional pString9 As String = "", Optional pPaymentMethod As String = "", Optional pObject As Object = Nothing, Optional pRep As String = "",
-                Optional pClassSales As String = "", Optional pString14 As String = "", Optional pString15 As String = "", Optional pString16 As String = "",
-                Optional pString17 As String = "", Optional pString18 As String = "", Optional pString19 As String = "", Optional pString20 As String = "",
-                Optional pString21 As String = "", Optional pSRefNo As String = "", Optional ByRef pCFTrnsAR As String() = Nothing, Optional pPrint As String = "",
-                Optional pEmail As String = "", Optional pString26 As String = "", Optional pString27 As String = "", Optional pSCustStDiv As String = "",
-                Optional pString29 As String = "", Optional pHdrMsg As String = "", Optional pString31 As String = "", Optional pShipMethod As String = "",
-                Optional pShipDateStr As String = "", Optional pString34 As String = "", Optional pUseTaxCodeFrmFlFld As String = "", Optional pString36 As String = "",
-                Optional pUseTaxItemFrmFlFld As String = "", Optional pDecimal As Decimal = 0D, Optional pString39 As String = "", Optional pBoolean As Boolean = False,
-                Optional ByRef pSalesReceiptAdd As SalesReceipt = Nothing, Optional pDepositTo As String = "", Optional pString43 As String = "",
-                Optional pString44 As String = "", Optional pString45 As String = "", Optional pBoolean46 As Boolean = False, Optional pObject47 As Object = Nothing,
-                Optional pPORef As String = "", Optional pSCustMemo As String = "", Optional pString50 As String = "", Optional pString51 As String = "",
+                Optional ByRef pSAddrAR As String() = Nothing, Optional pGetItemChecked As String = "", Optional p7 As String = "", Optional pTemplate As String = "",
+                Optional p9 As String = "", Optional pPaymentMethod As String = "", Optional p11 As Object = Nothing, Optional pRep As String = "",
+                Optional pClassSales As String = "", Optional p14 As String = "", Optional p15 As String = "", Optional p16 As String = "",
+                Optional p17 As String = "", Optional p18 As String = "", Optional p19 As String = "", Optional p20 As String = "",
+                Optional p21 As String = "", Optional pSRefNo As String = "", Optional ByRef pCFTrnsAR As String() = Nothing, Optional pPrint As String = "",
+                Optional pEmail As String = "", Optional p26 As String = "", Optional p27 As String = "", Optional pSCustStDiv As String = "",
+                Optional p29 As String = "", Optional pHdrMsg As String = "", Optional p31 As String = "", Optional pShipMethod As String = "",
+                Optional pShipDateStr As String = "", Optional p34 As String = "", Optional pUseTaxCodeFrmFlFld As String = "", Optional p36 As String = "",
+                Optional pUseTaxItemFrmFlFld As String = "", Optional p38 As Decimal = 0D, Optional p39 As String = "", Optional p40 As Boolean = False,
+                Optional ByRef pSalesReceiptAdd As SalesReceipt = Nothing, Optional pDepositTo As String = "", Optional p43 As String = "",
+                Optional p44 As String = "", Optional p45 As String = "", Optional p46 As Boolean = False, Optional p47 As Object = Nothing,
+                Optional pPORef As String = "", Optional pSCustMemo As String = "", Optional p50 As String = "", Optional p51 As String = "",
                 Optional pMinValue As Date = Nothing, Optional ByRef pOutReason As String = "") As Boolean
             Dim lSr As New SalesReceipt
             If Not SalesHeader(lSr, pName, pSTrnsDate, pMemo, If(NonBlank(pSCustMemo), pHdrMsg), pTemplate, pShipMethod, pClassSales, "", pSRefNo, pPrint, pEmail,
@@ -177,15 +177,15 @@ Namespace Global.QBOAPIV3DT
 
         ''' <summary>The payment header: customer, date, reference number, total, method, memo, deposit and AR accounts; with a
         ''' transaction Id (p12 "BYTXNID") its line applies the amount to that invoice.</summary>
-        Public Function ReceivePaymentAddSub(ByRef pReceivePaymentAdd As Payment, Optional pName As String = "", Optional pString As String = "", Optional pTheDate As String = "",
-                Optional pRefNo As String = "", Optional ByRef pAmt As String = "", Optional pString7 As String = "", Optional pPaymentMethod As String = "",
-                Optional pPayMemo As String = "", Optional pAccntDepositTo As String = "", Optional pString11 As String = "", Optional ByRef pCurrencyID As String = "",
-                Optional ByRef pTxnID As String = "", Optional pString14 As String = "", Optional pUsePaymentARAccnt As String = "", Optional pString16 As String = "",
-                Optional ByRef pReceivePaymentAdd17 As Payment = Nothing, Optional pString18 As String = "", Optional pString19 As String = "", Optional pBoolean As Boolean = False,
-                Optional pString21 As String = "", Optional pIsFirstPass As Boolean = False, Optional pBoolean23 As Boolean = False, Optional pBoolean24 As Boolean = False,
-                Optional pBoolean25 As Boolean = False, Optional pContinue As Boolean = False, Optional pAddToExisting As Boolean = False, Optional pString28 As String = "",
-                Optional pString29 As String = "", Optional pMinValue As Date = Nothing, Optional pBoolean31 As Boolean = False, Optional pString32 As String = "",
-                Optional pBoolean33 As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
+        Public Function ReceivePaymentAddSub(ByRef pReceivePaymentAdd As Payment, Optional pName As String = "", Optional p3 As String = "", Optional pTheDate As String = "",
+                Optional pRefNo As String = "", Optional ByRef pAmt As String = "", Optional p7 As String = "", Optional pPaymentMethod As String = "",
+                Optional pPayMemo As String = "", Optional pAccntDepositTo As String = "", Optional p11 As String = "", Optional ByRef pCurrencyID As String = "",
+                Optional ByRef pTxnID As String = "", Optional p14 As String = "", Optional pUsePaymentARAccnt As String = "", Optional p16 As String = "",
+                Optional ByRef pReceivePaymentAdd17 As Payment = Nothing, Optional p18 As String = "", Optional p19 As String = "", Optional p20 As Boolean = False,
+                Optional p21 As String = "", Optional pIsFirstPass As Boolean = False, Optional p23 As Boolean = False, Optional p24 As Boolean = False,
+                Optional p25 As Boolean = False, Optional pContinue As Boolean = False, Optional pAddToExisting As Boolean = False, Optional p28 As String = "",
+                Optional p29 As String = "", Optional pMinValue As Date = Nothing, Optional p31 As Boolean = False, Optional p32 As String = "",
+                Optional p33 As Boolean = False, Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lP As New Payment With {.CustomerRef = CustomerRef(pName, pOutReason)}
             If lP.CustomerRef Is Nothing Then Return False
@@ -221,12 +221,12 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
-        Public Function BillAddSub(ByRef pBillAdd As Bill, Optional pName As String = "", Optional pString As String = "", Optional pTheDate As String = "",
-                Optional pTheRefNo As String = "", Optional pMemo As String = "", Optional pString7 As String = "", Optional pString8 As String = "", Optional pTerms As String = "",
-                Optional pString10 As String = "", Optional pString11 As String = "", Optional pString12 As String = "", Optional pObject As Object = Nothing,
-                Optional pAccntAP As String = "", Optional pString15 As String = "", Optional pObject16 As Object = Nothing, Optional pDueDateStr As String = "",
-                Optional pString18 As String = "", Optional pString19 As String = "", Optional pString20 As String = "", Optional pBoolean As Boolean = False,
-                Optional pObject22 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
+        Public Function BillAddSub(ByRef pBillAdd As Bill, Optional pName As String = "", Optional p3 As String = "", Optional pTheDate As String = "",
+                Optional pTheRefNo As String = "", Optional pMemo As String = "", Optional p7 As String = "", Optional p8 As String = "", Optional pTerms As String = "",
+                Optional p10 As String = "", Optional p11 As String = "", Optional p12 As String = "", Optional p13 As Object = Nothing,
+                Optional pAccntAP As String = "", Optional p15 As String = "", Optional p16 As Object = Nothing, Optional pDueDateStr As String = "",
+                Optional p18 As String = "", Optional p19 As String = "", Optional p20 As String = "", Optional p21 As Boolean = False,
+                Optional p22 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
             Dim lB As New Bill
             If Not VendorHeader(lB, pName, pTheDate, pTheRefNo, pMemo, pAccntAP, pOutReason) Then Return False
             lB.SalesTermRef = NamedRef(Of Term)("Term", pTerms)
@@ -237,11 +237,11 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
-        Public Function VendorCreditAddSub(ByRef pVendorCreditAdd As VendorCredit, Optional pName As String = "", Optional pString As String = "", Optional pSTrnsDate As String = "",
-                Optional pSRefNo As String = "", Optional pMemo As String = "", Optional pString7 As String = "", Optional pString8 As String = "", Optional pString9 As String = "",
-                Optional pString10 As String = "", Optional pString11 As String = "", Optional pString12 As String = "", Optional pObject As Object = Nothing,
-                Optional pAccntAP As String = "", Optional pString15 As String = "", Optional pObject16 As Object = Nothing, Optional pString17 As String = "",
-                Optional pString18 As String = "", Optional pString19 As String = "", Optional ByRef pOutReason As String = "") As Boolean
+        Public Function VendorCreditAddSub(ByRef pVendorCreditAdd As VendorCredit, Optional pName As String = "", Optional p3 As String = "", Optional pSTrnsDate As String = "",
+                Optional pSRefNo As String = "", Optional pMemo As String = "", Optional p7 As String = "", Optional p8 As String = "", Optional p9 As String = "",
+                Optional p10 As String = "", Optional p11 As String = "", Optional p12 As String = "", Optional p13 As Object = Nothing,
+                Optional pAccntAP As String = "", Optional p15 As String = "", Optional p16 As Object = Nothing, Optional p17 As String = "",
+                Optional p18 As String = "", Optional p19 As String = "", Optional ByRef pOutReason As String = "") As Boolean
             Dim lV As New VendorCredit
             If Not VendorHeader(lV, pName, pSTrnsDate, pSRefNo, pMemo, pAccntAP, pOutReason) Then Return False
             pVendorCreditAdd = lV
@@ -294,10 +294,10 @@ Namespace Global.QBOAPIV3DT
         End Function
 
         Public Function CheckAddSub(pPayee As String, Optional pDate As String = "", Optional pPayeeId As String = "", Optional ByRef pTypeNameStr As String = "",
-                Optional pSRefNo As String = "", Optional ByRef pBAddrAR As String() = Nothing, Optional pMemo As String = "", Optional pString As String = "",
-                Optional pString9 As String = "", Optional pAccnt3 As String = "", Optional pString11 As String = "", Optional pString12 As String = "",
-                Optional pString13 As String = "", Optional pToBePrinted As Boolean = False, Optional pString15 As String = "", Optional pObject As Object = Nothing,
-                Optional pString17 As String = "", Optional ByRef pCheckAdd As Purchase = Nothing, Optional pBoolean As Boolean = False, Optional pObject20 As Object = Nothing,
+                Optional pSRefNo As String = "", Optional ByRef pBAddrAR As String() = Nothing, Optional pMemo As String = "", Optional p8 As String = "",
+                Optional p9 As String = "", Optional pAccnt3 As String = "", Optional p11 As String = "", Optional p12 As String = "",
+                Optional p13 As String = "", Optional pToBePrinted As Boolean = False, Optional p15 As String = "", Optional p16 As Object = Nothing,
+                Optional p17 As String = "", Optional ByRef pCheckAdd As Purchase = Nothing, Optional p19 As Boolean = False, Optional p20 As Object = Nothing,
                 Optional pPayType As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
             Dim lP = PurchaseHeader(If(pPayType Is Nothing, PaymentTypeEnum.Check, CType(pPayType, PaymentTypeEnum)), pPayee, pPayeeId, pTypeNameStr, pDate, pSRefNo, pMemo,
                                     pAccnt3, "", pBAddrAR, pToBePrinted, pOutReason)
@@ -307,12 +307,12 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
-        Public Function CreditCardChargeAddSub(pTheName As String, Optional pTheDate As String = "", Optional pString As String = "", Optional pPayeeType As String = "",
-                Optional pTheRefNo As String = "", Optional pObject As Object = Nothing, Optional pMemo As String = "", Optional pClassName As String = "",
-                Optional pString9 As String = "", Optional pAccnt3 As String = "", Optional pString11 As String = "", Optional pTheDepartment As String = "",
-                Optional pString13 As String = "", Optional pBoolean As Boolean = False, Optional pString15 As String = "", Optional pObject16 As Object = Nothing,
-                Optional ByRef pTheAmt As String = "", Optional pBoolean18 As Boolean = False, Optional ByRef pCreditCardChargeAdd As Purchase = Nothing,
-                Optional pBoolean20 As Boolean = False, Optional pObject21 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
+        Public Function CreditCardChargeAddSub(pTheName As String, Optional pTheDate As String = "", Optional p3 As String = "", Optional pPayeeType As String = "",
+                Optional pTheRefNo As String = "", Optional p6 As Object = Nothing, Optional pMemo As String = "", Optional pClassName As String = "",
+                Optional p9 As String = "", Optional pAccnt3 As String = "", Optional p11 As String = "", Optional pTheDepartment As String = "",
+                Optional p13 As String = "", Optional p14 As Boolean = False, Optional p15 As String = "", Optional p16 As Object = Nothing,
+                Optional ByRef pTheAmt As String = "", Optional p18 As Boolean = False, Optional ByRef pCreditCardChargeAdd As Purchase = Nothing,
+                Optional p20 As Boolean = False, Optional p21 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
             Dim lP = PurchaseHeader(PaymentTypeEnum.CreditCard, pTheName, "", pPayeeType, pTheDate, pTheRefNo, pMemo, pAccnt3, pTheDepartment, Nothing, False, pOutReason)
             If lP Is Nothing Then Return False
             pCreditCardChargeAdd = lP
@@ -320,12 +320,12 @@ Namespace Global.QBOAPIV3DT
             Return True
         End Function
 
-        Public Function CreditCardCreditAddSub(pVendorName As String, Optional pTheDate As String = "", Optional pString As String = "", Optional pPayeeType As String = "",
-                Optional pTheRefNo As String = "", Optional pObject As Object = Nothing, Optional pMemo As String = "", Optional pClassName As String = "",
-                Optional pString9 As String = "", Optional pAccnt3 As String = "", Optional pString11 As String = "", Optional pTheDepartment As String = "",
-                Optional pString13 As String = "", Optional pBoolean As Boolean = False, Optional pString15 As String = "", Optional pObject16 As Object = Nothing,
-                Optional pString17 As String = "", Optional pBoolean18 As Boolean = False, Optional ByRef pCreditCardCreditAdd As Purchase = Nothing,
-                Optional pBoolean20 As Boolean = False, Optional pObject21 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
+        Public Function CreditCardCreditAddSub(pVendorName As String, Optional pTheDate As String = "", Optional p3 As String = "", Optional pPayeeType As String = "",
+                Optional pTheRefNo As String = "", Optional p6 As Object = Nothing, Optional pMemo As String = "", Optional pClassName As String = "",
+                Optional p9 As String = "", Optional pAccnt3 As String = "", Optional p11 As String = "", Optional pTheDepartment As String = "",
+                Optional p13 As String = "", Optional p14 As Boolean = False, Optional p15 As String = "", Optional p16 As Object = Nothing,
+                Optional p17 As String = "", Optional p18 As Boolean = False, Optional ByRef pCreditCardCreditAdd As Purchase = Nothing,
+                Optional p20 As Boolean = False, Optional p21 As Object = Nothing, Optional ByRef pOutReason As String = "") As Boolean
             Dim lP = PurchaseHeader(PaymentTypeEnum.CreditCard, pVendorName, "", pPayeeType, pTheDate, pTheRefNo, pMemo, pAccnt3, pTheDepartment, Nothing, False, pOutReason)
             If lP Is Nothing Then Return False
             lP.Credit = True : lP.CreditSpecified = True
@@ -337,8 +337,8 @@ Namespace Global.QBOAPIV3DT
         ''' <summary>A new journal entry with date, number and memo into pJournalEntryAdd and the program's JournalEntryAdd; the line list
         ''' is created when missing.</summary>
         Public Function JournalEntryAddSub(ByRef pJournalEntryAdd As JournalEntry, Optional pSDate As String = "", Optional ByRef pIPPLineAR As List(Of Line) = Nothing,
-                Optional pMemo As String = "", Optional pRefnum As String = "", Optional pBoolean As Boolean = False, Optional ByRef pJournalEntryID As Object = Nothing,
-                Optional pString As String = "", Optional ByRef pLid As String = "", Optional pString10 As String = "", Optional pString11 As String = "",
+                Optional pMemo As String = "", Optional pRefnum As String = "", Optional p6 As Boolean = False, Optional ByRef pJournalEntryID As Object = Nothing,
+                Optional p8 As String = "", Optional ByRef pLid As String = "", Optional p10 As String = "", Optional p11 As String = "",
                 Optional ByRef pOutReason As String = "") As Boolean
             pOutReason = ""
             Dim lJ As New JournalEntry With {.DocNumber = NonBlank(pRefnum), .PrivateNote = NonBlank(pMemo)}
