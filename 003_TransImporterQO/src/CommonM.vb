@@ -423,8 +423,10 @@ Partial Module CommonM
     Public Function ShellExecute(ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
         Try
             Dim psi As New ProcessStartInfo(lpFile, If(lpParameters, "")) With {.UseShellExecute = True}
+            ' Elsewhere than on Windows the desktop's opener (xdg-open) opens the file or address.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then psi = New ProcessStartInfo("xdg-open", """" & OSCommon.MachinePath(lpFile) & """") With {.UseShellExecute = False}
             If lpOperation <> "" AndAlso LCase(lpOperation) <> "open" Then psi.Verb = lpOperation
-            If lpDirectory <> "" AndAlso IO.Directory.Exists(lpDirectory) Then psi.WorkingDirectory = lpDirectory
+            If lpDirectory <> "" AndAlso IO.Directory.Exists(lpDirectory) Then psi.WorkingDirectory = OSCommon.MachinePath(lpDirectory)
             If nShowCmd = 0 Then psi.WindowStyle = ProcessWindowStyle.Hidden
             Process.Start(psi)
             Return 42

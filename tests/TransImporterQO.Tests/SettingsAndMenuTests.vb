@@ -282,4 +282,18 @@ Public Class SettingsAndMenuTests
             End Try
         End Using
     End Sub
+
+    'F4: See Release Notes on your Computer hands the notes file to the desktop's opener (the browser stand-in prints
+    'the file it opened and its first line).
+    <Fact>
+    Public Sub ReleaseNotesOpenWithTheDesktopOpener()
+        Using run As New ProgramRun
+            Directory.CreateDirectory(run.WorkDir)
+            File.WriteAllText(Path.Combine(run.WorkDir, "ReleaseNotes.txt"), "Release 1.0.0.0" & vbCrLf & "First release" & vbCrLf)
+            run.StartAndConnect()
+            MenuItem(run, 595, 264)
+            Dim opened = Path.Combine(run.WorkDir, "ReleaseNotes.txt") & vbLf & "Release 1.0.0.0" & vbLf
+            Assert.True(ProgramRun.Until(Function() run.Output.ToString().Contains(opened), 20), run.Output.ToString())
+        End Using
+    End Sub
 End Class
