@@ -20,6 +20,7 @@ Partial Class frmLoadSamples
     Private components As System.ComponentModel.IContainer
     Public WithEvents lblMsg As System.Windows.Forms.Label
     Public WithEvents lstSamples As System.Windows.Forms.ListBox
+    Public WithEvents cmdLoad As System.Windows.Forms.Button
     Public WithEvents cmdClose As System.Windows.Forms.Button
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.
@@ -27,6 +28,7 @@ Partial Class frmLoadSamples
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.lblMsg = New System.Windows.Forms.Label()
         Me.lstSamples = New System.Windows.Forms.ListBox()
+        Me.cmdLoad = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -44,13 +46,22 @@ Partial Class frmLoadSamples
         Me.lstSamples.Size = New System.Drawing.Size(440, 160)
         Me.lstSamples.TabIndex = 1
         Me.lstSamples.IntegralHeight = False
+        Me.lstSamples.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
+        '
+        'cmdLoad
+        '
+        Me.cmdLoad.Location = New System.Drawing.Point(286, 228)
+        Me.cmdLoad.Name = "cmdLoad"
+        Me.cmdLoad.Size = New System.Drawing.Size(80, 28)
+        Me.cmdLoad.TabIndex = 2
+        Me.cmdLoad.Text = "Load"
         '
         'cmdClose
         '
         Me.cmdClose.Location = New System.Drawing.Point(372, 228)
         Me.cmdClose.Name = "cmdClose"
         Me.cmdClose.Size = New System.Drawing.Size(80, 28)
-        Me.cmdClose.TabIndex = 2
+        Me.cmdClose.TabIndex = 3
         Me.cmdClose.Text = "Close"
         '
         'frmLoadSamples
@@ -59,6 +70,7 @@ Partial Class frmLoadSamples
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(464, 266)
         Me.Controls.Add(Me.cmdClose)
+        Me.Controls.Add(Me.cmdLoad)
         Me.Controls.Add(Me.lstSamples)
         Me.Controls.Add(Me.lblMsg)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog

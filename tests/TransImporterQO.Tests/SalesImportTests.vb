@@ -36,6 +36,24 @@ Public Class SalesImportTests
         End Using
     End Sub
 
+    'F4: Load Samples brings the sample invoices shipped in the program's folder to the file list, where the saved
+    'mapping imports them.
+    <Fact>
+    Public Sub LoadedSampleInvoicesImport()
+        Using run As New ProgramRun
+            run.WriteIni("chkNormalMode=False|optInvoice=True|" & Mapped)
+            run.StartAndConnect()
+            run.Click(ProgramRun.MainWindow, 10, 270, 14)
+            run.Click("^Samples$", 10, 30, 78)
+            run.Click("^Load$")
+            run.Click(ProgramRun.MainWindow, 10, 62, 217)
+            run.Click("Go Import$")
+            run.Click("^Yes$")
+            Assert.True(run.WaitWindow("^Complete for file=SampleInvoices.csv Transactions added=2, .*Errs=0, warnings=0$"), run.Log())
+            Assert.Equal({"S1001 2026-12-01 Sample Customer One 62.5", "S1002 2026-12-02 Sample Customer Two 75"}, run.Entities(Realm, "Invoice").Select(AddressOf Head))
+        End Using
+    End Sub
+
     'Each sales form the program posts, with its own settings (a credit memo kept as available credit).
     <Theory>
     <InlineData("optSalesReceipt=True", "SalesReceipt")>
