@@ -49,9 +49,8 @@ Partial Friend Class frmMain
 			If Strings.Right(L0, 1) <> "\" Then
 				L0 = L0 & "\"
 			End If
-			' ij picks the profile file. If ProfileName was already set on entry, the loop above
-			' never ran and ij is still 0, so the first file in filProfiles is opened.
-			n = L0 & filProfiles.Items(ij)
+			' The profile file is <name>.Apf, also when the name came from the command line.
+			n = L0 & ProfileName & ".Apf"
 			Dim LPi As String
 			Dim ARi() As String
 			If Not My.Computer.FileSystem.FileExists(n) Then

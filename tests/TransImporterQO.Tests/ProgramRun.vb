@@ -181,10 +181,10 @@ Public NotInheritable Class ProgramRun
         For Each name In a(5) : ds.Add(New Intuit.Ipp.Data.Employee With {.DisplayName = name}) : Next
     End Sub
 
-    'Writes the settings (key=value|...; "[]|[form]" starts another form's section) as the ini a user saved.
-    Public Sub WriteIni(settings As String)
+    'Writes the settings (key=value|...; "[]|[form]" starts another form's section) as the ini (the main one by default) a user saved.
+    Public Sub WriteIni(settings As String, Optional name As String = "TransImporterQO.ini")
         Directory.CreateDirectory(WorkDir)
-        File.WriteAllText(Path.Combine(WorkDir, "TransImporterQO.ini"), String.Join(vbCrLf, {";Ver=1.0.0.0", "[frmMain]"}.Concat(settings.Split("|"c)).Concat({"[]", ""})))
+        File.WriteAllText(Path.Combine(WorkDir, name), String.Join(vbCrLf, {";Ver=1.0.0.0", "[frmMain]"}.Concat(settings.Split("|"c)).Concat({"[]", ""})))
     End Sub
 
     'Writes the settings as WriteIni does, and the rows as a CSV file in the working folder; returns the file as a

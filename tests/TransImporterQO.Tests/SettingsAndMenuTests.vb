@@ -122,6 +122,30 @@ Public Class SettingsAndMenuTests
         End Using
     End Sub
 
+    'Two profiles as Profile Add leaves them: InvB (date not kept) and SalesA (date kept).
+    Private Shared Sub WriteProfiles(run As ProgramRun)
+        For Each p In {"InvB", "SalesA"}
+            run.WriteIni("chkKeepDate=" & (p = "SalesA"), p & ".ini")
+            File.WriteAllText(Path.Combine(run.WorkDir, p & ".Apf"), "INI=" & p)
+        Next
+    End Sub
+
+    'D3: /PROFILE= names the profile whose settings are loaded and saved, also when it is not the first one.
+    <Fact>
+    Public Sub ProfileNamedOnTheCommandLineIsTheOneLoaded()
+        Using run As New ProgramRun
+            WriteProfiles(run)
+            run.Start("/PROFILE=SalesA")
+            run.Click("^Connect$", 120)
+            Assert.True(run.WaitWindow(ProgramRun.MainWindow & ".* Gold Trial Profile=SalesA for Harbor Lane Bakery$"), run.Log())
+            run.WaitReady()
+            File.Delete(Path.Combine(run.WorkDir, "SalesA.ini"))
+            run.Click("^Save Settings$")
+            Assert.True(ProgramRun.Until(Function() File.Exists(Path.Combine(run.WorkDir, "SalesA.ini")), 10), run.Log())
+            Assert.Contains("chkKeepDate=True", Ini(run, "SalesA.ini"))
+        End Using
+    End Sub
+
     'E4, E7: started with /TIMER the program polls the folder and imports a file put there; with 0 seconds it watches
     'the folder instead; run in the background (window hidden) it still imports each new file. Imported files are
     'renamed to .DONE.
