@@ -22,6 +22,7 @@ Public Class Form1
         ' ProgramName is the last segment of the folder holding this exe, so "C:\Apps\Foo" gives
         ' "Foo". That value replaces the initial myProgramName.
         ProgramName = a.Last             'the last is the programe name to uninstall
+        ProdPath += ProgramName + "\"
         Label1.Text = Replace(Label1.Text, "%program%", ProgramName)
         Me.Text = Me.Text + " Build " + My.Application.Info.Version.ToString + " Uninstalling " + ProgramName
         lblCopyRight.Text = My.Application.Info.Copyright.ToString
@@ -47,7 +48,7 @@ Public Class Form1
         Try
             lblMsg.Text = "Uninstalling " + myProgramName
             ListBox1.Visible = True
-            ProdPath += ProgramName + "\"
+            myErrBol = False
             If My.Computer.FileSystem.DirectoryExists(ProdPath) Then
                 retB = MsgBox(lblMsg.Text + vbCrLf + vbCrLf + vbCrLf + vbCrLf +
                              "Do you want To delete the Working Folder?" +

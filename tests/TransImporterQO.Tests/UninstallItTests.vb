@@ -3,9 +3,9 @@ Imports System.Diagnostics
 'Runs the clean-up program as a user does: it asks whether to delete the working folder, the user answers Yes.
 Public Class UninstallItTests
 
-    <Fact>
-    Public Sub DeletesWorkingFolderLogFolderAndBakFiles()
-        Dim root = Path.Combine(Path.GetTempPath(), "uninst" & Guid.NewGuid().ToString("N"))
+    'Installs UninstallIt in root/TransImporterQO (with a .bak file and the program's config naming the log folder
+    'root/IppLogs), a working folder with settings under root/Public, and starts it as the README's command does.
+    Private Shared Function Start(root As String) As Process
         Dim exeDir = Path.Combine(root, "TransImporterQO")
         Dim workDir = Path.Combine(root, "Public", "Documents", "LorveTor", "TransImporterQO")
         Dim logDir = Path.Combine(root, "IppLogs")
@@ -26,15 +26,49 @@ Public Class UninstallItTests
         Dim psi As New ProcessStartInfo("mono", Path.Combine(exeDir, "UninstallIt.exe")) With {.UseShellExecute = False, .WorkingDirectory = exeDir}
         psi.EnvironmentVariables("Public") = Path.Combine(root, "Public")
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        Using p = Process.Start(psi)
-            Dim answer = Process.Start("xdotool", "search --sync --name ""^TransImporterQO Uninstall$"" key Return")
-            Assert.True(answer.WaitForExit(60000), "the question was not asked")
+        Return Process.Start(psi)
+    End Function
+
+    'Answers Yes (Return) to the question whether to delete the working folder.
+    Private Shared Sub AnswerYes()
+        Dim answer = Process.Start("xdotool", "search --sync --name ""^TransImporterQO Uninstall$"" key Return")
+        Assert.True(answer.WaitForExit(60000), "the question was not asked")
+    End Sub
+
+    <Fact>
+    Public Sub DeletesWorkingFolderLogFolderAndBakFiles()
+        Dim root = Path.Combine(Path.GetTempPath(), "uninst" & Guid.NewGuid().ToString("N"))
+        Dim exeDir = Path.Combine(root, "TransImporterQO")
+        Using p = Start(root)
+            AnswerYes()
             Assert.True(p.WaitForExit(60000), "the program did not end")
         End Using
 
-        Assert.False(Directory.Exists(workDir))
-        Assert.False(Directory.Exists(logDir))
+        Assert.False(Directory.Exists(Path.Combine(root, "Public", "Documents", "LorveTor", "TransImporterQO")))
+        Assert.False(Directory.Exists(Path.Combine(root, "IppLogs")))
         Assert.False(File.Exists(Path.Combine(exeDir, "old.bak")))
         Assert.True(File.Exists(Path.Combine(exeDir, "UninstallIt.exe")))
+    End Sub
+
+    'A folder it cannot delete (a "\" in its name, which Mono's path mapping reads as a separator) keeps the working
+    'folder and the program open; once the folder is renamed, Uninstall asks again, deletes the working folder and ends.
+    <Fact>
+    Public Sub UninstallRunAgainDeletesTheFreedWorkingFolder()
+        Dim root = Path.Combine(Path.GetTempPath(), "uninst" & Guid.NewGuid().ToString("N"))
+        Dim workDir = Path.Combine(root, "Public", "Documents", "LorveTor", "TransImporterQO")
+        Process.Start("mkdir", "-p '" & workDir & "/held\dir'").WaitForExit()
+        Using p = Start(root)
+            Try
+                AnswerYes()
+                Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^Close$""", 60), "the program ended")
+                Process.Start("mv", "'" & workDir & "/held\dir' '" & workDir & "/freed'").WaitForExit()
+                Assert.True(ProgramRun.Xdo("search --onlyvisible --name ""^Uninstall$"" mousemove --window %1 6 6 click 1"))
+                AnswerYes()
+                Assert.True(p.WaitForExit(60000), "the program did not end")
+            Finally
+                If Not p.HasExited Then p.Kill()
+            End Try
+        End Using
+        Assert.False(Directory.Exists(workDir))
     End Sub
 End Class
