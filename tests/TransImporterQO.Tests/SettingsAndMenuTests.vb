@@ -146,6 +146,23 @@ Public Class SettingsAndMenuTests
         End Using
     End Sub
 
+    'D3, B1: switching profiles restarts the program with /PROFILE=; once the old instance has ended, the new one
+    'still signs in through the start command's sign-in relay.
+    <Fact>
+    Public Sub RestartedByAProfileSwitchTheProgramStillSignsIn()
+        Using run As New ProgramRun
+            run.StartAndConnect()
+            AddProfile(run, "InvB")
+            AddProfile(run, "SalesA")
+            run.Pick(459, 442, 0)
+            run.Click("^Yes$")
+            run.Click("^Yes$")
+            run.Click("^OK$")
+            run.PickCompany()
+            Assert.True(run.WaitWindow(ProgramRun.MainWindow & ".* Gold Trial Profile=InvB for Harbor Lane Bakery$", 120), run.Log())
+        End Using
+    End Sub
+
     'E4, E7: started with /TIMER the program polls the folder and imports a file put there; with 0 seconds it watches
     'the folder instead; run in the background (window hidden) it still imports each new file. Imported files are
     'renamed to .DONE.
