@@ -83,8 +83,8 @@ ErrorHandler:
         End If
         If e.CloseReason = CloseReason.UserClosing Then
 
-            ' notifyCloseBol is set by the tray Quit item, so quitting from the tray closes
-            ' without asking again.
+            ' notifyCloseBol is set by the tray Quit and Save/Close items, so closing from the tray
+            ' closes without asking again.
             If chkSysTray.Checked AndAlso notifyCloseBol = False Then
                 fnDebug("Keep program running in background (SysTray) ", 5, False, True, True)
                 retB = MsgBox("Keep program running in background (SysTray)" & eMsg & "?", MsgBoxStyle.YesNo)
@@ -200,6 +200,7 @@ closingExit:
     End Sub
 
     Private Sub SysTrayCloseSave_click()
+        notifyCloseBol = True
         iniChanged = True
         SaveSettings(Nothing, False, "", "", True, True, 5, "")
         CloseEnd()

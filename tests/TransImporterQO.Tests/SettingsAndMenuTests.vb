@@ -196,6 +196,25 @@ Public Class SettingsAndMenuTests
         End Using
     End Sub
 
+    'E7, D2: kept in the background (Run in Background), the tray icon's menu item Save/Close saves the settings and
+    'ends the program (the display's system tray is the SysTray stand-in).
+    <Fact>
+    Public Sub TraySaveCloseSavesAndEndsTheProgram()
+        Using run As New ProgramRun, tray = Process.Start(New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SysTray.exe")) With {.UseShellExecute = False})
+            Try
+                run.StartAndConnect()
+                run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
+                Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^System Tray$"" mousemove --window %1 8 8 click 3"))
+                Threading.Thread.Sleep(1000)
+                Assert.True(ProgramRun.Xdo("mousemove_relative 50 41 click 1"))
+                run.EndWith(Nothing)
+                Assert.Contains("chkSysTray=True", Ini(run))
+            Finally
+                tray.Kill()
+            End Try
+        End Using
+    End Sub
+
     'E5: the FTP settings entered (password kept encoded) are saved; FTP Download and Import fetches the files of the
     'FTP folder into the data folder, imports them and renames them on the server.
     <Fact>
