@@ -4,13 +4,17 @@ Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Hiding first lets ShowDialog run even when the form is already open modelessly, because
-    ''' ShowDialog on a visible form throws. The dialog opens only when Logical_Form_Load reports
-    ''' success.
+    ''' Adds a company as the connect dialog's "Sign in as another user / company" does: the connection
+    ''' is closed and opened again through the dialog, which signs in through the browser at once; the
+    ''' company authorised there joins the saved user's list and is connected.
     ''' </summary>
     Sub mnuAddQBCompany_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAddQBCompany.Click
         Dim MyQBCompanyList As Short = thisPV
-
+        qbCommonQBOV3.QBClose()
+        FormQBConnectDist.SignInOnShow = True
+        If qbCommonQBOV3.QBOpen() Then Me.Text = MainCaptionB4Company & qbCommonQBOV3.QBCompanyName
+        FormQBConnectDist.SignInOnShow = False
+        lblMsg.Text = FormQBConnectDist.lblMsg.Text
     End Sub
 
     Sub mnuSeeReadMe_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSeeReadMe.Click

@@ -10,6 +10,9 @@ Option Explicit On
 Partial Public Class frmQBConnectDist
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>Set by File > Add QuickBooks Company: on showing, the dialog signs in as cmdSignIn does.</summary>
+    Public SignInOnShow As Boolean
+
     ''' <summary>
     ''' pConnect connects at once without showing the form; pDisconnect disconnects the current
     ''' company (pCompanyName when no realm is known) and pDeleteUser then also forgets the saved
@@ -140,8 +143,8 @@ Partial Public Class frmQBConnectDist
             Exit Sub
         End If
         lblCopyRight.Text = My.Application.Info.Copyright
-        ' With a saved user the connection starts by itself; otherwise the user signs in.
-        If My.Computer.FileSystem.FileExists(OSCommon.ProdPath & qbCommonOAuth2.UserFn) Then
+        ' With a saved user (or SignInOnShow) the connection starts by itself; otherwise the user signs in.
+        If SignInOnShow OrElse My.Computer.FileSystem.FileExists(OSCommon.ProdPath & qbCommonOAuth2.UserFn) Then
             lblUser.Text = "Saved user found"
             lblMsg.Text = "Connecting"
             tmrAutoConnect.Enabled = True
@@ -153,7 +156,7 @@ Partial Public Class frmQBConnectDist
 
     Private Sub tmrAutoConnect_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrAutoConnect.Tick
         tmrAutoConnect.Enabled = False
-        ConnectAndClose(False)
+        If SignInOnShow Then cmdSignIn_Click(cmdSignIn, EventArgs.Empty) Else ConnectAndClose(False)
     End Sub
 
     Private Sub cmdConnect_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdConnect.Click

@@ -286,6 +286,20 @@ Public Class SettingsAndMenuTests
         End Using
     End Sub
 
+    'B5: File > Add QuickBooks Company signs in through the browser, as the connect dialog's "Sign in as another user /
+    'company" does, and connects the company authorised there (the relay's test user signs in with Harbor Lane Bakery).
+    <Fact>
+    Public Sub AddQuickBooksCompanySignsInAndConnects()
+        Using run As New ProgramRun
+            run.StartAndConnect()
+            MenuItem(run, 30, 242)
+            Assert.True(run.WaitWindow("^Connected Harbor Lane Bakery$", 30), run.Log())
+            Assert.Equal(2, Text.RegularExpressions.Regex.Matches(run.Output.ToString(), "GET /oauth2login/OAuthApp").Count)
+            run.Menu(29, 6)
+            Assert.True(run.WaitWindow("^Getting customers from QuickBooks complete count=0$", 20))
+        End Using
+    End Sub
+
     'F1, F2, F4, E8: About shows the version; Check for Update answers at once that no update information can be had;
     'online activation cannot reach the licence server and leaves the trial as it was; Test Notifications shows the
     'balloon and refuses e-mail alerts (Platinum) without contacting the mail server.
