@@ -122,6 +122,47 @@ Public Class SettingsAndMenuTests
         End Using
     End Sub
 
+    'Two profiles as Profile Add leaves them: InvB (date not kept) and SalesA (date kept).
+    Private Shared Sub WriteProfiles(run As ProgramRun)
+        For Each p In {"InvB", "SalesA"}
+            run.WriteIni("chkKeepDate=" & (p = "SalesA"), p & ".ini")
+            File.WriteAllText(Path.Combine(run.WorkDir, p & ".Apf"), "INI=" & p)
+        Next
+    End Sub
+
+    'D3: /PROFILE= names the profile whose settings are loaded and saved, also when it is not the first one.
+    <Fact>
+    Public Sub ProfileNamedOnTheCommandLineIsTheOneLoaded()
+        Using run As New ProgramRun
+            WriteProfiles(run)
+            run.Start("/PROFILE=SalesA")
+            run.Click("^Connect$", 120)
+            Assert.True(run.WaitWindow(ProgramRun.MainWindow & ".* Gold Trial Profile=SalesA for Harbor Lane Bakery$"), run.Log())
+            run.WaitReady()
+            File.Delete(Path.Combine(run.WorkDir, "SalesA.ini"))
+            run.Click("^Save Settings$")
+            Assert.True(ProgramRun.Until(Function() File.Exists(Path.Combine(run.WorkDir, "SalesA.ini")), 10), run.Log())
+            Assert.Contains("chkKeepDate=True", Ini(run, "SalesA.ini"))
+        End Using
+    End Sub
+
+    'D3, B1: switching profiles restarts the program with /PROFILE=; once the old instance has ended, the new one
+    'still signs in through the start command's sign-in relay.
+    <Fact>
+    Public Sub RestartedByAProfileSwitchTheProgramStillSignsIn()
+        Using run As New ProgramRun
+            run.StartAndConnect()
+            AddProfile(run, "InvB")
+            AddProfile(run, "SalesA")
+            run.Pick(459, 442, 0)
+            run.Click("^Yes$")
+            run.Click("^Yes$")
+            run.Click("^OK$")
+            run.PickCompany()
+            Assert.True(run.WaitWindow(ProgramRun.MainWindow & ".* Gold Trial Profile=InvB for Harbor Lane Bakery$", 120), run.Log())
+        End Using
+    End Sub
+
     'E4, E7: started with /TIMER the program polls the folder and imports a file put there; with 0 seconds it watches
     'the folder instead; run in the background (window hidden) it still imports each new file. Imported files are
     'renamed to .DONE.
@@ -167,6 +208,25 @@ Public Class SettingsAndMenuTests
             Assert.True(ProgramRun.Until(Function() File.Exists(Path.Combine(run.WorkDir, "Sample_1.csv.DONE")), 60), run.Log())
             For i = 0 To 1 : Assert.Contains(rows(i), File.ReadAllText(Path.Combine(run.WorkDir, "Sample_" & i & ".csv.DONE"))) : Next
             Assert.Equal({"3001", "3002"}, DocNumbers(run))
+        End Using
+    End Sub
+
+    'E7, D2: kept in the background (Run in Background), the tray icon's menu item Save/Close saves the settings and
+    'ends the program (the display's system tray is the SysTray stand-in).
+    <Fact>
+    Public Sub TraySaveCloseSavesAndEndsTheProgram()
+        Using run As New ProgramRun, tray = Process.Start(New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SysTray.exe")) With {.UseShellExecute = False})
+            Try
+                run.StartAndConnect()
+                run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
+                Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^System Tray$"" mousemove --window %1 8 8 click 3"))
+                Threading.Thread.Sleep(1000)
+                Assert.True(ProgramRun.Xdo("mousemove_relative 50 41 click 1"))
+                run.EndWith(Nothing)
+                Assert.Contains("chkSysTray=True", Ini(run))
+            Finally
+                tray.Kill()
+            End Try
         End Using
     End Sub
 
@@ -238,6 +298,20 @@ Public Class SettingsAndMenuTests
             Assert.True(run.WaitWindow(ProgramRun.MainWindow & ".* Gold Trial for Cedar Ridge Hardware$", 120), run.Log())
             Assert.Contains("Shelling ", run.Log())
             Assert.Equal(2, Directory.GetFiles(run.WorkDir, "Debug_*.Log").Length)
+        End Using
+    End Sub
+
+    'B5: File > Add QuickBooks Company signs in through the browser, as the connect dialog's "Sign in as another user /
+    'company" does, and connects the company authorised there (the relay's test user signs in with Harbor Lane Bakery).
+    <Fact>
+    Public Sub AddQuickBooksCompanySignsInAndConnects()
+        Using run As New ProgramRun
+            run.StartAndConnect()
+            MenuItem(run, 30, 242)
+            Assert.True(run.WaitWindow("^Connected Harbor Lane Bakery$", 30), run.Log())
+            Assert.Equal(2, Text.RegularExpressions.Regex.Matches(run.Output.ToString(), "GET /oauth2login/OAuthApp").Count)
+            run.Menu(29, 6)
+            Assert.True(run.WaitWindow("^Getting customers from QuickBooks complete count=0$", 20))
         End Using
     End Sub
 
