@@ -29,9 +29,9 @@ relay=$!
 trap 'kill $relay 2>/dev/null' EXIT
 export PATH=$root/stubs/Browser:$PATH BROWSER_EXE=$run/Browser/Browser.exe
 # The program restarts itself (a profile switch, a reconnect) as a new instance that keeps its output; reading that
-# output to its end waits for every instance, so the relay serves them all.
+# output to its end waits for every instance, so the relay (and Xvfb) serve them all.
 if [ -n "${DISPLAY:-}" ]; then
   mono "$prog/TransImporterQO.exe" "$@"
 else
-  xvfb-run -a -s "-screen 0 1280x1024x24" mono "$prog/TransImporterQO.exe" "$@"
+  xvfb-run -a -s "-screen 0 1280x1024x24" bash -c 'mono "$@" | cat' start "$prog/TransImporterQO.exe" "$@"
 fi | cat
