@@ -192,6 +192,7 @@ closingExit:
 
     Private Sub SysTrayMenuQuit_Click()
         notifyCloseBol = True
+        Me.NotifyIcon1.Visible = False
         CloseEnd()
     End Sub
     Private Sub SysTrayMenuSaveSettings_Click()
@@ -203,6 +204,7 @@ closingExit:
         notifyCloseBol = True
         iniChanged = True
         SaveSettings(Nothing, False, "", "", True, True, 5, "")
+        Me.NotifyIcon1.Visible = False
         CloseEnd()
     End Sub
 

@@ -138,9 +138,9 @@ Public NotInheritable Class ProgramRun
 
     'Clicks a button that ends the program (none: it ends by itself), then answers its questions (Yes) and messages (OK)
     'until it has ended.
-    Public Sub EndWith(buttonRegex As String)
+    Public Sub EndWith(buttonRegex As String, Optional seconds As Integer = 60)
         If buttonRegex IsNot Nothing Then Click(buttonRegex)
-        Dim until = Now.AddSeconds(60)
+        Dim until = Now.AddSeconds(seconds)
         Do While Now < until
             If Proc.WaitForExit(500) Then Return
             Xdo("search --onlyvisible --name ""^(Yes|OK)$"" mousemove --window %1 6 6 click 1", 5)

@@ -37,13 +37,15 @@ Public Class SalesImportTests
     End Sub
 
     'F4: Load Samples brings the sample invoices shipped in the program's folder to the file list, where the saved
-    'mapping imports them.
+    'mapping imports them; with none picked, it stays open and says so.
     <Fact>
     Public Sub LoadedSampleInvoicesImport()
         Using run As New ProgramRun
             run.WriteIni("chkNormalMode=False|optInvoice=True|" & Mapped)
             run.StartAndConnect()
             run.Click(ProgramRun.MainWindow, 10, 270, 14)
+            run.Click("^Load$")
+            Assert.True(run.WaitWindow("^No samples were picked"), run.Log())
             run.Click("^Samples$", 10, 30, 78)
             run.Click("^Load$")
             run.Click(ProgramRun.MainWindow, 10, 62, 217)

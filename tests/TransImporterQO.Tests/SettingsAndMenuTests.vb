@@ -211,19 +211,22 @@ Public Class SettingsAndMenuTests
         End Using
     End Sub
 
-    'E7, D2: kept in the background (Run in Background), the tray icon's menu item Save/Close saves the settings and
-    'ends the program (the display's system tray is the SysTray stand-in).
-    <Fact>
-    Public Sub TraySaveCloseSavesAndEndsTheProgram()
+    'E7, D2: kept in the background (Run in Background), the tray icon's menu items Save/Close (which saves the
+    'settings) and Quit (which does not) end the program, its icon with it, within 10 s of the OK box (the display's
+    'system tray is the SysTray stand-in).
+    <Theory>
+    <InlineData(41, True)>
+    <InlineData(63, False)>
+    Public Sub TrayItemEndsTheProgram(itemY As Integer, saves As Boolean)
         Using run As New ProgramRun, tray = Process.Start(New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SysTray.exe")) With {.UseShellExecute = False})
             Try
                 run.StartAndConnect()
                 run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
                 Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^System Tray$"" mousemove --window %1 8 8 click 3"))
                 Threading.Thread.Sleep(1000)
-                Assert.True(ProgramRun.Xdo("mousemove_relative 50 41 click 1"))
-                run.EndWith(Nothing)
-                Assert.Contains("chkSysTray=True", Ini(run))
+                Assert.True(ProgramRun.Xdo("mousemove_relative 50 " & itemY & " click 1"))
+                run.EndWith(Nothing, 10)
+                Assert.Equal(saves, File.Exists(Path.Combine(run.WorkDir, "TransImporterQO.ini")) AndAlso Ini(run).Contains("chkSysTray=True"))
             Finally
                 tray.Kill()
             End Try
