@@ -27,11 +27,11 @@ Partial Public Class frmLoadSamples
     End Sub
 
     Private Sub cmdLoad_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLoad.Click
-        Dim lDest As String = CommonM.SlashAdd(aTransImporterM.FormMain.filInput.Path, "\")
         If lstSamples.SelectedItems.Count = 0 Then
             lblMsg.Text = "No samples were picked. Pick the samples to load, then click Load"
             Exit Sub
         End If
+        Dim lDest As String = CommonM.SlashAdd(aTransImporterM.FormMain.filInput.Path, "\")
         Try
             For Each F As String In lstSamples.SelectedItems
                 System.IO.File.Copy(OSCommon.LorveTorProductProgramFiles & F, lDest & F, True)

@@ -201,11 +201,8 @@ closingExit:
     End Sub
 
     Private Sub SysTrayCloseSave_click()
-        notifyCloseBol = True
-        iniChanged = True
-        SaveSettings(Nothing, False, "", "", True, True, 5, "")
-        Me.NotifyIcon1.Visible = False
-        CloseEnd()
+        SysTrayMenuSaveSettings_Click()
+        SysTrayMenuQuit_Click()
     End Sub
 
     Private Sub SystrayHandlers()
