@@ -43,10 +43,9 @@ Module BoxM
         gTp = pTop
         bolDoDontAskAgain = pDontAskAgain
 
-        ' When the dialog cannot load, this returns without assigning MyBox, so the result is 0,
-        ' not the button pressed.
+        ' When the dialog cannot load, this returns the button pressed in the standard message box.
         If frmBox.Logical_Form_Load = False Then
-            MsgBox(pLab, pBtns, pTtle)
+            MyBox = MsgBox(pLab, pBtns, pTtle)
             Exit Function
         End If
         With frmBox
