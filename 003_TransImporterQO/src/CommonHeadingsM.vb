@@ -744,7 +744,7 @@ L0:     'Error trap
                                     lTheNdxAR(s3) = i
                                     If UCase(pFlds(i)) = UCase(sMapOrderNoName) Then
                                         If Len(sMapOrderNoName) > 0 Then
-                                            If iMapOrderNoNameCol > -1 Then
+                                            If iMapOrderNoNameCol < 0 Then
                                                 iMapOrderNoNameCol = i
                                             End If
                                         End If
@@ -752,7 +752,7 @@ L0:     'Error trap
 
                                     If UCase(pFlds(i)) = UCase(sMapORderDateName) Then
                                         If Len(sMapORderDateName) > 0 Then
-                                            If iMapOrderDateNameCol > -1 Then iMapOrderDateNameCol = i
+                                            If iMapOrderDateNameCol < 0 Then iMapOrderDateNameCol = i
                                         End If
                                     End If
                                     lPgm += 1 'counter
@@ -980,7 +980,7 @@ L1:
             s = Trim(s)
             If iLne = 1 Then
                 iDlmPos = InStr(UCase(s), "DLM=")
-                If iDlmPos > 0 AndAlso iDlmPos + 4 < Len(s) Then
+                If iDlmPos > 0 AndAlso iDlmPos + 4 <= Len(s) Then
                     pDlmCol = Mid(s, iDlmPos + 4, 1)
                 Else
                     If InStr(s, vbTab) = 0 Then
@@ -1051,7 +1051,7 @@ L1:
                     ' An empty value after "=" takes column B instead, trimmed but not
                     ' upper-cased.
                     If Len(MapKeyValAR(MapKeyMax)) = 0 Then
-                        MapKeyValAR(MapKeyMax) = Trim(ar(1))
+                        If iFlds > 0 Then MapKeyValAR(MapKeyMax) = Trim(ar(1))
                     ElseIf UCase(SearchKW) = "IMPORTTYPE" Then
                         ' sValue keeps its original case; the form fields get that text, not the
                         ' upper-cased copy in MapKeyValAR.
@@ -1360,15 +1360,15 @@ L5:     'Error trap
         i = 74 : xAR(i) = "EMAIL" : pgmFEMAIL = i : i += 1
         i = 39 : xAR(i) = "DueDate" : pgmFDueDate = i : i += 1     '
         i = 7 : xAR(i) = "Desc" : pgmFDesc = i : i += 1
-        i = 8 : xAR(i) = "Desc2" : pgmFDesc = i : i += 1
-        i = 9 : xAR(i) = "Desc3" : pgmFDesc2 = i : i += 1
-        i = 10 : xAR(i) = "Desc4" : pgmFDesc3 = i : i += 1
-        i = 11 : xAR(i) = "Desc5" : pgmFDesc4 = i : i += 1
-        i = 12 : xAR(i) = "Desc6" : pgmFDesc5 = i : i += 1
-        i = 13 : xAR(i) = "Desc7" : pgmFDesc6 = i : i += 1
-        i = 14 : xAR(i) = "Desc8" : pgmFDesc7 = i : i += 1
-        i = 15 : xAR(i) = "Desc9" : pgmFDesc8 = i : i += 1
-        i = 16 : xAR(i) = "Desc10" : pgmFDesc9 = i : i += 1
+        i = 8 : xAR(i) = "Desc2" : pgmFDesc2 = i : i += 1
+        i = 9 : xAR(i) = "Desc3" : pgmFDesc3 = i : i += 1
+        i = 10 : xAR(i) = "Desc4" : pgmFDesc4 = i : i += 1
+        i = 11 : xAR(i) = "Desc5" : pgmFDesc5 = i : i += 1
+        i = 12 : xAR(i) = "Desc6" : pgmFDesc6 = i : i += 1
+        i = 13 : xAR(i) = "Desc7" : pgmFDesc7 = i : i += 1
+        i = 14 : xAR(i) = "Desc8" : pgmFDesc8 = i : i += 1
+        i = 15 : xAR(i) = "Desc9" : pgmFDesc9 = i : i += 1
+        i = 16 : xAR(i) = "Desc10" : pgmFDesc10 = i : i += 1
         i = 16 : xAR(i) = "Desc11" : pgmFDescB = i : i += 1 'Desc Only numeric field for converting to ITEM()
         i = 16 : xAR(i) = "Desc12" : pgmFDescB2 = i : i += 1
         i = 16 : xAR(i) = "Desc13" : pgmFDescB3 = i : i += 1
@@ -1447,7 +1447,7 @@ L0:     'Error trap
         pOutReason = "" : pOutColInt = -33
         'return pTo value if pNdxAR(pNdY) is defined (>=0) and exists
         'fields can be offset into the fields array if/when ITEMXXXX...005... etc. etc. is used a 
-        Return (GetIfThere(pTo, TheNdxAR, pNdx, Flds, pUCase, pOffSet, , , pOutReason))
+        Return (GetIfThere(pTo, TheNdxAR, pNdx, Flds, pUCase, pOffSet, , pOutColInt, pOutReason))
     End Function
     ''' <summary>
     ''' Returns True with the trimmed cell in pTo when the slot for pNdx holds a column that, plus
@@ -1564,7 +1564,7 @@ L0:     'Error trap
                     ' The loop bound is fixed when the loop starts; reusing iDlm inside does not
                     ' change how many names are visited.
                     For n = 0 To iDlm
-                        If n <= UBound(ar2) Then s = ar2(n)
+                        If n <= UBound(ar2) Then s = ar2(n) Else s = ""
                         ' An empty name drops its part: "P(/),,STATE" skips the first part.
                         If ar(n) <> "" Then
                             iDlm = GetPgmNdxFromNm(ar(n))
