@@ -458,6 +458,7 @@ NewFormProc:
                         GoTo NextI
                     Else
                         OnlyKWCnt = OnlyKWCnt - 1
+                        GoTo NextI
                     End If
                 End If
 AfterOnlyKw:
@@ -678,8 +679,11 @@ GetCheckBox:
                                                     MsgIniVal &= KeyVal & ", screen=[" & FRMSav.Text & "] #" & i & " " & Mid(CBO.Text, 4) & KEYArraycn & NL
                                                 End If
                                             Case ComboBoxStyle.Simple, ComboBoxStyle.DropDown ' User entered allowed
-                                                CBO.Items.Add(KeyVal)
-                                                CBO.SelectedIndex = CBO.Items.Count - 1
+                                                If CBO.DropDownStyle = ComboBoxStyle.Simple Then
+                                                    CBO.Items.Add(KeyVal)
+                                                    CBO.SelectedIndex = CBO.Items.Count - 1
+                                                    GoTo NextI
+                                                End If
 
                                         End Select
 
@@ -767,7 +771,7 @@ GetCheckBox:
                                 End If   ' Nothing to update
                                 ' The item whose trimmed text equals the bracketed name is
                                 ' checked, ignoring case; no match changes nothing.
-                                If KeyWordValEx <> "" Then                           ' Use internal reference # 
+                                If KeyWordValEx <> "" AndAlso Not IsNumeric(KeyWordValEx) Then   ' Use internal reference # 
                                     If Not IsNumeric(KeyWordValEx) Then
                                         tmps = UCase(KeyWordValEx)
                                         For I2 = 0 To CLST.Items.Count - 1
@@ -781,7 +785,7 @@ GetCheckBox:
                                     End If
                                     GoTo NextI
 
-                                Else
+                                ElseIf IsNumeric(KeyWordValEx) Then
                                     I2 = CShort(Val(KeyWordValEx))
                                     ' A failing SetItemChecked is only logged, and the read
                                     ' continues.
@@ -795,6 +799,8 @@ GetCheckBox:
                                     End If
                                     GoTo NextI
 
+                                Else
+                                    GoTo NextI
                                 End If
                             ElseIf TypeOf CTL Is ListBox Then
                                 LST = CType(CTL, ListBox)
@@ -858,8 +864,7 @@ GetCheckBox:
                                     I2 = InStr(KeyVal, "/")
                                     I3 = InStr(KeyVal, ":")
                                     If I2 > 0 AndAlso I3 > 0 Then
-                                        I2 = InStr(KeyVal, " ")
-                                        KeyVal = Trim(Left(KeyVal, I2 - 1))
+                                        ' A date with a time is kept whole, so the picker shows that time.
                                     ElseIf I2 > 0 AndAlso I3 = 0 Then
                                         GoTo NextI
                                     End If
