@@ -378,7 +378,7 @@ L0:
             WhereAT = "DCT 2222  "
             If ts <> BothToo Then
                 If pFlds Is Nothing = False Then
-                    Call PutIfThere(ts, pNdxAR, fMEMO, pFlds, 0)
+                    Call PutIfThere(ts, pNdxAR, pNdx, pFlds, 0)
                 Else
                     pOutInToFld = ts
                 End If
