@@ -154,6 +154,7 @@ MakeCtlArrayErr:
         Dim E As Integer = 0, newfile As String = ""
 
         Dim str As String
+        Dim oWC As WebClient = Nothing
         pOutDownloadedData = ""
 
         Try
@@ -174,7 +175,7 @@ MakeCtlArrayErr:
                 GoTo Err1
             End If
 
-            Dim oWC As New WebClient()
+            oWC = New WebClient()
             ' Password protected files can be downloaded
             ' by supplying a password
             oWC.Credentials = New System.Net.NetworkCredential(pUser, pPW)
@@ -266,6 +267,9 @@ MakeCtlArrayErr:
             Else
                 fnDebug(pOutReason, 5, False, True, True)
             End If
+            GoTo Err1
+        Finally
+            If Not pAsync AndAlso oWC IsNot Nothing Then oWC.Dispose()
         End Try
 
         GetWebFile = True
@@ -428,8 +432,8 @@ client_DownloadFileCompletedErr:
         iniChanged = True
         SaveSettings(Nothing, False, "", "", True, True, 5, "")
 
-        SetCtls(True)
 DoSaveSettingsExit:
+        SetCtls(True)
         Exit Sub
 
 DoSaveSettingsErr:
