@@ -465,7 +465,7 @@ ErrorHandler:
             ' "AAA" holds "AA" twice. Case is ignored unless pCaps is False.
             x = InStr(x, S1, S2)
             If x > 0 Then
-                If Not IsNil(pWhere) Then pWhere = pWhere & x & ","
+                pWhere = pWhere & x & ","
                 cnt = cnt + 1
                 x = x + 1
             End If
