@@ -119,7 +119,10 @@ Partial Module CommonM
 
             fnDebug("Do Browse Show Dialog path=" & .InitialDirectory & " lblNavigateFolderName=" & FormMain.lblNavigateFolderName.Text & " filInput=" & FormMain.filInput.Text & " lblPath=" & FormMain.lblPath.Text, 5, False, True, True)
 
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+                pOutReason = "Cancelled"
+                GoTo DoExit
+            End If
 
             fnDebug("cmdCD_Click showopen returned  " & s & " cdFN=" & .FileName & " lblNavigateFolderName=" & FormMain.lblNavigateFolderName.Text & " filInput=" & FormMain.filInput.Text & " lblPath=" & FormMain.lblPath.Text, 5, False, True, True)
 
