@@ -416,8 +416,8 @@ Partial Module CommonM
         Else
             Dim getfileObj = SysFileObj.GetFile(PPFFN)
 
-            ThisDateStr = getfileObj.OpenAsTextStream(Scripting.IOMode.ForReading, Scripting.Tristate.TristateFalse).ReadLine ' Moves to next line when done
-            ' The first line is accepted only when it parses as a date.
+            ThisDateStr = CStr(getfileObj.DateLastModified)
+            ' The file date is accepted only when it parses as a date.
             If IsDate(ThisDateStr) Then DateTimeLastExecuted = CDate(ThisDateStr)
 
         End If
