@@ -350,6 +350,7 @@ RedimSaveFile:
                   If Left(tNFo, 12) = "cboAccntDisc" Then
                      iNdx = iNdx
                   End If
+                  tNFo = Replace(Replace(Replace(tNFo, NL, NLc), vbLf, LFc), vbCr, CRc)
                   PrintLine(IniFileNo, tNFo)
                   IniAR(iniNdx) = tNFo
                   iLnNo += 1
