@@ -63,6 +63,7 @@ Partial Module CommonM
                         d2 = Format(x, "00")
                         sAR = Split(pFrom, ",")
                         j = UBound(sAR)
+                        If j < 1 Then Exit Function
                         If j > 0 Then
                             For i = 0 To j
                                 sAR(i) = Trim(sAR(i))
@@ -463,11 +464,15 @@ ErrHand:
     Public Function PutAddrIntoAR(ByRef pS As Object, ByRef pAR As Object) As Boolean
         On Error GoTo ErrHand
         Dim s As String = Trim(pS)
-        ' pAR is replaced by an empty 21-slot array (indices 0 to 20); the split lines go into the
-        ' shared sAR.
+        ' pAR is replaced by a 21-slot array (indices 0 to 20); the split lines go into the
+        ' shared sAR and are copied into pAR.
         pAR = New Object(20) {}
         If s = "" Then Exit Function
         sAR = Split(pS, NL)
+        For i As Integer = 0 To Math.Min(UBound(sAR), 20)
+            pAR(i) = sAR(i)
+        Next
+        PutAddrIntoAR = True
         Exit Function
 ErrHand:
         Ern = Err.Number
