@@ -163,13 +163,13 @@ Partial Module CommonM
                         Dim s As String
                         sAR = Split(MyF, ",")
                         sarCnt = UBound(sAR)
-                        ' Fixed width "start,length" reads from Flds(1) with 1-based Mid: "10,8"
+                        ' Fixed width "start,length" reads from Flds1(1) with 1-based Mid: "10,8"
                         ' takes 8 characters from position 10. A start past the end of the text
                         ' drops to PGMX with no column, so pTo stays empty.
                         If sarCnt = 1 AndAlso IsNumeric(sAR(0)) AndAlso IsNumeric(sAR(1)) Then
                             j = Val(sAR(0)) : FldLen = Val(sAR(1))
-                            s = Flds(1)
-                            If j >= Len(s) Then GoTo PGMX
+                            s = Flds1(1)
+                            If j > Len(s) Then GoTo PGMX
                             pTo = Mid(s, j, FldLen)
                             IsQ = True
                             ItExists = True
@@ -394,7 +394,7 @@ ErrorHandler:
         ' The object is added without a key, so a key the removed item had no longer finds
         ' anything. When the last item was replaced, L is the reduced count and the object goes
         ' back at the end.
-        pCol.Add(pObj, , L)
+        If pIndex = counT Then pCol.Add(pObj) Else pCol.Add(pObj, , L)
         Return True
 ErrorHandler:
         Ern = Err.Number
