@@ -104,6 +104,7 @@ Partial Module CommonM
           Ern = Err.Number
           Erd = Err.Description
           On Error GoTo L8
+          If Ern Then Err.Raise(Ern, , Erd)
           FnDebug("VistaMsg: copying done", 5, False, True, True)
           ' Program binaries copied from Program Files are deleted so the shared folder holds data
           ' only. Kill raises an error when nothing matches, and Resume Next ignores it.
@@ -142,6 +143,8 @@ L8:
     Msg = "Could not create/copy program files data to Shared Docs. Using Program Files." & Chr(13) & Chr(10) & Msg
     ' On failure, the program falls back to the Program Files folder.
     ProdPath = LorveTorProductProgramFiles
+    iniFFn = ProdPath & iniFn
+    GetINIFFN = iniFFn
     DoErrorsNoReturn(Msg, "CRITICAL" & t & Msg, MsgYesNo, MsgBoxStyle.YesNo, 7, False, False, True, False, Nothing)
   End Function
 
@@ -251,8 +254,8 @@ L0:
       GetBaseContainer = Nothing
       Exit Function
     End If
-    V = pContain.Container
-    C = pContain.Container
+    V = pContain.Parent
+    C = pContain.Parent
     tName = V.Name
     If TypeOf V Is Form Or TypeOf V Is TabControl Or TypeOf V Is ToolStripMenuItem Then
       GetBaseContainer = Nothing
@@ -262,7 +265,7 @@ L0:
     ' Climbs until there is no container, the name matches pStopAtName, or a Form or TabControl is
     ' reached. C keeps the last container that passed.
     Do Until V Is Nothing Or tName = pStopAtName
-      V = C.Container
+      V = C.Parent
       If TypeOf V Is Form Or TypeOf V Is TabControl Then
         Exit Do
       End If
@@ -381,6 +384,7 @@ PLa:
           pLevelLoops = -500
           Exit Function
         End If
+        If pKSaved >= UBound(pOutSimpleAR) Then ReDim Preserve pOutSimpleAR(pKSaved + 20)
         key = Mid(s, iLoopCt, 1)
         Select Case key
           Case "a"
@@ -430,9 +434,9 @@ PLa:
             a = Mid(s, iLoopCt, iEnd - iLoopCt)
             KeyNums = Val(a)
             iLoopCt = iEnd + 1
-            iEnd = InStr(iLoopCt, s, ";")
-            ' s:3:"abc"; yields abc. The value runs to the next ";", the quotes are stripped, and
-            ' the declared length is read but not used.
+            iEnd = InStr(iLoopCt, s, Chr(34) & ";") + 1
+            ' s:3:"abc"; yields abc. The value runs to the next quote followed by ";", the quotes are
+            ' stripped, and the declared length is read but not used.
             A3 = Mid(s, iLoopCt, iEnd - iLoopCt)
             If Right(A3, 1) = Chr(34) AndAlso Left(A3, 1) = Chr(34) Then
               A3 = Mid(A3, 2, Len(A3) - 2) 'rem out 3 7 10
@@ -464,6 +468,8 @@ PLa:
             Dim ck As Integer
             ck = iEnd
             If MyTesting Then Exit For
+            iLoopCt = InStr(iLoopCt, s, ";")
+            If iLoopCt > 0 Then iLoopCt = iLoopCt + 1
         End Select
       Loop
     Next
