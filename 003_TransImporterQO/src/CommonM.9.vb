@@ -36,7 +36,7 @@ Partial Module CommonM
         ' Longer rule names are tested first because "Parse" is a prefix of every other name, so
         ' testing it earlier would send every rule to ParseSimple.
         If UCase(Left(opts, Len(ParseB4ValsCon))) = UCase(ParseB4ValsCon) Then
-            ParseInput = ParseB4Vals(pS, pOpts,, pOffSet, pTrim)
+            ParseInput = ParseB4Vals(pS, opts,, pOffSet, pTrim)
         ElseIf UCase(Left(opts, Len(ParseMultiCon))) = UCase(ParseMultiCon) Then
             ParseInput = ParseMulti(pS, pOpts, pNdx, , pOffSet)
         ElseIf UCase(Left(opts, Len(ParseWdCon))) = UCase(ParseWdCon) Then
@@ -79,7 +79,7 @@ Partial Module CommonM
             End If
 
             opts = Mid(pOpt, Len(ParseB4ValsCon) + 1)
-            If Left(opts, 1) <> "(" AndAlso Right(opts, 1) <> ")" Then
+            If Left(opts, 1) <> "(" OrElse Right(opts, 1) <> ")" Then
                 fnDebug("Parse Wd error - missing parens " + pOpt, 5, False, True, True)
                 Exit Try
             End If
@@ -195,7 +195,7 @@ Partial Module CommonM
         fndWd = rsAR(0)
 
         cC = Val(rsAR(1))
-        If cC > mm Then
+        If cC > UBound(Split(pS, fndWd)) + 1 Then
             Exit Function
         End If
         cC -= 1
@@ -271,7 +271,7 @@ errhand:
         End If
 
         sR = Mid(pOpt, Len(ParseWdCon) + 1)
-        If Left(sR, 1) <> "(" AndAlso Right(sR, 1) <> ")" Then
+        If Left(sR, 1) <> "(" OrElse Right(sR, 1) <> ")" Then
             fnDebug("Parse Wd error - missing parens " + pOpt, 5, False, True, True)
             Exit Function
         End If
@@ -334,7 +334,7 @@ errhand:
                     ' entry, or the matched key when that entry is empty. The separator is the
                     ' fifth entry, or "=" when there is none.
                     If CvtFrmWtoSp Then
-                        If cc(3) <> "" Then
+                        If UBound(cc) >= 3 AndAlso cc(3) <> "" Then
                             If UBound(cc) >= 4 Then
                                 rS = rS + cc(3) + Replace(cc(4), "~", " ") + lkpVal
                             Else
@@ -404,7 +404,7 @@ errhand:
         End If
 
         sR = Mid(pOpt, Len(ParseSimpleCon) + 1)
-        If Left(sR, 1) <> "(" AndAlso Right(sR, 1) <> ")" Then
+        If Left(sR, 1) <> "(" OrElse Right(sR, 1) <> ")" Then
             pOutReason = "Parse Simple error - missing parens " + pOpt
             GoTo exitparse
         End If
