@@ -168,7 +168,7 @@ Module ErrorHandling
                 Case UCase("ReceivePayment"), UCase$("(ReceivePayment)")
                     ReceivePaymentRet = SW27
                     QBGetVal(ReceivePaymentRet.TotalAmt, AmtS, False, False, False)
-                Case UCase("Bill")
+                Case UCase("Bill"), UCase$("(Bill)")
                     BillRet = SW27
                     QBGetVal(BillRet.TotalAmt, AmtS, False, False, False)
                 Case UCase("Vendor Credit"), UCase$("VendorCredit")
