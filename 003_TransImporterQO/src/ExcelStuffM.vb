@@ -190,6 +190,7 @@ L0:
         Dim ColsInt As Integer
         Dim RetStr As String
         Dim tStr As String
+        Dim NewAppB As Boolean
         '
         'pHow either "O" ot "I", used on output to pOutHow returns "N" new process or "I" existing process
         '    This may be null and is ignored.
@@ -239,7 +240,7 @@ L0:
 120:                        RetStr = UCase(sAR(SheetNumI))
 121:                        For Each pWB In ExcelAppObj.Workbooks 'this opens the last books......
 122:                            If RetStr = UCase(pWB.Name) Then
-123:                                pWS = pWB.Worksheets.Item(tStr)
+123:                                pWS = pWB.Worksheets.Item(If(IsNumeric(tStr), CObj(CInt(Val(tStr))), CObj(tStr)))
 124:                                ssOpened = True
 125:                                ssDoCloseSave = False
                                     'and is superfelous code and will blow up
@@ -260,6 +261,7 @@ L0:
 133:                FormMain.lblMsg.Text = "Attempting to open Excel  "
 134:                FormMain.lblMsg.Refresh()
 135:                ExcelAppObj = New Excel.Application
+                    NewAppB = True
 136:                FormMain.lblMsg.Text = "Excel Openned "
 137:                FormMain.lblMsg.Refresh()
 138:                fnDebug(FormMain.lblMsg.Text, 5, False, True, True)
@@ -310,6 +312,7 @@ L2:
 164:    Erd = Err.Description
 165:    Msg = "Open SS err=" & Ern & " " & Erd
 166:    If MyTesting Then Stop : Resume
+        If NewAppB AndAlso ExcelAppObj IsNot Nothing Then ExcelAppObj.Quit() : ExcelAppObj = Nothing
 167:    If Ern = 9 Then
             If pSheet <> "" Then
 168:            Msg = "Excel WorkSheet name (" & pSheet & ") not found. Check the Sheet on the General tab" & vbNewLine & vbNewLine & Msg
@@ -331,10 +334,10 @@ L2:
 100:            If Not openSS(pFFn, pWB, pWS, pSheet, pVisible, pHow, pOutHow, "") Then Exit Sub
             Else
 105:            If pWB IsNot Nothing Then
-106:                pWS = pWB.Sheets(pSheet)
+106:                pWS = pWB.Sheets(If(IsNumeric(pSheet), CObj(CInt(Val(pSheet))), CObj(pSheet)))
                 Else
 108:                pWB = ExcelAppObj.Workbooks.Open(pFFn, True)
-109:                pWS = pWB.Sheets(pSheet)
+109:                pWS = pWB.Sheets(If(IsNumeric(pSheet), CObj(CInt(Val(pSheet))), CObj(pSheet)))
                 End If
             End If
         End With
@@ -351,7 +354,7 @@ L2:
 102:            If Not openSS(pFFn, pWB, pWS, pSheet, pVisible, pHow, pOutHow, "") Then Exit Sub
             End If
 103:        pWB = ExcelAppObj.Workbooks.Open(pFFn, True)
-104:        pWS = pWB.Sheets(pSheet)
+104:        pWS = pWB.Sheets(If(IsNumeric(pSheet), CObj(CInt(Val(pSheet))), CObj(pSheet)))
         End With
     End Sub
 
@@ -500,7 +503,7 @@ L1:
 L2:
 210:    SysFileObj.CopyFile(pPth & pFromFN, pPth & pToFN, True)
 L3:
-211:    If My.Computer.FileSystem.FileExists(pPth & pToFN) Then
+211:    If Not My.Computer.FileSystem.FileExists(pPth & pToFN) Then
             '
 212:        On Error GoTo L4
 213:            Kill(pPth & pToFN)
