@@ -5,7 +5,7 @@ Module Notifications
     ''' the 5000 ms one.
     ''' </summary>
     Public Function SendNotification(pMsg As String, Optional pTimeSecsMS As Integer = 3 * 1000, Optional ByRef pOutReason As String = "") As Boolean
-        Dim pRetBool As Boolean
+        Dim pRetBool As Boolean = True
         pOutReason = ""
 
         If FormMain.chkNotificationsByBallon.Checked Then SendSystrayNotifications(pMsg, pTimeSecsMS)
@@ -15,6 +15,7 @@ Module Notifications
         End If
         If FormMain.chkNotificationsByEmail.Checked Then
             If Not DoSendEmailFromSettings("TransImporterQO Mail", pMsg, pOutReason) Then
+                pRetBool = False
                 ' When retB is 2 an email failure is silent.
                 If retB = 2 Then
                     'no need for a message
