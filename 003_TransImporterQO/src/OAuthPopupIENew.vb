@@ -77,10 +77,10 @@ Public Class OAuthPopupIENew
 
                 email = TmpStr(0).Substring(2)
 
-                ' Company and realm are read only when more than one part is present.
+                ' Company is read only when more than one part is present, and realm only when more than two.
                 If TmpStr.Length > 1 Then
                     BrowserCompanyName = System.Web.HttpUtility.UrlDecode(TmpStr(1).Substring(2).Replace("{amp}", "&"))
-                    BrowserRealmID = TmpStr(2).Substring(2)
+                    If TmpStr.Length > 2 Then BrowserRealmID = TmpStr(2).Substring(2)
                 End If
                 BrowserEmail = email
             End If
