@@ -152,7 +152,7 @@ On Error GoTo DoEnErr
         HomePath = HomeDrive & HomePathNoDrive & BackSlash
 
         RootDrive = Environ("SystemDrive")
-        EnvironVarsAR(EnvironVarsNdx) = "SystemDrive=SystemDrive"
+        EnvironVarsAR(EnvironVarsNdx) = "SystemDrive=" & RootDrive
         EnvironVarsNdx = EnvironVarsNdx + 1
         OS = Environ("OS")
         EnvironVarsAR(EnvironVarsNdx) = "OS=" & OS
@@ -230,7 +230,7 @@ On Error GoTo DoEnErr
                         If My.Computer.FileSystem.DirectoryExists(SafePath) = False Then SafePath = ""
                     Else
                         Q = sAR(0) & BackSlash & sAR(1) & BackSlash & "Default" & BackSlash
-                        If My.Computer.FileSystem.FileExists(Q) Then
+                        If My.Computer.FileSystem.DirectoryExists(Q) Then
                             SafePath = Q
                         End If
                     End If
@@ -280,7 +280,6 @@ On Error GoTo DoEnErr
         A = A ' if no DL dirs, for control
         LorveTorWorkingPath = LorveTorSharedPath
         ProdPath = ProductSharedPath
-        LogsPath = DebugPath
         MapPath = ProdPath ' control file dirs - parent must be setup by admin
         SQLPath = ProdPath
         CMDPath = ProdPath ' control file dirs - parent must be setup by admin
@@ -300,6 +299,7 @@ On Error GoTo DoEnErr
         AppDataLocalPath = SlashAdd(AppDataLocalPath, BackSlash)
 
         DebugPath = ProdPath
+        LogsPath = DebugPath
         LorveTorProdExePath = LorveTorProductProgramFiles
         LorveTorProdPath = LorveTorSharedPath & "TransImporterQO" & BackSlash ' for qw ini etc
         UserDocumentsPath = UserProfilePath & "\My Documents" & BackSlash
@@ -550,6 +550,8 @@ DoEnErr:
                             Else
                                 If My.Computer.FileSystem.DirectoryExists(sAR(1)) = False Then
                                     MsgBox("New Debug folder does not exist=" & sAR(1))
+                                Else
+                                    DebugPath = SlashAdd(sAR(1), BackSlash)
                                 End If
                             End If
                         Else
@@ -625,6 +627,7 @@ OSSCErr:
         Msg = "OS Server Checks  Err=" & Ern & " " & Erd
         ' In test runs execution stops and retries the failing statement.
         If MyTesting Then Stop : Resume ' failure, die
+        If CK IsNot Nothing Then CK.Close() : CK = Nothing
         pOutReason = Msg
         Retb = MsgBox(Msg & " " & TheFFN & " " & WhereAT & vbCrLf & vbCrLf & "Yes to continue, No to terminate", vbYesNo)
         If Retb = vbNo Then End
@@ -881,7 +884,7 @@ crushNdie:
                 fnDebug("Set IE Key for Web Browser Control 32 bit ", 5, False, True, True)
                 regSubKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION", True)
             End If
-            fnDebug("Set IE Key for Web Browser Control Key Openned " & regSubKey.ToString, 5, False, True, True)
+            fnDebug("Set IE Key for Web Browser Control Key Openned " & Convert.ToString(regSubKey), 5, False, True, True)
 
             If regSubKey Is Nothing Then
                 fnDebug("Set IE Key for Web Browser Control Application Settings Failed - Address Not found", 5, False, True, True)
@@ -905,6 +908,7 @@ crushNdie:
                     regSubKey.SetValue(appName, CInt(Val(pMSIEVer)), RegistryValueKind.DWord)
                 End If
             End If
+            sVersion = Convert.ToString(regSubKey.GetValue(appName))
             If sVersion = sNewValue Then
                 fnDebug("Set IE Key for Web Browser Control Application Settings Applied Successfully", 5, False, True, True)
             ElseIf sVersion = "" Then
