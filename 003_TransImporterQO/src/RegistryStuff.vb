@@ -136,10 +136,18 @@ Module RegistryStuff
     'RETURNS: subkey name & value
     'NOTE:  This is a private scan routine
     '------------------------------------------------------------------------------
-    Private Function RegEnumValue(ByVal hKey As Integer, ByVal dwIndex As Integer, ByVal lpValueName As String, _
-    ByVal lpcbValueName As Integer, ByVal lpReserved As Integer, ByVal lpType As Integer, _
-    ByVal lpData As String, ByVal lpcbData As Integer) As Integer
-        Return RegEnumManaged(hKey, dwIndex)
+    Private Function RegEnumValue(ByVal hKey As Integer, ByVal dwIndex As Integer, ByRef lpValueName As String, _
+    ByRef lpcbValueName As Integer, ByVal lpReserved As Integer, ByRef lpType As Integer, _
+    ByVal lpData As String, ByRef lpcbData As Integer) As Integer
+        RegEnumValue = RegEnumManaged(hKey, dwIndex)
+        If RegEnumValue = ERROR_SUCCESS Then lpValueName = RegKeyOf(hKey).GetValueNames()(dwIndex) : lpcbValueName = Len(lpValueName)
+    End Function
+
+    Private Function RegEnumKey(ByVal hKey As Integer, ByVal dwIndex As Integer, ByRef lpName As String, ByVal cbName As Integer) As Integer
+        If RegKeyOf(hKey) Is Nothing Then Return 6
+        If dwIndex >= RegKeyOf(hKey).SubKeyCount Then Return ERROR_NO_MORE_ITEMS
+        lpName = RegKeyOf(hKey).GetSubKeyNames()(dwIndex) & vbNullChar
+        Return ERROR_SUCCESS
     End Function
 
     '------------------------------------------------------------------------------
@@ -195,6 +203,7 @@ Module RegistryStuff
                     regDoes_Key_Exist = False
                 Else
                     regDoes_Key_Exist = True
+                    oJunk.Close()
                 End If
 
             Case HKEY_LOCAL_MACHINE
@@ -203,6 +212,7 @@ Module RegistryStuff
                     regDoes_Key_Exist = False
                 Else
                     regDoes_Key_Exist = True
+                    oJunk.Close()
                 End If
         End Select
     End Function
@@ -232,7 +242,6 @@ Module RegistryStuff
         ' a 32-bit process reads the 64-bit registry view instead of the redirected one.
         Const mc_lngKEY_READ As Integer = 257 'KEY_READ (1+256)
 
-        lngRetVal = RegOpenKeyEx(CInt(lngRootKey), strRegKeyPath, CInt(0), mc_lngKEY_READ, hKey)
         lngRetVal = RegOpenKeyEx(CInt(lngRootKey), strRegKeyPath, CInt(0), mc_lngKEY_READ, hKey)
         ' 2 is also the Win32 code RegOpenKeyEx returns when the key does not exist; only that
         ' code triggers the retry through RegOpenKey.
@@ -273,6 +282,7 @@ Module RegistryStuff
                 Dim strData As Integer
                 lngRetVal = RegistryClass.RegQueryValueEx(hKey, strRegSubKey, 0, strData, Nothing, lngData)
                 If lngRetVal <> 0 Then
+                    RegCloseKey(hKey)
                     Return "" ' probably ERROR_MORE_DATA
                 Else
                     ' A zero-length REG_SZ skips this block and leaves the return unset, so the
@@ -288,10 +298,12 @@ Module RegistryStuff
 
 
             Case REG_DWORD
-                lngRetVal = RegistryClass.RegQueryValueEx(hKey, strRegSubKey, 0, lngType, Nothing, Len(lngValue))
+                Dim objValue As Object = Nothing
+                lngRetVal = RegQueryManaged(hKey, strRegSubKey, lngType, objValue, lngData)
                 If lngRetVal <> 0 Then
                     regQuery_A_Key = ""
                 Else
+                    lngValue = objValue
                     regQuery_A_Key = lngValue
                 End If
 
@@ -487,10 +499,10 @@ LocalError:
 
             Select Case lngRootKey
                 Case HKEY_CURRENT_USER
-                    jhh = My.Computer.Registry.CurrentUser.OpenSubKey(strRegKeyPath, strRegKeyName, RegistryRights.FullControl)
+                    jhh = My.Computer.Registry.CurrentUser.OpenSubKey(strRegKeyPath & "\" & strRegKeyName, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, RegistryRights.FullControl)
 
                 Case HKEY_LOCAL_MACHINE
-                    jhh = My.Computer.Registry.LocalMachine.OpenSubKey(strRegKeyPath, strRegKeyName, RegistryRights.FullControl)
+                    jhh = My.Computer.Registry.LocalMachine.OpenSubKey(strRegKeyPath & "\" & strRegKeyName, Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree, RegistryRights.FullControl)
 
             End Select
             regOpen_A_Key = jhh
@@ -590,7 +602,7 @@ nextone:
 
         If pDoValue Then
             lngValue1 = lngVal1           ' starts with Sec Sett Values
-            lngRetVal = RegOpenKey(pkey, sKeySubTreePath, hKey)
+            lngRetVal = RegOpenKey(pkey, sKeySubTreePath, lngValue1)
             If lngRetVal <> ERROR_SUCCESS Then MsgBox("Cannot open key")
             If lngRetVal <> ERROR_SUCCESS Then RegistryScan = -3 : Exit Function
             I = 0
@@ -598,7 +610,7 @@ nextone:
                 lngData = 2000 : KeyNameX = New String(vbNullChar, lngData) ' allows a 250 names
                 lngValue2 = lngData
 
-                lngRetVal = RegEnumValue(lngValue1, I, KeyNameX, lngData, 0, 4, lngType, lngValue2)
+                lngRetVal = RegEnumValue(lngValue1, I, KeyNameX, lngData, 0, lngType, Nothing, lngValue2)
                 I = I + 1
                 If lngRetVal = ERROR_SUCCESS Then
                     strTemp = Left(KeyNameX, lngData)
@@ -610,7 +622,11 @@ nextone:
                     If pSearch = "" OrElse InStr(LCase(KeyNameX), LCase(pSearch), CompareMethod.Binary) > 0 Then
                         S = regQuery_A_Key(pkey, sKeySubTreePath, KeyNameX)
                         ' Each entry is the trimmed value name, a tab, then the text from
-                        ' regQuery_A_Key, which is empty for anything but a non-empty REG_SZ.
+                        ' regQuery_A_Key, which is empty for anything but a non-empty REG_SZ or a REG_DWORD.
+                        If idx > UBound(pOutKeyNameAR) Then
+                            ReDim Preserve pOutKeyNameAR(idx + 100)
+                            ReDim Preserve pOutKeyIndexAR(idx + 100)
+                        End If
                         pOutKeyNameAR(idx) = Trim(KeyNameX) & vbTab & S
                         pOutKeyIndexAR(idx) = I
                         idx = idx + 1
@@ -621,9 +637,14 @@ nextone:
             GoTo GetOut
         End If
 
+        lngRetVal = RegEnumKey(hKey, I, KeyNameX, lngData)
+        If lngRetVal = ERROR_SUCCESS Then lngData = InStr(KeyNameX, vbNullChar) - 1
         I = I + 1
         If lngRetVal <> ERROR_SUCCESS Then
             If pDoValue Then
+            ElseIf lngRetVal = ERROR_NO_MORE_ITEMS Then
+                RegistryScan = idx
+                GoTo GetOut
             Else
                 pOutReason = "Failed on Enum keys "
                 RegistryScan = -33 ' (Enum Failed)
