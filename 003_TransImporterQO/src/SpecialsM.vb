@@ -56,7 +56,7 @@ Module SpecialsM
             If UCase(XMLNameAR(RecNdx)) Like UCase(pName) Then
                 B = True
                 If pBillTxnDate <> "" AndAlso pBillTxnDate <> "*" Then
-                    If CDate(XMLPayingBillDateAR(RecNdx)) <> CDate(pBillTxnDate) Then
+                    If Not IsDate(XMLPayingBillDateAR(RecNdx)) OrElse CDate(XMLPayingBillDateAR(RecNdx)) <> CDate(pBillTxnDate) Then
                         B = False
                     End If
                 End If
@@ -91,7 +91,7 @@ L0:
         FindBPXML = -999
         Dim RecNdx As Integer
         For RecNdx = 0 To XMLNdx
-            If UCase(XMLRefNoAR(RecNdx)) Like UCase(pRefNo) AndAlso
+            If (UCase(XMLRefNoAR(RecNdx)) Like UCase(pRefNo) OrElse (IsNumeric(pRefNo) AndAlso IsNumeric(XMLRefNoAR(RecNdx)))) AndAlso
                 UCase(XMLNameAR(RecNdx)) Like UCase(pName) Then
                 B = True
                 If pTxnDate <> "" AndAlso pTxnDate <> "*" Then
