@@ -128,12 +128,12 @@ Module TaxesM
                                     ' code is still read below.
                                     Try
                                         QBAPIV3Cl.QBGetVal(pAddModObj.BillAddr.CountrySubDivisionCode, lOurCustSt, False, False, False) '18171
-                                        If lOurCustPostalCode = "" Then '15461
+                                        If lOurCustSt = "" Then '15461
                                             QBAPIV3Cl.QBGetVal(pAddModObj.BillAddr.Province, lOurCustSt, False, False, False) '15461
                                         End If
                                         QBAPIV3Cl.QBGetVal(pAddModObj.ShipAddr.CountrySubDivisionCode, lOurShipSt, False, False, False)
-                                        If lOurCustPostalCode = "" Then '15461
-                                            QBAPIV3Cl.QBGetVal(pAddModObj.ShipAddr.Province, lOurCustSt, False, False, False) '15461
+                                        If lOurShipSt = "" Then '15461
+                                            QBAPIV3Cl.QBGetVal(pAddModObj.ShipAddr.Province, lOurShipSt, False, False, False) '15461
                                         End If
                                     Catch lAddrEx As Exception
                                     End Try
@@ -144,10 +144,13 @@ Module TaxesM
                                 End If
                                 If OptsTaxesAR(ChksTaxesIfCollectedEn) Then
                                     B = False
-                                    ' CBool reads "True", "False" and numbers. A value it cannot
-                                    ' read, such as "Y", raises and goes to the Catch below. An
-                                    ' empty flag counts as False.
-                                    If pTaxAmtNot0TF <> "" Then
+                                    ' A flag starting with "Y" counts as True. Otherwise CBool
+                                    ' reads "True", "False" and numbers; a value it cannot read
+                                    ' raises and goes to the Catch below. An empty flag counts as
+                                    ' False.
+                                    If UCase(Left(pTaxAmtNot0TF, 1)) = "Y" Then
+                                        B = True
+                                    ElseIf pTaxAmtNot0TF <> "" Then
                                         B = CBool(pTaxAmtNot0TF)
                                     End If
                                     If TotalTaxDblAR(ThisTaxNdx) <> 0 Or B = True Then
@@ -265,7 +268,7 @@ DCSTBContinue:
                                     B = lTaxAmtNot0TF = "T" Or lTaxAmtNot0TF = "Y" Or lTaxAmtNot0TF = "1"
                                     ' Falls back to the default taxable code and item only when
                                     ' the caller passed pIfTaxAmtTaxIsOn.
-                                    If pOutTaxCode = "" And pOutTaxCode = "" And B = True Then 'was Or - 20245
+                                    If pOutTaxCode = "" And pOutTaxItem = "" And B = True Then 'was Or - 20245
                                         If pIfTaxAmtTaxIsOn = True Then 'Fix If Tax rate doesn't exist then Set Tax code and Tax Item to Default on non-Zero lines - 23546
                                             pOutTaxCode = qbCommonQBOV3.DefaultTaxableSalesTaxCode
                                             pOutTaxItem = FormSettings.cboTaxItem.Text
@@ -449,11 +452,13 @@ DCSTBContinue:
                 End If
             End If
             For i = 0 To fs.cboItemTax.Count - 1
-                ' Outputs are cleared on every pass, so with at least one drop-down row the
-                ' non-taxable choice made for a foreign country does not survive this loop, and no
-                ' match leaves both empty.
-                pOutTaxItem = ""
-                pOutTaxCode = ""
+                ' Outputs are cleared on every pass only for a home-country address, so the
+                ' non-taxable choice made for a foreign country survives this loop unless a row
+                ' matches, and no match otherwise leaves both empty.
+                If lTaxCity = UCase(qbCommonQBOV3.QBCountry) Then
+                    pOutTaxItem = ""
+                    pOutTaxCode = ""
+                End If
                 If fs.txtSalesTaxState(i).Enabled = True Then
                     If fs.txtSalesTaxState(i).Text <> "" Then
                         If lTaxState = UCase(fs.txtSalesTaxState(i).Text) Then
@@ -475,10 +480,11 @@ DoTransContinue1:
             'Fix If TaxCode or Item not set then Set Tax code and Tax Item to Default on non-Zero lines
             B = lTaxPostalCode = "T" Or lTaxPostalCode = "Y" Or lTaxPostalCode = "1" '21648
             ' Unlike the customer path, this fallback does not need pIfTaxAmtTaxIsOn.
-            If pOutTaxCode = "" And pOutTaxCode = "" And B = True Then
+            If pOutTaxCode = "" And pOutTaxItem = "" And B = True Then
                 pOutTaxCode = qbCommonQBOV3.DefaultTaxableSalesTaxCode
                 pOutTaxItem = fs.cboTaxItem.Text
             End If
+            DoTransSalesTaxBy = True
             fs = Nothing
         End If
 DoTransExit:
@@ -524,7 +530,7 @@ ERH:
         ' A company that doesn't pay sales tax, outside QBOE, clears both overrides and returns
         ' True.
         If qbCommonQBOV3.PaySalesTax < 0 AndAlso qbCommonQBOV3.DoingQBOE = False Then
-            SetTaxStuffForTrans = True '20245
+            SetTaxRet = True '20245
             If qbCommonQBOV3.PaySalesTax < 0 Then
                 UseCustTaxItem = ""
                 UseCustTaxCode = ""
@@ -544,6 +550,7 @@ ERH:
             End If
         End If
         UseCustTaxCode = ""
+        UseCustTaxItem = ""
         lTaxCode = pTaxCode
         If fs.optTaxLetQBCalculate.Checked = True _
                     Or fs.optTaxLetQBCalculateCheckChange.Checked = True _
@@ -572,8 +579,7 @@ ERH:
         lHandlingErr = True
         D = FixVal(lTaxAmt, lHandleErrAsWarn, lHandlingErr)
 
-        ' The zero-tax option leaves both overrides as set above, and UseCustTaxItem keeps its
-        ' value from the previous call.
+        ' The zero-tax option leaves both overrides as set above.
         If fs.opttTaxSetCustTaxCodeToZeroTax.Checked Then
         ElseIf fs.optTaxLetQBCalculate.Checked Or fs.optTaxLetQBCalculateCheckChange.Checked _
                         Or fs.optTaxLetQBCalculateCheckWarning.Checked _
@@ -612,11 +618,11 @@ ERH:
                 fnDebug("Set Tax setting to default tax code=" & qbCommonQBOV3.DefaultTaxableSalesTaxCode, 5, False, True, True)
             End If
         End If
-        ' When the chosen tax item equals the customer's own item, the non-taxable item is used
-        ' instead.
+        ' When the chosen tax item equals the customer's own item, the override is cleared so
+        ' the customer's item is kept.
         If UseCustTaxItem <> "" Then
             If UseCustTaxItem = CustTaxItem Then
-                UseCustTaxItem = frmSettings.cboNonTaxItem.Text
+                UseCustTaxItem = ""
                 fnDebug("Set Tax setting use cust tax code=" & UseCustTaxItem, 5, False, True, True)
             End If
         End If
