@@ -313,7 +313,7 @@ ErrHandler:
                     pName = Name1 & ":" & pName
 
                 Else
-                    pName = Replace(B4DLM(aTransImporterM.FormMain.cboAccntMaster.Text), " ", "") & ":" & pName
+                    pName = B4DLM(aTransImporterM.FormMain.cboAccntMaster.Text) & ":" & pName
 
                     ' When the chosen parent reduces to nothing, the leading colon is dropped so
                     ' the name has no empty parent part.
