@@ -304,7 +304,7 @@ GoT1:
                                 Flds(ListIDPtr) = Mid(Flds(ListIDPtr), 2, Len(Flds(ListIDPtr)) - 2)      'remove first and last  characters from file input
                             End If
                             If Right(Flds(ListIDPtr), 1) = "'" Then
-                                Flds(ListIDPtr) = Mid(Flds(ListIDPtr), 2)
+                                Flds(ListIDPtr) = Left(Flds(ListIDPtr), Len(Flds(ListIDPtr)) - 1)
                             End If
                         Next
                     End If
@@ -316,7 +316,7 @@ GoT1:
                         ReDim Preserve pTab4AR(pNdx + 10)
                         ReDim Preserve pTab3AR(pNdx + 10)
                         ReDim Preserve pTempAR(pNdx + 10)
-                        ReDim Preserve pOutListIDAR(pNdx + 10)
+                        ReDim Preserve pOutListIDAR(Math.Max(pNdx + 10, UBound(pOutListIDAR)))
                         If RepItemCustTypeColPtr > -1 Then   ' for RepCustTypeAR
                             If UCase(pFtype) = "ITEM" Then       '  if this is for items retrieve only
                                 If FormSettings.lstOptLookupRep.GetItemChecked(29) Then
@@ -350,23 +350,26 @@ GoT1:
                                 ' Indexed by file line rather than by pNdx, so the first data line
                                 ' after a one-line header (cntr = 2) lands at 0 and lines up with
                                 ' pOutRecsAR(cntr - 1).
+                                If cntr - 2 > UBound(pOutListIDAR) Then ReDim Preserve pOutListIDAR(cntr + 10)
                                 pOutListIDAR(cntr - 2) = Flds(idx)
                             End If
                         End If
 
-                        wrk2 = ""
                         If UCase(pFtype) = UCase("PayMethod") Then
                             If PaymentMethodCollection IsNot Nothing Then
                                 ii = PaymentMethodCollection.Count
                                 If ii > 0 Then
-                                    For ii = 1 To PaymentMethodCollection.Count - 1
-                                        PaymentMethodRet = PaymentMethodCollection.Item(ii)
+                                    ii = 0
+                                    For Each PaymentMethodRet In PaymentMethodCollection
                                         If PaymentMethodRet IsNot Nothing Then
                                             QBGetVal(PaymentMethodRet.Name, TempStr, False, False, False)
-                                            If UCase(TempStr) = wrk Then Exit For
+                                            If UCase(TempStr) = wrk Then
+                                                ii = 1
+                                                Exit For
+                                            End If
                                         End If
                                     Next
-                                    If ii > PaymentMethodCollection.Count Then wrk2 = wrk2 & TempStr & " "
+                                    If ii = 0 Then wrk2 = wrk2 & Trim(Flds(1)) & " "
                                 End If
                             End If
                         End If
@@ -424,10 +427,10 @@ GoT1:
             If wrk2.EndsWith(",") Then wrk2 = Left(wrk2, Len(wrk2) - 1)   ' remove trailing comma
             Msg = "The following " & pFtype & " replacement values from the rep file " & vbCrLf & TheFFN & vbCrLf & "were not found in QuickBooks and may cause an import error if not corrected" & vbCrLf & vbCrLf & wrk2 & vbCrLf
             pOutReason = Msg
-            ' Only the first 200 characters are shown when the message is long. pOutReason was
+            ' Only the first 2000 characters are shown when the message is long. pOutReason was
             ' already set, so it keeps the full text.
             If Len(Msg) > 2000 Then
-                Msg = Left(Msg, 200) & vbCrLf & vbCrLf & "Truncated" & vbCrLf & vbCrLf
+                Msg = Left(Msg, 2000) & vbCrLf & vbCrLf & "Truncated" & vbCrLf & vbCrLf
             End If
             DoErrorsNoReturn(Msg, "INFO" & vbTab & vbTab & Msg, "Hit YES to continue, NO to terminate, Cancel to cancel operation", vbYesNoCancel, 7, False, False, True, False, Nothing)
             ' Cancel skips the remaining checks, and ret stays False.
