@@ -121,6 +121,12 @@ Err_Renamed:
                 GoTo Done
             End If
         End If
+        If QBAPIV3Cl.AccountCollection Is Nothing Then GoTo Done
+        For Each qbCommonQBOV3.AccountRet In QBAPIV3Cl.AccountCollection
+            fullName = qbCommonQBOV3.AccountRet.FullyQualifiedName
+            If fullName = "" Then fullName = qbCommonQBOV3.AccountRet.Name
+            If Len(fullName) > nameWidth Then nameWidth = Len(fullName)
+        Next
         For Each qbCommonQBOV3.AccountRet In QBAPIV3Cl.AccountCollection
             QBAPIV3Cl.QBGetVal(qbCommonQBOV3.AccountRet.Active, activeStr, False, False, False)
             acctName = qbCommonQBOV3.AccountRet.Name
@@ -157,6 +163,7 @@ Err_Renamed:
                 Next
             End If
         Next
+        PopulateAccountsInCBOs = True
 Done:
         fnDebug("Populate Accounts In CBO Exit " & PopulateAccountsInCBOs & " " & pOutReason, 5, False, True, True)
         Exit Function
