@@ -96,9 +96,11 @@ Partial Module aTransImporterM
                     If aQBCom.ExpenseLineAddSub(pAmt, IPPLineAR, Desc, ExpenseAccountName, "", pClass, "", "", "", "", "", "", Nothing, pOutReason) = False Then
                         pOutReason = "Failed to add account line item=" & Item & " Name=" & TheName & " Row#=" & InCntWorkingOn
                         Call DoErrorsNoReturnCancelStop(pOutReason, "ERROR" & vbTab & InCntWorkingOn & vbTab & TheName & vbTab & pOutReason, "Hit YES to continue, NO to terminate, Cancel to cancel operation", MsgBoxStyle.YesNo, MsgBoxResult.No, False, False, True, False, Nothing)
+                        Exit Try
                     End If
                 End If
 
+                pOutAddObj = TrnsAddObj
                 LineAdd = True
                 Exit Try
 
@@ -243,7 +245,7 @@ DoneWith:
         ' must also hold a value.
         If thisPV >= 7 Then
             If DoingTrnsNdx > -1 Then
-                If DoingTrnsNdx < FormMain.txtNextNo.Count - 1 Then
+                If DoingTrnsNdx < FormMain.txtNextNo.Count Then
                     If FormMain.txtNextNo(DoingTrnsNdx).Text <> "" Then
                         GetRefNo = FormMain.txtNextNo(DoingTrnsNdx).Text
                         ' The box is advanced as soon as its number is handed out. The number is
