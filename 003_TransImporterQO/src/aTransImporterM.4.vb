@@ -116,7 +116,7 @@ Partial Module aTransImporterM
 
                 If aQBCom.ReceivePaymentAddSub(ReceivePaymentAdd, CustName, "", TheDate, pRefNo, pAmt, "",
                                            PaymentMethod, PayMemo, AccntDepositTo, "", "BYTXNID", pAppliedTxnID, "", UsePaymentARAccnt, "",
-                                            ReceivePaymentAdd, "", "", True, "", True, True, True, True, False, False, "", "", System.DateTime.MinValue, False, "", False, pOutReason) = False Then
+                                            ReceivePaymentRet, "", "", True, "", True, True, True, True, False, False, "", "", System.DateTime.MinValue, False, "", False, pOutReason) = False Then
                     If retB <> 2 Then GoTo ByTxnIDDone
                     GoTo ReleasesOBJ
                 End If
@@ -210,7 +210,7 @@ ByTxnIDDone:
                                         pAmt, pAmt, "", True, "", PayMemo, "", False, pRefNo, Nothing, False, "",
                                         "", "", False, PaymentMethod, Accnt2, "",
                                          "", Nothing, True, pOutReason) = False Then
-
+                            GoTo ReleaseOBJ
                         Else
 
                         End If
@@ -334,7 +334,8 @@ NoCreditsUsed:
 
                 For Each InvoiceRet In InvoiceCollection
                     'only add invoices with balances
-                    QBAPIV3Cl.QBGetVal(InvoiceRet.Balance, inpAmt, False, False, False)
+                    Dim InvBalAmt As Double = 0
+                    QBAPIV3Cl.QBGetVal(InvoiceRet.Balance, InvBalAmt, False, False, False)
                     QBAPIV3Cl.QBGetValFN(InvoiceRet.CustomerRef, AccntNo, False, False)
                     ' With lstOptSettingsPro item 1 checked, the customer filter is dropped.
                     ' CustName takes each invoice's customer, so every invoice with a balance is
@@ -343,7 +344,7 @@ NoCreditsUsed:
                         CustName = AccntNo
                     End If
 
-                    If inpAmt > 0 AndAlso ((UCase(CustName) = CustNameUCase) Or FormMain.lstOptSettingsPro.GetItemChecked(1) = True) Then
+                    If InvBalAmt > 0 AndAlso ((UCase(CustName) = CustNameUCase) Or FormMain.lstOptSettingsPro.GetItemChecked(1) = True) Then
 
                         ' TrnsNoAR grows only when full. The other arrays are resized on every
                         ' kept invoice to itrnNdx + 10, so the current index always fits.
@@ -364,8 +365,8 @@ NoCreditsUsed:
                             TrnsNoAR(itrnNdx) = Replace(TrnsNoAR(itrnNdx), ",", "")
                         End If
                         TxnIDAR(itrnNdx) = InvoiceRet.Id
-                        dTrnsAmtAR(itrnNdx) = inpAmt
-                        GotARTotalAmt = GotARTotalAmt + inpAmt
+                        dTrnsAmtAR(itrnNdx) = InvBalAmt
+                        GotARTotalAmt = GotARTotalAmt + InvBalAmt
 
                         itrnNdx = itrnNdx + 1
                     End If
@@ -469,14 +470,14 @@ NoCreditsUsed:
                         GoTo ReleaseOBJ
                     End If
 
-                    TxnIDAR(jNdx) = "~" & TxnIDAR(jNdx)
+                    TxnIDAR(0) = "~" & TxnIDAR(0)
                     RPTotalSoFarDbl = RPTotalSoFarDbl + D
                     TxnAmt = TxnAmt - D
 
                     ' TotalAmt is set back to the net PaymentAmtDbl, so the payment total is the
                     ' whole net amount rather than only the lines applied.
                     ReceivePaymentAdd.TotalAmt = PaymentAmtDbl
-                    dTrnsAmtAR(jNdx) = 0
+                    dTrnsAmtAR(0) = 0
                     RetOK = True
                     FndAR = True
 
