@@ -152,7 +152,7 @@ Partial Module aTransImporterM
                                 ' The five arrays share itrnNdx as their index, so all must be
                                 ' grown together, here 10 slots ahead, or a later write goes out
                                 ' of range.
-                                If itrnNdx >= UBound(TrnsNoAR) Then
+                                If TrnsNoAR Is Nothing OrElse itrnNdx >= UBound(TrnsNoAR) Then
                                     ReDim Preserve TrnsNoAR(itrnNdx + 10)
                                     ReDim Preserve TxnIDAR(itrnNdx + 10)
                                     ReDim Preserve TrnsBalAmtAR(itrnNdx + 10)
