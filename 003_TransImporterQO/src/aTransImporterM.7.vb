@@ -239,6 +239,8 @@ Err_Renamed:
                         If aQBCom.ReceivePaymentModSub(ExistingId, ExistingSyncToken, "", "", "", "", "", "", False _
                         , TxnIDAR(Cnt), Format(PayThisAmt, FormatAmt), pOutReason) = False Then GoTo Except1
                         RPGetInvoiceFromCustExtactAmt = True
+                        TxnIDAR(Cnt) = TxnIDDoneCon & TxnIDAR(Cnt) 'So we dont use again
+                        TrnsBalAmtAR(Cnt) = 0
                         FormMain.DoWriteLog(TheName, TheDate, CStr(PayThisAmt), TheRefNo, "ReceivePayment", "", Response.Detail, "Changed", "")
                         GoTo Except1
                     End If
