@@ -213,8 +213,9 @@ chkEmptyCC:
                 ItemName = UCase(RepItemAR(ItemNdx))
                 If ItemName = "" Then GoTo chkregzbetc1
                 If RepItemListIDAR(ItemNdx) = "" Then
+                    ThisItemListID = ""
                     For Cnt = 0 To QBAPIV3Cl.ItemXndx - 1
-                        If ItemName = UCase(QBAPIV3Cl.ItemXFNAR(Cnt)) Then GoTo chkregzbetc2
+                        If ItemName = UCase(QBAPIV3Cl.ItemXFNAR(Cnt)) Then GoTo chkregzbetc1
                     Next
                 Else
                     ThisItemListID = RepItemListIDAR(ItemNdx)
@@ -276,13 +277,14 @@ chkEmptyCC:
                         If RepItemListIDAR(ItemNdx) <> "" Then
                             More = " by ListID " & RepItemListIDAR(ItemNdx)
                         End If
-                        NotFoundItems = NotFoundItems & RepItemAR(ItemNdx) & More & ", Rep Rec#" & (ItemNdx + 1)
+                        NotFoundItems = NotFoundItems & RepItemAR(ItemNdx) & More & ", Rep Rec#" & (ItemNdx + 1) & "; "
                     End If
                 End If
 
 
 chkregzbetc1:
             Next
+            If NotFoundItems <> "" Then fnDebug("Replacement items not found: " & NotFoundItems, 5, False, True, True)
         End If
 chkregzbetc2:
 
@@ -388,6 +390,7 @@ Err_:
             End If
             Resume
         End If
+        If FF Then FileClose(FF)
         Msg = "Put Repl File err=" & Ern & " " & Erd
         DoErrorsNoReturn(Msg, "CRITICAL" & vbTab & vbTab & vbTab & Msg, "Hit YES to continue, NO to terminate", vbYesNo, 7, False, False, True, False, Nothing)
     End Function
