@@ -25,7 +25,10 @@ Public Class frmListFileRecords
 
         pOutReason = ""
 
-        ' Rows.Add throws if pFlds is empty or the grid has no columns.
+        ' Rows.Add throws if pFlds is empty. It also needs a column, which the designer does not define.
+        If Me.grdFileFields.ColumnCount = 0 Then
+            Me.grdFileFields.ColumnCount = 1
+        End If
         Me.grdFileFields.Rows.Add(vCount)
 
         For vRow = 0 To pFlds.Count - 1
