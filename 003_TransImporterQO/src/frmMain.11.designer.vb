@@ -682,7 +682,7 @@ Partial Class frmMain
 		filInput.FormattingEnabled = True
 		filInput.Location = New System.Drawing.Point(5, 46)
 		filInput.Name = "filInput"
-		filInput.Pattern = "*.csv;xls*"
+		filInput.Pattern = "*.csv;*.xls*"
 		filInput.SelectionMode = System.Windows.Forms.SelectionMode.MultiExtended
 		filInput.Size = New System.Drawing.Size(433, 130)
 		filInput.TabIndex = 7
