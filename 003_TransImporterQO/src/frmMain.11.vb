@@ -396,6 +396,7 @@ Partial Friend Class frmMain
 																	 "", "", "", Nothing, pAccntAP, "", Nothing, "", "", "", pOutReason) = False Then
 						If CommonM.retB <> 2 Then CommonM.retB = 0
 						pOutReason = "Vendor Credit Failed - " & pOutReason
+						GoTo GoOut
 
 					End If
 
