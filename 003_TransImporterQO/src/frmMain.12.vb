@@ -256,9 +256,9 @@ Fx:
                         If cboProfiles.Text <> "" Then
                             tPrflParm = "/PROFILE=" & cboProfiles.Text
                         End If
-                        Dim tProg As String = tPath & tPrflParm & " restarting" & tPrflParm
+                        Dim tProg As String = tPath & My.Application.Info.AssemblyName & ".exe " & tPrflParm & " restarting" & tPrflParm
                         fnDebug("Cbo Company Curr, Shelling " & tProg, 5, False, True, True)
-                        Shell(tProg, AppWinStyle.NormalFocus)
+                        Shell(MachinePath(tProg), AppWinStyle.NormalFocus)
                         Call CloseEnd()
                     Else
                         '--- change back
