@@ -57,7 +57,7 @@ Partial Friend Class frmMain
                     If Chks(19).Checked Then
                         cmdFixFields.Visible = True
                     Else
-                        cmdFixFields.Visible = True
+                        cmdFixFields.Visible = False
                     End If
                 End If
             End If
