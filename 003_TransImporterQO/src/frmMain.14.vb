@@ -439,14 +439,19 @@ Td:
                 If My.Computer.FileSystem.FileExists(msg2) Then
                     retB = MsgBox("Delete ini file also?", MsgBoxStyle.YesNo)
                     If retB = MsgBoxResult.Yes Then
-                        ' A failure to delete the ini file is not reported. The status text still
-                        ' says "ini deleted".
+                        ' A failure to delete the ini file is shown in the status text and the
+                        ' log.
                         On Error Resume Next
                         Kill(msg2)
                         Ern = Err.Number
                         Erd = Err.Description
                         On Error GoTo ErrHandler
-                        lblMsg.Text = lblMsg.Text & " ini deleted"
+                        If Ern <> 0 Then
+                            lblMsg.Text = lblMsg.Text & " could not delete ini " & msg2 & " " & Ern & " " & Erd
+                            MsgBox(lblMsg.Text)
+                        Else
+                            lblMsg.Text = lblMsg.Text & " ini deleted"
+                        End If
                         WriteLog(lblMsg.Text, False, False, "", "", "", "", "", "", "added")
                     End If
                 End If
