@@ -52,6 +52,7 @@ Partial Friend Class frmMain
             ReDim CommonM.nxtFlds(0)
             ReDim CommonM.PrevFlds(0)
             InF = 0
+            On Error GoTo CloseUp
             TheSep = vbTab
             ' The extension is taken after the last dot and lowered, e.g. "a.b.CSV" gives "csv"; a
             ' name with no dot is treated as "txt".
@@ -119,11 +120,12 @@ Partial Friend Class frmMain
                         CommonM.nxtFlds(i - 1) = Trim(ExcelStuffM.War(ExcelStuffM.Row + 1, i))
                     Next
                 Else
-                    ' The first text line only fills nxtFlds; from then on each pass moves it into
-                    ' Flds before reading the next line.
+                    ' The first text line fills nxtFlds and seeds PrevFlds; from then on each pass
+                    ' moves it into Flds before reading the next line.
                     If ExcelStuffM.Row = 1 Then
                         y = LineInput(InF)
                         CommonM.ParseCSV(y, CommonM.nxtFlds, TheSep, True, 90, True, 0, CommonM.iFlds)
+                        CommonM.PrevFlds = CommonM.VB6CopyArray(CommonM.nxtFlds)
                         GoTo NextRow
                     End If
                     CommonM.Flds = CommonM.VB6CopyArray(CommonM.nxtFlds)
