@@ -39,7 +39,7 @@ Partial Friend Class frmMain
             sAR2 = Split(FormMain.txtDispMoveToFolder.Text, "\") : sar2Cnt = UBound(sAR2)
             If sar2Cnt < 0 Then
                 sar22 = sar22
-            ElseIf sar2Cnt = 0 Then
+            ElseIf sar2Cnt = 0 And sAR2(0) <> "" Then
                 sTLILpth = DataPath & sAR2(0)
             Else
                 sTLILpth = .txtDispMoveToFolder.Text
@@ -49,7 +49,7 @@ Partial Friend Class frmMain
                 ' The extension keeps its dot and is taken after the last dot. For example,
                 ' "bank.csv" gives ".csv".
                 sFExt = "." & sAR(UBoundsar1)
-                If UBoundsar1 < UBound(sAR) Then sAR(UBoundsar1) = "" 'if last sar elemetn not tthe last one then remove it 
+                If UBoundsar1 > 0 Then sAR(UBoundsar1) = "" 'if last sar element is not the only one then remove it 
 
                 sOutFFn = Trim(Join(sAR, ".")) 'put file back together without extension
                 If Strings.Right(sOutFFn, 1) = "." Then sOutFFn = Microsoft.VisualBasic.Left(sOutFFn, Len(sOutFFn) - 1)
@@ -95,7 +95,7 @@ Partial Friend Class frmMain
                             fnDebug("Overwriting file " & sNext_Pth, 5, False, True, True)
                         Else
                             Msg = sNext_Pth & " exists, replace it?"
-                            DoErrorsNoReturn(Msg, "INFO" & vbTab & vbTab & Msg, "", MsgBoxStyle.AbortRetryIgnore, -1, False, False, True, False, Nothing)
+                            DoErrorsNoReturn(Msg, "INFO" & vbTab & vbTab & Msg, "", MsgBoxStyle.YesNo, -1, False, False, True, False, Nothing)
                             bCheck4Overwrite = False
                             ' Answering No skips the move and goes to FileDisp_Done, so the result
                             ' is True and the input file stays.
@@ -137,7 +137,7 @@ Partial Friend Class frmMain
             ElseIf .optDispRenameFileDone.Checked Then
 
                 sPreFy = ""
-                sNext_Pth = sPreFy & sOutFFn & ".DONE"
+                sNext_Pth = sPreFy & Fn & ".DONE"
                 If My.Computer.FileSystem.FileExists(Pth & sNext_Pth) Then
                     If bCheck4Overwrite Then
                         fnDebug("Deleting " & Pth & sNext_Pth, 5, False, True, True)
