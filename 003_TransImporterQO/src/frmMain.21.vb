@@ -169,6 +169,7 @@ ErrHnd:
 L1:
       ' RecsPtr past RecsNdx means every in-memory record has been consumed.
       If (Not FormSettingsBase.chkDontReadAll.Checked AndAlso (RecsPtr > RecsNdx)) Then
+        ReDim nxtFlds(UBound(Flds))
         If bEOF Then
           retB = 2
           GoTo L10
@@ -282,7 +283,7 @@ ErrHnd:
     ' -1.
     If pCBOCOL(pColEn).Text <> "" And Len(pCBOCOL(pColEn).Text) < 3 And Strings.Left(pCBOCOL(pColEn).Text, 1) <> """" Then
       'need to get around the exceptions ni thje convqlrt funcion here too to prevent excptioons
-      With cboCol(pColEn)
+      With pCBOCOL(pColEn)
         Dim tempCol As Object = Nothing
         Dim OptExtra As String = ""
         Dim fileLine1 As String = ""
