@@ -100,6 +100,8 @@ Partial Friend Class frmMain
                     NxtTrnsDate = NoDateCon '04/01/12
                 ElseIf IsDate(sNxtTrnsDate) Then
                     NxtTrnsDate = CDate(sNxtTrnsDate)
+                Else
+                    NxtTrnsDate = NoDateCon '04/01/12
                 End If
             Else
                 NxtTrnsDate = NoDateCon '04/01/12
@@ -119,8 +121,8 @@ Partial Friend Class frmMain
 
         If cboCol(36).Text <> "" Then
             S = cboCol(36).Text
-            GetIfThereEither(sDateData, 35, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-            GetIfThereEither(sName, 35, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(sRefNo, 36, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(NxtRefNo, 36, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
         End If
 
         If cboCol(67).Text <> "" Then
@@ -189,6 +191,7 @@ NotLookUpByNm:
 
             sName = UCase(sAcctNo)
             If sName <> "" Then
+                bDoingAnyLookUP = True
                 'First see if same case
                 cnt = Array.IndexOf(TheseFlds, sAcctNo)
                 If cnt < 0 Then cnt = Array.IndexOf(TheseFlds, sName)
@@ -224,7 +227,8 @@ NotLookUpByNm:
             retB = 2
             GoTo ExitTrace
         End If
-        If bDoingAnyLookUP = True And bFound = True Then
+        If bDoingAnyLookUP = True Then
+            If bFound = False Then pThisName = ""
             pNxtName = pThisName
 
             If pThisName = "" Then
