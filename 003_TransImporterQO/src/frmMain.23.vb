@@ -302,7 +302,7 @@ Partial Friend Class frmMain
                     End If
                 End If
 
-                If Len(sCel) < 5 OrElse Strings.Left(sCel, 5) = New String(CChar(aTransImporterM.TheDlm), 5) Then
+                If Len(sCel) < 5 OrElse Strings.Left(sCel, 5) = New String(CChar(vbTab), 5) Then
 
                     bRows = bRows + 1
                     ' Up to txtMaxBlankRows consecutive blanks are skipped and the next one ends
