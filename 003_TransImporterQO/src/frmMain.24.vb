@@ -186,8 +186,8 @@ Partial Friend Class frmMain
                     ' Val of a blank amount is 0, so a blank amount is skipped here as well.
                     If Val(TAmt) = 0 Then GoTo TransSkip
                 End If
-                If lstOptSettings.GetItemChecked(OpTsIdx.SkipBlankMemo) Then GoTo TransSkip
             End If
+            If lstOptSettings.GetItemChecked(OpTsIdx.SkipBlankMemo) AndAlso MemoLO2String(44, ",") = "" Then GoTo TransSkip
 
             ' The duration must come back with at least three parts, or the row is reported and
             ' ends as False.
@@ -211,7 +211,7 @@ Partial Friend Class frmMain
             qbCommonQBOV3.Desc = GetDesc()
             If qbCommonQBOV3.Desc = "" Then GetIfThereEither(qbCommonQBOV3.Desc, 44)
 
-            qbCommonQBOV3.Desc = MemoLO2String(44, ",")
+            If qbCommonQBOV3.Desc = "" Then qbCommonQBOV3.Desc = MemoLO2String(44, ",")
 
             GetIfThereEither(TheName, 17)
             If txtPrefixNames.Text <> "" AndAlso TheName <> "" Then
@@ -239,7 +239,7 @@ Partial Friend Class frmMain
                     DoErrorsNoReturnStdCancel(pOutReason, "ERROR", "Hit YES to continue, NO to terminate, Cancel to cancel operation", MsgBoxStyle.YesNoCancel, 7, , , True, 1)
                     ' If the user does not stop, the name from the name column is used for the
                     ' lookup below.
-                    If retB <> 2 Then GoTo TrnAddCont
+                    If retB <> 2 AndAlso TheName <> "" Then GoTo TrnAddCont
                     GoTo TransAddExit
                 End If
                 ' With an account number, the employee's stored name replaces the column name.
@@ -306,7 +306,7 @@ TrnAddCont:
 
             TheCountsAR(4) += 1
 
-            DoWriteLog(LogFileNumForm, TName, "", "", "TRNS", "Time", TSJournEntryRet, "Added", "")
+            DoWriteLog("Time", TName, "", "", "TRNS", LogFileNumForm, TSJournEntryRet, "Added", "")
 
 TrnTnfAdd2QB:
 
