@@ -76,6 +76,10 @@ Partial Friend Class frmMain
             ' Pads to four elements so index 3 can hold the sign.
             ReDim Preserve Dur(3)
         End If
+        If ItemCount = 0 AndAlso pQtyStr <> "" Then
+            ' A single part read as whole units still carries the sign at index 3.
+            Dur(3) = MinusSym
+        End If
         If ItemCount <> 0 AndAlso
             pQtyStr <> "" Then
             If InStr(pQtyStr, ".") > 0 Then
