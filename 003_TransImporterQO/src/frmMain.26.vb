@@ -216,7 +216,7 @@ Partial Friend Class frmMain
                         ' When the end of the stream is reached, bEOF is set, the stream closed
                         ' and the next row emptied, so the last row ends its entry. The next pass
                         ' then leaves the loop through the bEOF test above.
-                        If InputTextStream.AtEndOfLine Then
+                        If InputTextStream.AtEndOfStream Then
                             fnDebug("Do JE Stuff EOF ", 5, False, True, True)
                             InputTextStream.Close() : InputTextStream = Nothing : bEOF = True : ReDim nxtFlds(UBound(nxtFlds))
                         Else
@@ -595,7 +595,7 @@ NoInput: 'the blank rows come here
                 If 3377 > MinReqSize AndAlso bSkipOrder = False AndAlso iLineCntThisOrder > 0 Then
                     If Not qbDoRequest(QBTag & " XML", False, Nothing, Nothing, True, True, Nothing, False, False, False, "", "", "", True, "", ThisTransRet, Nothing, Nothing, pOutReason) Then
                         RPTotalSoFarDbl = 0 : If retB = MsgBoxResult.Cancel Then GoTo ShowMsg
-                        WriteRedo()
+                        If ChksARs(8).Checked Then WriteRedo()
                     Else
                         TheCountsAR(4) += 1 : Call AddAmtsToArray(ResponseList, "") : iLineCntThisOrder = 0 : RPTotalSoFarDbl = 0
                         Call DoWriteLog("", "", "", "", "TRNS", "", Nothing, "Added", "")
@@ -628,6 +628,7 @@ ShowMsg:
         ' Lines built for an entry that was never posted are cleared here, so none carry into the
         ' next call.
         If Not IPPLineAR Is Nothing Then IPPLineAR.Clear()
+        If InputTextStream IsNot Nothing Then InputTextStream.Close() : InputTextStream = Nothing
         fnDebug("Do JE Stuff Exit " & DoJEStuff & " " & pOutReason, 5, False, True, True)
     End Function
 
