@@ -559,6 +559,10 @@ DoSalesDone1:
             End If
         End If
 DoSalesBye:
+        If chkConsolidatedInputNO.Checked AndAlso InputTextStream IsNot Nothing Then
+            InputTextStream.Close()
+            InputTextStream = Nothing
+        End If
         fnDebug("Do Sales Stuff Exit " & CStr(DoSalesStuff) & " " & pOutReason)
         Exit Function
 DoSalesStuffErr:
@@ -593,8 +597,8 @@ DoSalesStuffErr:
             fnDebug(Msg)
 
             If WhereAT.StartsWith("Excel Open Where") Then
-                Flds(X) = "ERROR CELL"
-                War(1, X) = Flds(X)
+                HdrFlds(X) = "ERROR CELL"
+                War(1, X) = HdrFlds(X)
                 Resume Next
             End If
             DoErrorsNoReturn(Msg, "ERROR" & vbTab & InCntWorkingOn - 1 & vbTab & Msg, "Hit YES to continue, NO to terminate", MsgBoxStyle.YesNo)
