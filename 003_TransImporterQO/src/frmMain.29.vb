@@ -134,13 +134,13 @@ Partial Friend Class frmMain
 		If txtHorizontalMax.Text <> "" Then
 			If Microsoft.VisualBasic.IsNumeric(txtHorizontalMax.Text) Then
 				' The max is a group count, stored minus one as the loop's upper bound. For
-				' example 4 gives indnt 0..3. A result of 0 means no limit (999), and a negative
-				' result leaves a single group.
+				' example 4 gives indnt 0..3. A max of 0 or blank means no limit (999), and a
+				' negative max leaves a single group.
 				iLinesThises = CShort(VB.Val(txtHorizontalMax.Text) - 1)
 			End If
 		End If
 		
-		If iLinesThises = 0 Then
+		If VB.Val(txtHorizontalMax.Text) = 0 Then
 			iLinesThises = 999
 		End If
 		If iLinesThises < 0 Then
@@ -205,13 +205,17 @@ Partial Friend Class frmMain
 				End If
 			End If
 			
-			' Every skip that leaves through ExitRoutine bypasses NextRow, so the row runs no
-			' break check and cannot post the pending transaction.
+			GetIfThereEither(qbCommonQBOV3.LineAmtStr, 52, False, Nothing, Nothing, False, False, "", FldNdx, True, -4, "", "")
+			GetIfThereEither(qbCommonQBOV3.CostStr, 3, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+			
+			' These skips leave the group loop and still reach NextRow, so the row runs the
+			' break check and can post the pending transaction.
 			If lstOptSettings.GetItemChecked(29) = True Then
 				If qbCommonQBOV3.LineAmtStr = "" And qbCommonQBOV3.CostStr = "" Then
 					fnDebug("Do CreditCard Trans - Skipping blank amt " & CStr(InCntWorkingOn), 5, False, True, True)
 					DoCreditCardTrans = True
-					GoTo ExitRoutine
+					If indnt = 0 Then GoTo NextRow
+					Exit For
 				End If
 			End If
 			
@@ -219,7 +223,8 @@ Partial Friend Class frmMain
 				If qbCommonQBOV3.QtyStr = "" Then
 					fnDebug("Do CreditCard Trans - Skipping blank Qty " & CStr(InCntWorkingOn), 5, False, True, True)
 					DoCreditCardTrans = True
-					GoTo ExitRoutine
+					If indnt = 0 Then GoTo NextRow
+					Exit For
 				End If
 			End If
 			
@@ -231,7 +236,8 @@ Partial Friend Class frmMain
 								retB = 0
 								fnDebug("Do CreditCard Trans - Skipping item with 0 Cost/amt (0) " & CStr(InCntWorkingOn), 5, False, True, True)
 								DoCreditCardTrans = True
-								GoTo ExitRoutine
+								If indnt = 0 Then GoTo NextRow
+								Exit For
 							End If
 						End If
 					End If
@@ -239,13 +245,14 @@ Partial Friend Class frmMain
 						retB = 0
 						fnDebug("Do CreditCard Trans - Skipping Qty 0 record=" & CStr(InCntWorkingOn), 5, False, True, True)
 						DoCreditCardTrans = True
-						GoTo ExitRoutine
+						If indnt = 0 Then GoTo NextRow
+						Exit For
 					End If
 				End If
 			End If
 			
 			' The class field is offset by the group, so each group may carry its own class.
-			GetIfThereEither(ClassCreditCardLine, CShort(70 + FldNdx), False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+			GetIfThereEither(ClassCreditCardLine, 70, False, Nothing, Nothing, False, False, "", FldNdx, True, -4, "", "")
 			
 			If FormSettings.lstOptLookupRep.GetItemChecked(1) = True Then
 				ClassCreditCardLine = MakeReplace(ClassCreditCardLine, RepLineClassFndAR, RepLineClassAR, RepLCNdx, Nothing, "", False, Nothing, False, "", -4, False, "")
