@@ -39,7 +39,7 @@ Partial Friend Class frmMain
         If aTransImporterM.FormInternal.optTempInvoicePayment.Checked = True Then
             'If using column DO Invoice Payment then yes this is a bit screwey, usually not this way
             'and is used to take care of payments that were made via Invoices
-            If Microsoft.VisualBasic.Left(pTransRet.GetType.ToString, 1) = "I" Then 'must be invoice
+            If TypeOf pTransRet Is Intuit.Ipp.Data.Invoice Then 'must be invoice
                 qbCommonQBOV3.InvoiceRet = pTransRet
                 CommonM.GetIfThereEither(InvPaidamt, 54, False)
                 t = Val(InvPaidamt)
