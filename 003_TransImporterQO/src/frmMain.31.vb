@@ -129,9 +129,9 @@ Partial Class frmMain
                 ThisItemNdx = -1
                 q1 = UCase(GetInvItem)
 
-                ' The scan starts where pItem sits in ItemXFNAR, or at 0. Matching ignores case
+                ' The scan starts where the cleaned name sits in ItemXFNAR, or at 0. Matching ignores case
                 ' and, with option 15, also accepts the alias.
-                I = Array.IndexOf(ItemXFNAR, pItem)
+                I = Array.IndexOf(ItemXFNAR, GetInvItem)
                 If I < 0 Then I = 0
                 For I = I To ItemXNDX - 1
                     sCol = UCase(ItemXFNAR(I))
