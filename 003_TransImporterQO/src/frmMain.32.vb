@@ -64,7 +64,7 @@ Partial Friend Class frmMain
                 End If
             Else
                 ' Without a cached index the type comes from the first letter of the template type
-                ' box: I, N or S. An O makes no call and ends on the failure path.
+                ' box: I, N or S. An O or A makes no call and ends on the failure path.
                 If Strings.Left(formMain.cboTempInvItemType.Text(), 1) = "I" Then
                     myResponse = qbCommonQBOV3.aQBCom.ItemInventoryModSub(ItemPriceStr, ItemCostStr, "", "", "", "", "", Nothing, "", "", pOutReason)
                 ElseIf Strings.Left(formMain.cboTempInvItemType.Text(), 1) = "N" Then
@@ -72,9 +72,9 @@ Partial Friend Class frmMain
                 ElseIf Strings.Left(formMain.cboTempInvItemType.Text(), 1) = "S" Then
                     myResponse = qbCommonQBOV3.aQBCom.ItemServiceModSub(ItemPriceStr, ItemCostStr, "", "", "", "", "", "", "", "", "", "", "", "", "", "", Nothing, "", "", "", pOutReason)
                 ElseIf Strings.Left(formMain.cboTempInvItemType.Text(), 1) = "O" Then
-                ElseIf QBAPIV3Cl.ItemXTypeAR(QBAPIV3Cl.ThisItemNdx) = Intuit.Ipp.Data.ItemTypeEnum.Assembly Then
+                ElseIf Strings.Left(formMain.cboTempInvItemType.Text(), 1) = "A" Then
                 Else
-                    pOutReason = "This Item Type unknown " & CStr(QBAPIV3Cl.ItemXTypeAR(QBAPIV3Cl.ThisItemNdx)) & " " & QBAPIV3Cl.ItemXTypeStrAR(QBAPIV3Cl.ThisItemNdx)
+                    pOutReason = "This Item Type unknown " & formMain.cboTempInvItemType.Text()
                 End If
             End If
 
@@ -200,8 +200,8 @@ Partial Friend Class frmMain
             '   Not a parent item makup
 
             TaxableSalesTaxCode = DefaultNonTaxableSalesTaxCode
-            If PaySalesTax > -1 OrElse UCase(Strings.Left(pTaxable, 1)) = "F" OrElse
-            UCase(Strings.Left(pTaxable, 1)) = "N" Then
+            If PaySalesTax > -1 OrElse UCase(Strings.Left(pTaxable, 1)) = "T" OrElse
+            UCase(Strings.Left(pTaxable, 1)) = "Y" Then
                 TaxableSalesTaxCode = DefaultTaxableSalesTaxCode
             Else
                 TaxableSalesTaxCode = DefaultNonTaxableSalesTaxCode
