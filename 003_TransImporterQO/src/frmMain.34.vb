@@ -1325,6 +1325,7 @@ L4:
                             DoingTrnsSave = aTransImporterM.DoingTrns
                             aTransImporterM.DoingTrns = "GENERAL JOURNAL"
                             For Each qbCommonQBOV3.JournalEntryAdd In qbCommonQBOV3.JournalEntryAddsPostNormalLO
+                                aTransImporterM.DoingTrns = "GENERAL JOURNAL"
 
                                 CommonM.B = qbCommonQBOV3.qbDoRequest("Sales Item JEs", False, Nothing, Nothing, False, True,
                                     Nothing, False, False, False, "", sx, "", True, "", JournalEntryRetTmp, qbCommonQBOV3.JournalEntryAdd.Line.ToList(), qbCommonQBOV3.JournalEntryAdd, "")
@@ -1341,6 +1342,7 @@ L4:
                                     iJECnt = iJECnt + 1
                                 End If
                             Next
+                            aTransImporterM.DoingTrns = DoingTrnsSave
                             ' The queue is cleared whether or not each entry posted, so failed
                             ' entries are not retried.
                             qbCommonQBOV3.JournalEntryAddsPostNormalLO.Clear()
