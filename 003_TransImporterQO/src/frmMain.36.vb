@@ -68,7 +68,7 @@ Partial Friend Class frmMain
             End If
 
             If DynaSwitchSignBol Then
-                If LineAmtStr = "" AndAlso PriceStr <> "" Then AmtStr = PriceStr
+                If LineAmtStr = "" AndAlso PriceStr <> "" Then LineAmtStr = PriceStr
                 ' Flips the sign, e.g. "12.50" becomes "-12.50". An empty amount becomes zero
                 ' formatted with FormatAmt.
                 D = -Val(LineAmtStr)
@@ -117,9 +117,9 @@ Partial Friend Class frmMain
                     QtyDBL = Val(QtyStr)
                     PriceDbl = Val(PriceStr)
                     LineAmtDbl = Val(LineAmtStr)
-                    D = QtyDBL * PriceStr
+                    D = QtyDBL * PriceDbl
                     D1 = Math.Round(D - LineAmtDbl, 2)
-                    If Math.Abs(D1) > 0.01 Then
+                    If Math.Abs(D1) > 0.01 AndAlso QtyDBL <> 0 Then
                         ThisValStr = (LineAmtDbl / (QtyDBL)).ToString(FormatPrice)
                     End If
                 End If
