@@ -24,8 +24,8 @@ Partial Friend Class frmMain
 
     ''' <summary>
     ''' Adds the sales tax for the current order to pTransAddObj, following the tax options in
-    ''' FormSettings. The result is False only when pTransAddObj is Nothing at the end, or when the
-    ''' error handler is reached with the result still False. A non-numeric tax amount is reported
+    ''' FormSettings. The result is False when a tax line cannot be added, when pTransAddObj is Nothing
+    ''' at the end, or when the error handler is reached with the result still False. A non-numeric tax amount is reported
     ''' through bGoodAll instead.
     ''' </summary>
     Public Function AddTaxLines(ByRef pTransAddObj As Object, ByRef bGoodAll As Boolean, ByRef bGood As Boolean, ByRef pFlds() As String) As Boolean
@@ -212,6 +212,7 @@ Partial Friend Class frmMain
                             , False, "", "", "", "", "", "", "")
 
                 If Not retc Then
+                    AddTaxLines = False
                     GoTo Bypissit
                 End If
 
@@ -222,6 +223,7 @@ Partial Friend Class frmMain
                     , False, "", "", "", "", "", "", "")
 
                 If Not retc Then
+                    AddTaxLines = False
                     GoTo Bypissit
                 End If
 
