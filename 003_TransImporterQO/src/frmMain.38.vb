@@ -23,7 +23,7 @@ Partial Friend Class frmMain
             pOutReason = "Ret is nothing "
             Exit Function
         End If
-        Dim RetStr As String = Replace(UCase(pRet.GetType.ToString), " ", "")
+        Dim RetStr As String = Replace(UCase(pRet.GetType.Name), " ", "")
 
         If pRet.GetType.ToString = "ReceivePaymentRet" Then
             ReceivePaymentRet = pRet
@@ -53,7 +53,7 @@ Partial Friend Class frmMain
 
         If aTransImporterM.FormSettings.optTaxLetQBCalculateCheckChange.Checked Or
                        aTransImporterM.FormSettings.optTaxLetQBCalculateCheckWarning.Checked Then
-            If aTransImporterM.FormSettings.optTaxLetQBCalculateCheckNoWarning.Checked Then
+            If Not aTransImporterM.FormSettings.optTaxLetQBCalculateCheckNoWarning.Checked Then
                 'The calc Tax settings may fail, need a warning that there is a difference in the AMOUNTS
                 TaxTotRetFromQBDbl = 0
 
@@ -117,7 +117,7 @@ Partial Friend Class frmMain
                     TheAmt = Format(D, "0.00")
                     CommonM.GetIfThereEither(pRetStr, 71, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                     ' A balance that formats to 0.00 is reported as an error. The function then
-                    ' returns False whichever button the operator picks.
+                    ' returns False only if the operator cancels.
                     If Val(TheAmt) = 0 Then
                         pOutReason = "There is not credit amount for refund for " & TheName & " row=" & CommonM.InCntWorkingOn
                         Msg = pOutReason
@@ -127,6 +127,7 @@ Partial Friend Class frmMain
                         If retB = 2 Then
                             Exit Function
                         End If
+                        DoPostSalesTrans = True
                         Exit Function
                     End If
                     If D <> 0 Then
