@@ -167,7 +167,7 @@ L1:
 		If qbCommonQBOV3.IPPLineAR Is Nothing Then
 			pOutReason = "No lines in array "
 		Else
-			If (qbCommonQBOV3.IPPLineAR.Count > 0 AndAlso iLineCntThisOrder = 0) Then
+			If (iLineCntThisOrder = 0) Then
 				Msg = "Purchase Transaction (" & DoingTrns & ") has no lines for Vendor=" & pVendor & " row=" & InCntWorkingOn & vbCrLf & vbCrLf &
 						"Perhaps the lines were skipped because of blank amounts and qty or a previous error"
 				If SkipSPLs = False AndAlso DoingTrns <> "--IGNORE--" Then
