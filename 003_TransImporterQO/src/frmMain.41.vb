@@ -23,9 +23,9 @@ Partial Friend Class frmMain
         SSTab1.SelectedIndex = 0
         If MyTesting = False Then
             ' Starts at 1 so the first tab is never hidden.
-            For i = 1 To SSTab1.TabPages.Count - 1
+            For i = SSTab1.TabPages.Count - 1 To 1 Step -1
                 If Strings.Left(SSTab1.TabPages(i).Text, 4) = "Tab " Then
-                    SSTab1.TabPages(i).Visible = False
+                    SSTab1.TabPages.RemoveAt(i)
                 End If
             Next i
         End If
