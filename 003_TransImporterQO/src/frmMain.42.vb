@@ -360,11 +360,11 @@ Partial Friend Class frmMain
         Else
 
             If Not FormSettings.chkDontCheckUpdates.Checked Then
-                ' This Resume Next stays in force until the handler is restored after "Getting
-                ' Config Settings". When update checks are on, errors in every step between are
-                ' skipped rather than sent to ErrorHandler.
+                ' Resume Next covers only the update request; the handler is restored right after
+                ' it.
                 On Error Resume Next
                 frmProductUpdate.ProductUpdateRequestVer("", "")
+                On Error GoTo ErrorHandler
             End If
 
             '#######################################################
@@ -884,9 +884,8 @@ Wales:
                 thisPV = 0
             End If
 
-            ' The prefix is added unless the text already starts with "Ready " followed by a
-            ' space.
-            If lblMsg.Text.StartsWith("Ready ") Then
+            ' The prefix is added unless the text already starts with "Ready, ".
+            If lblMsg.Text.StartsWith("Ready, ") Then
             Else
                 lblMsg.Text = "Ready, Bld " + AppVer + " " + lblMsg.Text
             End If
