@@ -17,7 +17,9 @@ Partial Friend Class frmMain
         On Error Resume Next
 
 
-        If frmFreeAds.Logical_Form_Load(1, True) Then frmFreeAds.ShowDialog()
+        Dim bLoaded As Boolean = False
+        bLoaded = frmFreeAds.Logical_Form_Load(1, True)
+        If bLoaded Then frmFreeAds.ShowDialog()
     End Sub
 
     Public Sub mnuQuickOverView_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuQuickOverView.Click
@@ -283,7 +285,7 @@ Partial Friend Class frmMain
                             cboAccnt3Default.Items.Add(HoldAccnt & "       ~" & AccntType)
                         End If
                     End If
-                    If Cntr = 0 Then
+                    If Cntr = 0 AndAlso B Then
                         If ObjAT = AccountTypeEnum.Bank Then
                             cboCreditMemoRefundAccntBank.Items.Add(HoldAccnt)
                         End If
