@@ -354,7 +354,7 @@ L1:
             DoingTrns = "DEPOSIT"
         ElseIf optTransfer.Checked Then
             FormInternal.optTempTransfer.Checked = True
-            DoingTrns = "DEPOSIT"
+            DoingTrns = "TRANSFER"
         ElseIf optTimeTracking.Checked Then
             FormInternal.optTempTimeTracking.Checked = True
             DoingTrns = "TimeTracking"
