@@ -188,7 +188,7 @@ Partial Class frmMain
                                       qbCommonQBOV3.JournalEntryAdd, "", "", False, "", "", "", pOutReason) Then
                   NewName = ""
                   qbCommonQBOV3.aQBCom.JournalEntryLineAddSub(
-                            TheAmt, qbCommonQBOV3.IPPLineAR, Acct2, "", NewName, "", NewName, "", "", TheRefNo, "", "", "",
+                            TheAmt, qbCommonQBOV3.IPPLineAR, Acct2, "", TheDate, "", NewName, "", "", TheRefNo, "", "", "",
                                         qbCommonQBOV3.JournalEntryAdd, "", "", False, "", "", "", pOutReason)
                 End If
               End If
