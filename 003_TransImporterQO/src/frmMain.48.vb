@@ -110,7 +110,7 @@ Partial Friend Class frmMain
                     If RetName = "" Then RetName = CoAddr3 & ", " & FirstName & LastName
                     Msg = "Company Name specified but it is blank - using name " & RetName
                     WriteLogFormated(TheName, TheRefNo, InCntWorkingOn, Msg, DoingTrns, "INFO", "", "", "", False)
-                    RetName = CoAddr1
+                    If RetName = "" Then RetName = CoAddr1
                 End If
             ElseIf FormSettings.lstOptsName(ThisStoreNdx).GetItemChecked(1) Or
                 FormSettings.lstOptsName(ThisStoreNdx).GetItemChecked(2) Then
@@ -195,6 +195,11 @@ Partial Friend Class frmMain
                             End If
                         End If
                         RetName = CoAddr1
+                        ' The cache is updated only here, with the looked-up name before any
+                        ' prefix or adjustment.
+                        LastCustJobSearch = JobName
+                        LastCustName = CoAddr1
+                        LastCustNdx = ThisCustomerNdx
                     End If
                 End If
             End If
@@ -221,16 +226,12 @@ Partial Friend Class frmMain
             ' If the replacements emptied the name, fall back to first name plus CoAddr3.
             If RetName = "" Then
                 RetName = Trim(FirstName & " " & CoAddr3)
-                If JobName <> "" Then CoAddr1 = RetName & ":" & JobName
+                If JobName <> "" Then RetName = RetName & ":" & JobName
             End If
 
             RetName = CustNmAdjust(RetName)
             RetStr = RetName
         End If
-        ' The cache is updated on every call, including the dropdown path.
-        LastCustJobSearch = JobName
-        LastCustName = RetName
-        LastCustNdx = ThisCustomerNdx
 
         ' A pending stop request is consumed here. The call returns "" with retB set to 2.
         If bStop Then
