@@ -132,7 +132,7 @@ Partial Friend Class frmMain
             ElseIf UCase(Strings.Left(pItemType, 1)) = "N" Then
                 'Non Inventory
                 pOutOrItemType = ItemTypeEnum.NonInventory
-                b = aQBCom.ItemNonInventoryAddSub(myItem, myItemExp, Desc, "", PriceStr, pAI, "",
+                b = aQBCom.ItemNonInventoryAddSub(myItem, myItemExp, Desc, "", pPrice, pAI, "",
                                 pAE, "", "", "",
                                 pCost, Nothing, "", "", TheSKU, myTaxCode, False, pOutReason)
                 If b = False And retB = vbCancel Then
