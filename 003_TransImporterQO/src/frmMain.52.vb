@@ -168,7 +168,7 @@ Partial Friend Class frmMain
                     UseTaxItem = FormSettings.cboNonTaxItem.Text ' set the one and only tax item to the nontax item
                     If UseTaxItem <> "" Then
                         Try  ' Try to get the Tax item from the item's tax ref
-                            pAddObj.ItemSalesTaxRef.FullyQualifiedName(UseTaxItem)
+                            pAddObj.ItemSalesTaxRef.FullyQualifiedName = UseTaxItem
                         Catch ex As Exception
                             ' The error is only recorded here, and processing continues.
                             Ern = Err.Number : Erd = ex.Message
@@ -312,8 +312,8 @@ AddTrnsHdrBill_GoTo:
                 optStopOnError.Checked = True
             ElseIf aTransImporterM.FormMain.optStopOnWarningMonitoring.Checked = True Then
                 optStopOnWarning.Checked = True
-            ElseIf optStopOnAll.Checked = True Then
-                aTransImporterM.FormMain.optStopOnAlMonitoring.Checked = True
+            ElseIf aTransImporterM.FormMain.optStopOnAlMonitoring.Checked = True Then
+                optStopOnAll.Checked = True
             End If
 
             ' Every file is selected so that the import takes the whole folder.
@@ -388,8 +388,8 @@ AddTrnsHdrBill_GoTo:
                     If lblMsg.Text.Contains("[Folder Monitor") = True Then ' could have had an error
                         i = lblMsg.Text.IndexOf("]", j)
                         If i > 1 Then
-                            If j > i Then
-                                sName = sName & "[Folder Monitor Timer Running, To Go=" & Format(TimerRunningLng / 1000, "#,##0") & " secs]"
+                            If i > j Then
+                                sName = sName.Substring(0, j) & "[Folder Monitor Timer Running, To Go=" & Format(TimerRunningLng / 1000, "#,##0") & " secs]" & sName.Substring(i + 1)
                             End If
                         End If
                         lblMsg.Text = sName : lblMsg.Refresh()
