@@ -211,7 +211,7 @@ ERH1:
 
             ' The user's space token is replaced first, then markup and escape tokens become line
             ' breaks or tabs. "\n" and "{NL}" both become CR+LF.
-            GetDesc = Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(GetDesc, FormInternal.txtSpaceReplace.Text, " "), "<br>", vbNewLine), "<br \>", vbNewLine), "<p>", vbCr), "{NL}", vbCrLf), "{CR}", vbCr), "{LF}", vbLf), "\n", vbCrLf), "\l", vbLf), "\r", vbCr), "\t", vbTab)
+            GetDesc = Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(Replace(GetDesc, FormInternal.txtSpaceReplace.Text, " "), "<br>", vbNewLine), "<br />", vbNewLine), "<p>", vbCr), "{NL}", vbCrLf), "{CR}", vbCr), "{LF}", vbLf), "\n", vbCrLf), "\l", vbLf), "\r", vbCr), "\t", vbTab)
 
             'replace Desc
             If pForItemBol AndAlso Desc <> "" Then
