@@ -391,8 +391,8 @@ WrapUp:
             '```yy
             For Each CBO In cboColItemExtra
                 CBO.Items.Clear()
-                CBO.Items.Add("")
                 If CBO.Items.Count = 0 Then
+                    CBO.Items.Add("")
                     For j = 1 To ColsAZMax
                         CBO.Items.Add(ColNames(j))
                     Next j
