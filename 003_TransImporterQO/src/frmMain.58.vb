@@ -25,8 +25,8 @@ Partial Friend Class frmMain
             End If
             If IsNumeric(txtFolderMonitoringSecs.Text) Then
                 ' Under Option Strict Off this compares numbers, so any text that evaluates to
-                ' zero, such as "0.0", selects the instant watcher. The second pass below matches
-                ' only the literal "0".
+                ' zero, such as "0.0", selects the instant watcher. The second pass below uses
+                ' the same test.
                 If Val(txtFolderMonitoringSecs.Text) = "0" Then
                     'use file watcher for instant monitor
                     FSW.Filter = FormMain.txtPattern.Text
@@ -104,9 +104,9 @@ Partial Friend Class frmMain
                 GoTo DebugExit
             End If
             If IsNumeric(txtFolderMonitoringSecs.Text) Then
-                ' Only the exact text "0" matches here. "0.0" falls to the ValDecSymFun test
-                ' instead.
-                If txtFolderMonitoringSecs.Text = "0" Then
+                ' Any text that evaluates to zero, such as "0.0", matches here as in the first
+                ' pass.
+                If Val(txtFolderMonitoringSecs.Text) = "0" Then
                     'use file watcher for instant monitor
                     FSW.Filter = FormMain.txtPattern.Text
                     FSW.Path = MachinePath(FormMain.filInput.Path)
@@ -195,6 +195,8 @@ Partial Friend Class frmMain
         End If
 
 
+        DochkFolderMonitoringActive_CheckStateChanged = True
+
 ' Every early exit lands here, so the log line always records the final checkbox, watcher and
 ' message state.
 DebugExit:
@@ -220,8 +222,8 @@ DebugExit:
                 MsgBox(lMsg)
             End If
         End If
-        bd = False
 EXITSUB:
+        bd = False
         Exit Sub
 ERH:
         Ern = Err.Number
