@@ -81,6 +81,8 @@ Partial Friend Class frmMain
         Dim UseVendOrCustCBO As Boolean
         Dim MyRtnStrOnlyNmPos As Integer
 
+        On Error GoTo UhOh
+
         ' retB is shared; clearing it keeps an earlier dialog answer from being read as this
         ' call's.
         retB = 0
@@ -466,10 +468,10 @@ jmpExit:
         ' A column and its custom field must be both set or both blank. The first mismatch shows a
         ' message and returns False without checking the rest.
         For Each CBO In cboColCFCust
+            ' The column combo's position in cboColCFCust is the position of its paired field
+            ' combo in cboCFCust.
+            cboIndex = cboColCFCust.IndexOf(CBO)
             If CBO.Text <> "" Then
-                ' GetIndex of the column combo gives the position of its paired field combo in
-                ' cboCFCust.
-                cboIndex = GetIndex(CBO)
                 If cboCFCust.Item(cboIndex).Text = "" Then
                     Msg = "Customer Custom Field setting col=" & CBO.Text & " is blank (not set)"
                     pOutReason = Msg
