@@ -175,7 +175,7 @@ closingExit:
         SysTrayMenuOpen = New ToolStripMenuItem("Open")
         SysTrayMenu = New ContextMenuStrip
 
-        SysTrayMenu.Items.AddRange(New ToolStripItem() {SysTrayMenuOpen, mnuSep1, SysTrayMenuCloseSave, SysTrayMenuQuit, mnuSep1, SysTrayMenuSaveSettings})
+        SysTrayMenu.Items.AddRange(New ToolStripItem() {SysTrayMenuOpen, mnuSep1, SysTrayMenuCloseSave, SysTrayMenuQuit, New ToolStripSeparator, SysTrayMenuSaveSettings})
         Me.NotifyIcon1.ContextMenuStrip = SysTrayMenu
         SystrayHandlers()
         SysTrayTo("TransImporterQO running in background " & pMsg, 3000)
@@ -206,13 +206,15 @@ closingExit:
     End Sub
 
     Private Sub SystrayHandlers()
-        ' Static keeps this flag for the life of the form, so the handlers are attached on the
-        ' first call only.
+        ' Static keeps these for the life of the form, so the handlers are attached once for each
+        ' new set of menu items.
         Static WeHaveHandlers As Boolean
+        Static HandledOpenItem As ToolStripMenuItem
 
-        If WeHaveHandlers Then Exit Sub
+        If WeHaveHandlers AndAlso HandledOpenItem Is SysTrayMenuOpen Then Exit Sub
 
         WeHaveHandlers = True
+        HandledOpenItem = SysTrayMenuOpen
         ' The handlers take no parameters; Visual Basic relaxed delegate conversion lets them
         ' handle Click.
         AddHandler SysTrayMenuOpen.Click, AddressOf SysTrayMenuOpen_Click
