@@ -71,8 +71,8 @@ Partial Friend Class frmMain
                             GetFldIfThere(sWk2, pgmFBADDR1 + ndx, False, 0, -99, "")
                             i = ndx
                         End If
+                        PutFldIfThere(sWk3, n, 0)
                     End If
-                    PutFldIfThere(sWk3, n, 0)
 
                     If CommonM.GetIndex(CBO) >= 10 Then Exit For
                 Next
