@@ -151,7 +151,7 @@ Partial Friend Class frmMain
         If A1 = False AndAlso FormInternal.optTempCustomers.Checked Then
             'V15.0.0.19 OK for Customer
             A1 = (lstOptSettingsPro.GetItemChecked(4) = True AndAlso pInOutName = "") 'First try to have customers with customer in col C
-            If A1 = False Then lstOptSettingsPro.GetItemChecked(5)
+            If A1 = False Then A1 = lstOptSettingsPro.GetItemChecked(5)
 
         End If
         GetIfThereEither(Accnt, 49, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
