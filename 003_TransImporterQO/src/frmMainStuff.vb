@@ -83,9 +83,9 @@ Partial Friend Class frmMain
 
             tStr2 = pLineAmtStr
             If tStr2 = "" Then Call GetIfThereEither(tStr2, 48)
-            ' D comes from pLineAmtStr, not from column 48, and the negation is converted back to
+            ' The negation is taken from tStr2 itself and is converted back to
             ' a string, so 12.5 gives "-12.5".
-            If tStr2 <> "" AndAlso chkRPChangeSign.Checked Then tStr2 = -D
+            If tStr2 <> "" AndAlso chkRPChangeSign.Checked Then tStr2 = -FixVal(tStr2)
 
             Call GetIfThereEither(cFNm, 71)
 
@@ -153,11 +153,9 @@ Partial Friend Class frmMain
                                     If MinVal < 0 Then MinVal = MinNdx
                                 End If
                             Next
-                            ' A payment is chosen only when exactly one candidate covers the
-                            ' amount. With unapplied 5, 20 and 30 against 15, Ndx is 2 and MinVal
-                            ' is 2, so nothing is chosen and ReceivePaymentRet keeps the last item
-                            ' enumerated, the 30.
-                            If Ndx = 1 Then
+                            ' The first candidate that covers the amount is chosen. With unapplied
+                            ' 5, 20 and 30 against 15, MinVal is 2, so the 20 is chosen.
+                            If MinVal > 0 Then
                                 ReceivePaymentRet = ReceivePayments(MinVal)
                             End If
                         End If
@@ -177,9 +175,9 @@ Partial Friend Class frmMain
                             End If
                         End If
                     End If
-                    ' From here D holds the payment's total amount, not its unapplied amount. The
-                    ' row is rejected when that total is below this row's amount.
-                    QBAPIV3Cl.QBGetVal(ReceivePaymentRet.TotalAmt, D, False, False, False)
+                    ' From here D holds the payment's unapplied amount. The
+                    ' row is rejected when that amount is below this row's amount.
+                    QBAPIV3Cl.QBGetVal(ReceivePaymentRet.UnappliedAmt, D, False, False, False)
 
                     If D < Val(tStr2) Then
                         pOutReason = "Unsued Payment(" & D & ") < invoice amt(" & tStr2 & ") " &
@@ -240,7 +238,7 @@ doRPNoDel:
                         ReceivePaymentAdd.TotalAmt = Math.Round(PaymentAmtDbl, 2)
                     End If
                 End If
-                GoTo doATVRP
+                GoTo SkipRPNow
             ElseIf pAutoApply <> "BYTXNID" OrElse optRPApplyAuto.Checked Then
                 VRet = aTransImporterM.DoReceivePayments(CustomerNm, tStr2, cFNm, TheDate, "", pAutoApply, tStr,
                                                          pMemo, pOutReason)
@@ -280,6 +278,7 @@ doATVRP:
                     If RequestMsgSet.ToXMLString.Length < MinReqSize Then GoTo SkipRPNow
                     ' With Chks(4) unchecked, retB = 7 turns a successful call into a failure.
                     If retB = 7 Then VRet = False
+                    If Not VRet Then GoTo SkipRPNow
                     If VRet Then
                         If ReceivePaymentAdd IsNot Nothing Then
                             If ReceivePaymentAdd.TotalAmt = 0 Then ReceivePaymentAdd.TotalAmt = Math.Round(PaymentAmtDbl, 2)
@@ -295,6 +294,7 @@ doATVRP:
                             GoTo SkipRPNow
                         End If
                         If RequestMsgSet.ToXMLString.Length < MinReqSize Then GoTo SkipRPNow
+                        GoTo SkipRPNow
                     Else
                         If ReceivePaymentAdd IsNot Nothing Then
                             ' With Chks(4) checked, the total is the running RPTotalSoFarDbl, not
@@ -315,14 +315,14 @@ doATVRP:
                         End If
 
                         If RequestMsgSet.ToXMLString.Length < MinReqSize Then GoTo SkipRPNow
+                        GoTo SkipRPNow
                     End If
                     nStop = nStop
                 End If
                 GoTo doARVRP
             End If
 doARVRP:
-            ' This point counts as success even when an earlier call failed but its request met
-            ' MinReqSize.
+            ' This point counts as success; a failed call leaves through SkipRPNow before it.
             VRet = True
 
         Catch ex As Exception
