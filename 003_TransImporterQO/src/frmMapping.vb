@@ -29,8 +29,8 @@ Public Class frmMapping
 
         PopulateMappingGrid()
 
-        ' An index of 0 counts the same as no file selected.
-        If FormMain.filInput.SelectedIndex < 1 Then
+        ' An index below 0 means no file is selected.
+        If FormMain.filInput.SelectedIndex < 0 Then
             lblMsg.Text = "Ready: File must be selected first. "
         Else
             lblMsg.Text = "Ready: Please drop down to select the field to be mapped to the file header row on the left"
@@ -516,7 +516,7 @@ DoPreview2Exit:
                         myRange = "A" & FormMain.txtRowHeader.Text & ":" _
                         & ColNames(RSMaxCol) & MyRowStart
                         War = MyWS.Range(myRange).Value
-                        If TrnsFlds Is Nothing Then
+                        If TrnsFlds Is Nothing OrElse UBound(TrnsFlds) <> War.getlength(1) Then
                             ReDim TrnsFlds(War.getlength(1))
                         End If
 
@@ -787,10 +787,10 @@ DoPreviewOurByColCBOErr:
     ''' <summary>
     ''' Committing a dirty combo edit raises this event again with the cell no longer dirty, and
     ''' that second pass calls DoCellChange. A dropdown pick therefore takes effect at once instead
-    ''' of when the cell is left. Tip and CtlName are blanked on both passes.
+    ''' of when the cell is left. Tip is blanked on both passes; DoCellChange blanks CtlName after
+    ''' reading it.
     ''' </summary>
     Private Sub dgvMapping_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles dgvMapping.CurrentCellDirtyStateChanged
-        dgvMapping(dgvCCtlName.Index, dgvMapping.CurrentRow.Index).Value = ""
         dgvMapping(dgvCTip.Index, dgvMapping.CurrentRow.Index).Value = ""
 
         If dgvMapping.IsCurrentCellDirty = True Then
@@ -835,6 +835,7 @@ DoPreviewOurByColCBOErr:
         colHdrUCase = UCase(colHdr)
 
         myCtlNameStr = dgvMapping(dgvCCtlName.Index, dgvMapping.CurrentCell.RowIndex).Value
+        dgvMapping(dgvCCtlName.Index, GridRowPtr).Value = ""
         myCtlNameVal = -3
         ioCtlToolTip = ""
 
@@ -873,10 +874,10 @@ DoPreviewOurByColCBOErr:
             i += 1
         Loop
 
-        ' IndexOf is exact and case-sensitive. Only a match at index 2 or above refreshes the data
-        ' cell; index 0 or 1, or no match (-1), leaves the cell as it was.
+        ' IndexOf is exact and case-sensitive. Only a match at index 1 or above refreshes the data
+        ' cell; index 0, or no match (-1), leaves the cell as it was.
         i = Array.IndexOf(HdrFlds, myVariant)
-        If i > 1 Then
+        If i > 0 Then
             dgvMapping(dgvCData.Index, GridRowPtr).Value = Flds(i)
         End If
         ' With no matching field ioCtlToolTip is empty, so picking the blank entry clears the tip.
@@ -1062,6 +1063,7 @@ DoCellChangeExit:
                                 If Ern = 0 Then dgvMapping(dgvCHeader.Index, startColCnt).Value = myTMValSplit(0)
                                 myMapVal = UCase(myTMValSplit(1))
                                 Dim startColPtr As Integer = -1
+                                Dim gotCtl As Boolean = False
                                 ' The first label equal to the field name, ignoring case, picks
                                 ' the main-form combo to fill; its tip falls back to the label's
                                 ' tip.
@@ -1080,13 +1082,14 @@ DoCellChangeExit:
                                         Else
                                             startColPtr = startColPtr
                                         End If
+                                        gotCtl = True
                                         Exit For
                                     End If
                                 Next
 
-                                ' Startcols is > the count of labels
+                                ' No label matched the field name
 
-                                If startColPtr >= FormMain.lblCboCols.Count Then
+                                If gotCtl = False Then
                                     pOutReason = "Control not found for " & myTMValSplit(1)
                                 End If
 
