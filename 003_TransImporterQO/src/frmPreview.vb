@@ -300,7 +300,7 @@ EndSub:
 
                         War = MyWS.Range(tstr).Value
 
-                        If TrnsFlds Is Nothing Then
+                        If TrnsFlds Is Nothing OrElse TrnsFlds.Length <= War.GetLength(1) Then
                             ReDim TrnsFlds(War.getlength(1))
                         End If
 
@@ -325,7 +325,7 @@ EndSub:
 
                         iFlds = MyWS.UsedRange.Columns.Count
                         ReDim Flds(iFlds)
-                        For LTSIC = 1 To CInt(iFlds = 1)
+                        For LTSIC = 1 To War.GetLength(1)
                             Flds(LTSIC) = Trim(War(1, LTSIC))
                         Next
                     End If
@@ -377,6 +377,7 @@ EndSub:
             ' True.
             DoneOK = True
         Catch ex As Exception
+            DoneOK = False
             pOutReason = "DO previouw 2 Get File and Disp Err=" & CStr(Err.Number) & " " & ex.Message
             If ex.InnerException IsNot Nothing Then
                 pOutReason = pOutReason & " " & ex.InnerException.Message
@@ -452,10 +453,12 @@ EndSub:
 
                 I2 = I2
             Else
+                On Error Resume Next
                 grdPreview2(C, R).Value = aTransImporterM.FormMain.lblCboCols(CBOIndex).Text 'get label
 
                 Ern = Err.Number
                 Erd = Err.Description
+                On Error GoTo EndSub
                 mystr1 = grdPreview2(C, R).Value
 
                 If mystr1 = "Site Location" Then
@@ -497,6 +500,7 @@ EndSub:
                     If MyColNo < 1 Then
                         I2 = GetCTLIndex(CBO)
                         GetIfThereEither(fnret, I2, False, Nothing, Nothing, False, B3, "", 0, True, MyColNo, "", "")
+                        mystr2 = ColNames(MyColNo) & myRowStartLess1 & ":" & ColNames(MyColNo) & CStr(myRowStartLess1 + 1)
                     End If
 
 
