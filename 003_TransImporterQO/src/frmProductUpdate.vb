@@ -348,12 +348,12 @@ NavigateNow:
             If (MyTesting) Then
                 Debugger.Break()
                 If Not ProductUpdateRequestVer(pn, s) Then
-                    pOutReason = "Product Update Request Ver failed " & pOutReason
+                    pOutReason = "Product Update Request Ver failed " & s
                     GoTo Leave
                 End If
             Else
                 If Not ProductUpdateRequestVer(pn, s) Then
-                    pOutReason = "Product Update Request Ver failed " & pOutReason
+                    pOutReason = "Product Update Request Ver failed " & s
                     GoTo Leave
                 End If
             End If
@@ -397,6 +397,7 @@ NavigateNow:
 
             eTime = Timer
             di = eTime - StartTime
+            If di < 0 Then di = di + 86400
             lblMsg.Text = "Nav Loop - Timer=" & di & " " & eTime & ", Status = " & WB.ReadyState
 
             If di > 120 Then
@@ -915,7 +916,7 @@ check:
         s2 = "https://www.vendor.example/downloads/TransImporterQOUpdate.exe"
         retB = ShellExecute(0, vbNullString, s2, vbNullString, AaaTeXEXEPath, 1)
 
-        ProductUpdateGetUpdate = True
+        ProductUpdateGetUpdate = (retB > 32)
     End Function
 
 End Class
