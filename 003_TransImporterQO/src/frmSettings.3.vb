@@ -79,14 +79,18 @@ Partial Friend Class frmSettings
 
     Private Sub txtCustNameTrancChars_TextChanged(eventSender As Object, eventArgs As EventArgs) Handles txtCustNameTrancChars.TextChanged
         ' Spaces are stripped as the user types, not only when leaving the box.
-        txtCustNameTrancChars.Text = Trim(txtCustNameTrancChars.Text)
+        Dim Trimmed As String = Trim(txtCustNameTrancChars.Text)
+        If Trimmed <> txtCustNameTrancChars.Text Then
+            txtCustNameTrancChars.Text = Trimmed
+            txtCustNameTrancChars.SelectionStart = Len(Trimmed)
+        End If
     End Sub
 
 
     Private Sub txtPartNoSep_Validating(eventSender As Object, eventArgs As System.ComponentModel.CancelEventArgs) Handles txtPartNoSep.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
 
-        txtPartNoSep.Text = txtPartNoSep.Text & vbLf
+        If Not txtPartNoSep.Text.EndsWith(vbLf) Then txtPartNoSep.Text = txtPartNoSep.Text & vbLf
         eventArgs.Cancel = Cancel
     End Sub
 
@@ -143,6 +147,7 @@ Err_:
     ''' pTabPage.
     ''' </summary>
     Function Logical_Form_Load(Optional pTabPage As TabPage = Nothing, Optional ByRef pOutReason As String = "") As Boolean
+        On Error GoTo Err_
         retB = 0
         pOutReason = ""
         If Not iniRead Then
@@ -210,6 +215,7 @@ Err_:
             Resume
 
         End If
+        DoErrorsNoReturn(Msg, "CRITICAL" & vbTab & Msg, "Hit YES to continue, NO to terminate", MsgBoxStyle.YesNo, 7, False, False, True, False, Nothing)
 
     End Sub
     Private Sub cmdReturn_Click(eventSender As Object, eventArgs As EventArgs) Handles cmdReturn.Click
@@ -253,8 +259,8 @@ Err_:
         If Not MyTesting Then
             ' The loop starts at 1, so the first tab is never hidden. Outside testing, tabs titled
             ' "Tab ..." are hidden.
-            For I = 1 To ssTab1.TabPages.Count - 1
-                If Strings.Left(ssTab1.TabPages.Item(I).Text, 4) = "Tab " Then ssTab1.TabPages.Item(I).Visible = False
+            For I = ssTab1.TabPages.Count - 1 To 1 Step -1
+                If Strings.Left(ssTab1.TabPages.Item(I).Text, 4) = "Tab " Then ssTab1.TabPages.RemoveAt(I)
             Next I
         End If
         SetPVEnables(Me, "for testing", True, False, False, "internal use", ToolTip1)
