@@ -105,9 +105,9 @@ Partial Friend Class frmSettings
 
         'on load check tabs remove those that hve not been worked on
         If Not MyTesting Then
-            For Ndx = 0 To ssTab1.TabPages.Count - 1
+            For Ndx = ssTab1.TabPages.Count - 1 To 0 Step -1
                 If Strings.Left(ssTab1.TabPages.Item(Ndx).Text, 4) = "Tab " Then
-                    ssTab1.TabPages.Item(Ndx).Visible = False
+                    ssTab1.TabPages.RemoveAt(Ndx)
                 End If
             Next
         End If
@@ -315,8 +315,8 @@ L0:     ' take defaults
         ' loading are not rejected.
         If txtPriceDecimals.Text <> "" Then
             If MainComplete Then
-                ' Rejects non-numeric text or a value over 9; e.Cancel keeps focus in the box.
-                If Not IsNumeric(txtPriceDecimals.Text) Or Val(txtPriceDecimals.Text) > 9 Then
+                ' Rejects non-numeric text or a value under 2 or over 9; e.Cancel keeps focus in the box.
+                If Not IsNumeric(txtPriceDecimals.Text) OrElse Val(txtPriceDecimals.Text) < 2 OrElse Val(txtPriceDecimals.Text) > 9 Then
                     MsgBox("Invalid must be numeric and between 2 and 9 ")
                     e.Cancel = True
                 End If
@@ -449,6 +449,7 @@ L1:     ' take defaults
             Resume
         End If
         ErrorHandling.DoErrorsNoReturn(Msg, "CRITICAL" & vbTab & Msg, "Hit YES to continue, NO to terminate", MsgBoxStyle.YesNo, 7, False, False, True, False, Nothing)
+        SetCtls(True, Nothing)
 
         If MyTesting Then
             Stop
