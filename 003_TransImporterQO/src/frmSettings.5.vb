@@ -26,10 +26,14 @@ retryCN:
     End Sub
     Private Sub RepCurrencyCode()
         ' No Ndx guard here, so a checked item reloads the currency code table on every call.
-        ' Failures are not reported.
+        ' A failed load is reported to the user.
         If lstOptLookupRep.GetItemChecked(20) = True Then
 retryCC:
-            GetReplFile("CurrencyCode", aTransImporterM.RepCurrencyCodeFndAR, aTransImporterM.RepCurrencyCodeAR, aTransImporterM.RepCurrencyCodeNdx, 0, aTransImporterM.RepCurrencyCodeAR, Nothing, TabName, Nothing, "", Nothing, Nothing, "")
+            If GetReplFile("CurrencyCode", aTransImporterM.RepCurrencyCodeFndAR, aTransImporterM.RepCurrencyCodeAR, aTransImporterM.RepCurrencyCodeNdx, 0, aTransImporterM.RepCurrencyCodeAR, Nothing, TabName, Nothing, "", Nothing, Nothing, "") = False Then
+                If retB = 2 Then Exit Sub 'user canceled
+                MsgBox("Failed to load table")
+                Exit Sub
+            End If
         ElseIf lstOptLookupRep.GetItemChecked(20) = False Then
             If aTransImporterM.RepCurrencyCodeNdx > 0 Then
                 aTransImporterM.RepCurrencyCodeNdx = 0
@@ -414,7 +418,7 @@ retyVT:
     Private Sub RepReps()
 
         If lstOptLookupRep.GetItemChecked(13) = True Then
-            If aTransImporterM.RepCLNdx = 0 Then
+            If aTransImporterM.RepRepNdx = 0 Then
 retyCL:
                 If GetReplFile("Rep", aTransImporterM.RepFndAR, aTransImporterM.RepRepAR, aTransImporterM.RepRepNdx, 0, Nothing, Nothing, TabName, Nothing, "", Nothing, Nothing, "") = False Then
                     If retB = 2 Then Exit Sub 'user canceled
