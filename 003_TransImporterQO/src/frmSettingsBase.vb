@@ -80,9 +80,10 @@ PopulateControlArraysError:
         lblCopyRight.Text = My.Application.Info.Copyright
         lblMsg.Text = ""
         SSTab1.SelectedIndex = 0
-        ' Days back is subtracted from today, e.g. 120 gives the date 120 days ago. Val of a blank
-        ' gives 0, so here a blank means today, unlike Logical_Form_Load.
-        dtpCacheTransDaysBack.Value = Date.FromOADate(Today.ToOADate - Val(txtCacheTransDaysBack.Text))
+        ' Days back is subtracted from today, e.g. 120 gives the date 120 days ago. A blank or zero
+        ' days-back means 01/01/1990, as in Logical_Form_Load.
+        dtpCacheTransDaysBack.Value = "01/01/1990"
+        If Val(txtCacheTransDaysBack.Text) > 0 Then dtpCacheTransDaysBack.Value = Date.FromOADate(Today.ToOADate - Val(txtCacheTransDaysBack.Text))
     End Sub
     Private Sub cmdCacheTransLoadFromQB_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCacheTransLoadFromQB.Click
 
@@ -310,7 +311,7 @@ EventExitSub:
                     MsgBox("Conflicting Settings: Customer Lookups via Account Number, jobs or custom fields, etc. require NOT checking this checkbox " & Me.chkBypassCustomerQuery.Text & vbCrLf & " or unchecking the appropriate checkboxes on the main form, Settings Tab")
                     Exit Sub
                 End If
-            ElseIf CBool(sender.checked) Then
+            Else
                 lblMsg.Text = "Save Settings and Program Restart Required to load customers "
                 MsgBox(lblMsg.Text)
             End If
