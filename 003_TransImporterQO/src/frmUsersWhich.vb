@@ -73,8 +73,8 @@ Partial Public Class frmUsersWhich
                 fnDebug("cmd Delete user file", 5, False, True, True)
                 Okp = qbCommonOAuth2.Deleteuser(user, "")
                 lstUsers.Items.Clear()
-                For Each user In qbCommonOAuth2.Oauth2userLO
-                    lstUsers.Items.Add(user)
+                For Each remaining As String In qbCommonOAuth2.Oauth2userLO
+                    lstUsers.Items.Add(remaining)
                 Next
             End If
         End If
@@ -94,7 +94,7 @@ Partial Public Class frmUsersWhich
     Private Sub frmUsersWhich_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' An entry containing three consecutive tabs is never kept as the chosen user, however the
         ' form closes.
-        If qbCommonOAuth2.Oauth2user.Contains(vbTab + vbTab + vbTab) Then
+        If qbCommonOAuth2.Oauth2user IsNot Nothing AndAlso qbCommonOAuth2.Oauth2user.Contains(vbTab + vbTab + vbTab) Then
             qbCommonOAuth2.Oauth2user = ""
         End If
     End Sub
