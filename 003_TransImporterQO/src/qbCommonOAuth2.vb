@@ -145,6 +145,8 @@ GetOut:
                                 Exit For
                             End If
                         Next
+                    Else
+                        GoTo GetOut
                     End If
                 Else
                     For Each lOauth2Profile In Oauth2Profiles
@@ -387,7 +389,7 @@ GetOut:
         If Not oSAMisc.UnMakeSData(sData, "", _ippRealmOAuthProfile.accessToken _
                                    , _ippRealmOAuthProfile.accessSecret, _ippRealmOAuthProfile.realmId, "abcdefghijklmnopqrstuvwxyz0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZ",
                                    pOutReason) Then
-            iNop = iNop
+            Exit Sub
         End If
         lDebug = MyTesting
         If lDebug Then fnDebug("Unmakesdata OAuthTesting=" & MyTestingOAuth2Login & " " & _ippRealmOAuthProfile.realmId)
@@ -594,6 +596,10 @@ GetOut:
                 Next
             ElseIf Oauth2Profiles IsNot Nothing AndAlso Oauth2Profiles.Count = 1 Then
                 UnMakeSData(Oauth2Profiles(0).sData)
+            End If
+            If _ippRealmOAuthProfile.accessToken = "" Then
+                pOutReason = "Refresh Token Failed unable to read profile data"
+                GoTo GetOut
             End If
             oauthValidator = New Intuit.Ipp.Security.OAuth2RequestValidator(_ippRealmOAuthProfile.accessToken)
             TheContext = New Intuit.Ipp.Core.ServiceContext(_ippRealmOAuthProfile.realmId, Intuit.Ipp.Core.IntuitServicesType.QBO, oauthValidator)
