@@ -150,11 +150,13 @@ Partial Module qbCommonQBOV3
                     pOutReason = "Unable to create Journal to match IIF accnt to Item accnt item=" & ItemXFNAR(lItemNdx) & " Name=" & TheName & " Record#=" & InCntWorkingOn
                     DoErrorsNoReturnCancel(pOutReason, "WARNING" & vbTab & InCntWorkingOn & vbTab & ItemXFNAR(lItemNdx) & vbTab & pOutReason, "Hit YES to continue, NO to terminate, Cancel to cancel operation", vbYesNo, 7, False, False, True, Nothing)
                     If retB = vbCancel Then Exit Try
+                    Exit Try
                 End If
             End If
 
             ' Existing lines are copied into the list first so the new lines are appended, not
             ' replacing earlier pairs.
+            Dim lPrevLines() As Intuit.Ipp.Data.Line = JournalEntryAddsPostNormalLO(ThisJEPostNdx).Line
             If JournalEntryAddsPostNormalLO(ThisJEPostNdx).Line IsNot Nothing Then alLines = JournalEntryAddsPostNormalLO(ThisJEPostNdx).Line.ToList
             'add line for credit to the file account
             If Not QBAPIJournalEntryLineAddSub(JournalEntryAddsPostNormalLO(ThisJEPostNdx), alLines, pAmtDec.ToString, lCredit, lFAccntR, Nothing,
@@ -175,6 +177,7 @@ Partial Module qbCommonQBOV3
                         Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
                         "", False, False, False, pOutReason) Then
                 WhereAT = "AJEbyL4IA Done OK JE " & lLogNdx
+                JournalEntryAddsPostNormalLO(ThisJEPostNdx).Line = lPrevLines
                 If retB = vbCancel Then Exit Try
                 pOutReason = "Unable to add journal entry for line (2) item vs file income account item=" & ItemXFNAR(lItemNdx) & " Name=" & TheName & " RefNo=" & TheRefNo & " Record#=" & InCntWorkingOn & " " & pOutReason
                 DoErrorsNoReturnCancelStop(pOutReason, "WARNING" & vbTab & vbTab & ItemXFNAR(lItemNdx) & vbTab & pOutReason, "Hit YES to continue, NO to terminate, Cancel to cancel operation", vbYesNo, 7, False, False, True, False, Nothing)
@@ -277,7 +280,7 @@ Partial Module qbCommonQBOV3
             fnDebug("Budget Query Sub Entered " & pName & "\" & pID)
             'build actual sql to execute
             If pName <> "" Then
-                lSQL = lSQL & lSQLAppend & " NAME=" & pName
+                lSQL = lSQL & lSQLAppend & " NAME='" & QBAPIV3Cl.Esc(pName) & "'"
                 lSQLAppend = " AND "
             End If
             ' lMaxResults is blank here, so this paging text is never added and the loop below
