@@ -93,7 +93,7 @@ Partial Module qbCommonQBOV3
       CommonM.WhereAT = "BAS, TRY ADD "
       pOutBudget = QBAPIV3Cl.TheDataService.Add(objBudget)
 
-      BudgetUpdateSub = objBudget IsNot Nothing
+      BudgetUpdateSub = pOutBudget IsNot Nothing
 
     Catch ex As Exception
       ' Inside a Catch block, Err reflects the caught exception, so its number is still available
@@ -131,7 +131,7 @@ Partial Module qbCommonQBOV3
       End If
 
       If pCustomerID <> "" OrElse pCustomerName <> "" Then
-        objDetail.CustomerRef = Nothing
+        objDetail.CustomerRef = New ReferenceType With {.name = pCustomerName, .Value = pCustomerID}
       End If
 
       ' A reference is built only when an ID or a name is given. Either one alone is enough.
@@ -145,6 +145,7 @@ Partial Module qbCommonQBOV3
 
       If plineAR Is Nothing Then plineAR = New List(Of BudgetDetail)
       plineAR.Add(objDetail)
+      BudgetUpdateLineSub = True
 
     Catch ex As Exception
       Ern = Err.Number
