@@ -185,6 +185,7 @@ zExit:
         Dim sName As String, I As Integer, L1 As Integer
 
         sName = "" : L1 = 0 : I = 0
+        If QBAPIV3Cl.AccountCollection Is Nothing Then GoTo zExit
         ' The ByRef pOutAccountRet is the loop variable. It returns the matched account, or the
         ' last one scanned when no name matches.
         For Each pOutAccountRet In QBAPIV3Cl.AccountCollection
