@@ -96,7 +96,7 @@ Partial Module qbCommonQBOV3
                 QBAPIV3Cl.ThisClassNdx = QBAPIV3Cl.GetClassNdx(tLookupNm, "", True, tReason)
 
                 If QBAPIV3Cl.ThisClassNdx < 0 Then
-                    pOutReason = pOutReason & Trim(pOutReason & tReason)
+                    pOutReason = Trim(pOutReason & tReason)
                     ' With option 31 checked, classes are never created here; a missing class
                     ' is only reported.
                     If Not FormMain.lstOptSettings.GetItemChecked(31) Then
@@ -184,7 +184,7 @@ Partial Module qbCommonQBOV3
                             ' No wants to Exit
                             GoTo DoneListLookups
                         End If
-                        tLookupNm = CustomerRet.Id
+                    Else
                         Call CreditMemoFromIIFI.DoWriteLog(tLookupNm, "", "", "", "Department", tReason, Nothing, "Added")
                     End If
                 Else
@@ -209,7 +209,7 @@ Partial Module qbCommonQBOV3
                         ' zAcctTyp already held.
                         If X.StartsWith(Bill) OrElse X.StartsWith(Check) Then
                             zAcctTyp = AccountTypeEnum.OtherCurrentLiability
-                        ElseIf X.StartsWith(Invoice) OrElse X.StartsWith("SALESREIPT") OrElse X.StartsWith("CREDITMEMO") Then
+                        ElseIf X.StartsWith(Invoice) OrElse X.StartsWith("SALESRECEIPT") OrElse X.StartsWith("CREDITMEMO") Then
                             zAcctTyp = AccountTypeEnum.CreditCard
                         End If
                         If Not aQBCom.AccountAddSub(tLookupNm, zAcctTyp, "", "", "", "", "", "", "", "", Nothing, "", "", True, tReason) Then
@@ -458,7 +458,7 @@ Partial Module qbCommonQBOV3
                 End If
             End If
 
-            If Y.StartsWith("L") Then
+            If Y = "" OrElse Y.StartsWith("L") Then
 
                 If Not Z = "" Then
                     ' For list lookups the X prefix picks the list. Names are only looked up
