@@ -73,6 +73,7 @@ Partial Module qbCommonQBOV3
                 QBOAPIV3DT.QBAPIV3Cl.ThisVendorNdx = GetVendorNdx(aName, False, True, "", "", Nothing, "", "", aVendLookUpReason)
                 If QBOAPIV3DT.QBAPIV3Cl.ThisVendorNdx >= 0 Then
                     'FOUND, no need to add
+                    DoListLookUpEntityName = True
                 Else
                     If pAddIfNotDefined AndAlso FormMain.lstOptSettings.GetItemChecked(24) = False Then
                         'no match ThisVendorNdx
@@ -85,7 +86,10 @@ Partial Module qbCommonQBOV3
                                                  "", Date.MinValue, "", "", "", Nothing, "", "", Nothing, "", "", "", Nothing, False, pOutReason)
                         If BR = False Then
                             pOutReason = "Failed To add Vendor " & aName & pOutReason
+                            DoErrorsNoReturnStdCancel(pOutReason, "ERROR", vbCrLf & "Yes, To Continue AFTER you add the vendor To QuickBooks yourself, No To Terminate, Cancel To abort import" _
+                                           , MsgBoxStyle.YesNoCancel, 7, False, False, True, 1, False, Nothing)
                             If retB = 2 Then GoTo BustOut   'they chose to terminate
+                        Else
                             DoListLookUpEntityName = True
                         End If
                     End If
