@@ -45,13 +45,13 @@ Partial Module qbCommonQBOV3
         Cust = CustX
         tmp = Split(Cust, ":")
         iFlds = UBound(tmp)
-        If iFlds < 0 Then
+        If iFlds < 0 OrElse Cust = "" Then
             'a blank row, should not happen if gui ok
             Msg = "Blank row # " & InCnt
             DoErrorsNoReturn(Msg, "WARNING" & vbTab & InCnt & vbTab & Msg, "Hit YES to continue, NO to terminate",
                              MsgBoxStyle.YesNo, 7, False, False, True, False, Nothing)
             ' Leaves before Cnt is raised, so the Cnt -= 1 at ExitHere is not needed on this
-            ' path. Split of an empty name gives UBound -1.
+            ' path. Split of an empty name gives one empty element, so the name is also tested.
             Exit Function
         End If
         CustLast = tmp(iFlds)
@@ -78,7 +78,7 @@ Partial Module qbCommonQBOV3
                 ' The parent path is added by the same routine, so a grandparent is added
                 ' before the parent and the parent before this customer.
                 If Not CustomerAddFromCheckSub(parentX, "", pListNm(Cnt - 1), Nothing, pOutReason) Then
-                    Cnt = 0 'bag out if we arent getting. the adds from WS are iffy
+                    Cnt = 1 'bag out if we arent getting. the adds from WS are iffy
                     GoTo ExitHere
                 Else
                     If pListNm(Cnt - 1) = "" Then
@@ -154,7 +154,7 @@ Partial Module qbCommonQBOV3
             GoTo ExitHere
         End If
 
-        CustomerAddFromCheckSub = aQBCom.CustomerAddSub(CustomerNm, Nothing, Nothing, Nothing, "", "",
+        CustomerAddFromCheckSub = aQBCom.CustomerAddSub(CustX, Nothing, Nothing, Nothing, "", "",
             Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, BAddrAR, Nothing,
             Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, "", Nothing, False, False,
             Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, "", "", "", Date.MinValue, "", "",
@@ -191,7 +191,7 @@ ErrHandler:
         ' Error 438 means the object does not support that property or method. Execution
         ' carries on with the next statement.
         If Ern = 438 Then Resume Next
-        fnDebug(Msg, 5, False, True, True)
+        fnDebug(pOutReason, 5, False, True, True)
         If WhereAT = "Customer Collection" Then
             CollectionClear(CustomerCollection, "")
             CustomerCollection.Add(Response.Detail)
