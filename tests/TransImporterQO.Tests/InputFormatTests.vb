@@ -143,8 +143,12 @@ Public Class InputFormatTests
 
     'Uses Column Heading Row and Map File (chks(0)): the map's program names bound to the file's own headings, which come
     'in another order; the drop-downs are set from the map. The ref nos (7721, 7722) are not the company's next numbers.
-    <Fact>
-    Public Sub HeadingMapFileBindsTheFileHeadings()
+    'Also a map whose first line ends with its delimiter (DLM=|), and one with a setting left blank.
+    <Theory>
+    <InlineData(vbTab, "", "")>
+    <InlineData("|", "|DLM=|", "")>
+    <InlineData(vbTab, "", "MaxBlankRows=")>
+    Public Sub HeadingMapFileBindsTheFileHeadings(dlm As String, firstLineEnd As String, settingLine As String)
         Using run As New ProgramRun
             run.Seed(Realm, {}, {"Delivery Fee", "Window Cleaning"}, {})
             Dim order = {6, 2, 0, 3, 4, 5, 1}
@@ -153,8 +157,8 @@ Public Class InputFormatTests
             rows(0)(2) = "7721"
             rows(1)(2) = "7722"
             run.WriteInput("chkNormalMode=False|chks(0)=True", "Sample_map.csv", {headings}.Concat(rows).Select(Function(r) CsvLine(order.Select(Function(i) r(i)).ToArray())).ToArray())
-            File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Program name" & vbTab & "File heading"}.Concat(
-                {"Name", "Date", "Ref#", "Item Name", "Quantity", "Price", "Desc"}.Select(Function(p, i) p & vbTab & headings(i))))
+            File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Program name" & dlm & "File heading" & firstLineEnd, settingLine}.Concat(
+                {"Name", "Date", "Ref#", "Item Name", "Quantity", "Price", "Desc"}.Select(Function(p, i) p & dlm & headings(i))))
             run.StartAndConnect()
             run.Click(ProgramRun.MainWindow, 10, 62, 217)
             Import(run, "Sample_map.csv")
