@@ -95,7 +95,7 @@ L0:
                 UCase(XMLNameAR(RecNdx)) Like UCase(pName) Then
                 B = True
                 If pTxnDate <> "" AndAlso pTxnDate <> "*" Then
-                    If CDate(XMLTxnDateAR(RecNdx)) <> CDate(pTxnDate) Then
+                    If Not IsDate(XMLTxnDateAR(RecNdx)) OrElse CDate(XMLTxnDateAR(RecNdx)) <> CDate(pTxnDate) Then
                         B = False
                     End If
                 End If
