@@ -134,7 +134,7 @@ Partial Module qbCommonQBOV3
                 QBAPIV3Cl.ThisClassNdx = QBAPIV3Cl.GetClassNdx(tLookupNm, "", True, tReason)
 
                 If QBAPIV3Cl.ThisClassNdx < 0 Then
-                    pOutReason = pOutReason & Trim(pOutReason & tReason)
+                    pOutReason = Trim(pOutReason & tReason)
                     ' The purchase-line class gets a single add attempt with no retry loop.
                     ' After a failure, any answer but Cancel continues.
                     If Not FormMain.lstOptSettings.GetItemChecked(31) Then
@@ -188,7 +188,7 @@ Partial Module qbCommonQBOV3
                         Call CreditMemoFromIIFI.DoWriteLog(tLookupNm, "", "", "", "Department", tReason, Nothing, "Added")
                     End If
                 Else
-                    pOutReason = pOutReason & Trim(pOutReason & tReason)
+                    pOutReason = Trim(pOutReason & tReason)
                 End If
 
             End If
@@ -199,7 +199,7 @@ Partial Module qbCommonQBOV3
                 tNdx = QBAPIV3Cl.GetAccountNdx(tLookupNm, False, "", True, "", -3, False, 0, True, "", "", Nothing, "true", False, False, False, False, False, tReason)
                 zNdx = tNdx
                 If tNdx < 0 Then
-                    pOutReason = pOutReason & Trim(pOutReason & tReason)
+                    pOutReason = Trim(pOutReason & tReason)
                     ' Missing accounts are created when option 35 is unchecked. They are also
                     ' created when thisPV is 7 or more, Premier option 6 is checked and the
                     ' source is "P", even if option 35 is checked.
@@ -245,7 +245,7 @@ Partial Module qbCommonQBOV3
                 tNdx = QBAPIV3Cl.GetAccountNdx(tLookupNm, False, "", True, "", -3, False, 0, True, "", "", Nothing, "true", False, False, False, False, False, tReason)
 
                 If tNdx < 0 Then
-                    pOutReason = pOutReason & Trim(pOutReason & tReason)
+                    pOutReason = Trim(pOutReason & tReason)
 
                     If (Not FormMain.lstOptSettings.GetItemChecked(35)) OrElse ((thisPV >= 7) AndAlso FormMain.lstOptSettingsPremier.GetItemChecked(6) AndAlso pWhereFrom = "P") Then
                         If X.StartsWith("B") Then
@@ -255,7 +255,7 @@ Partial Module qbCommonQBOV3
                         End If
                         ' Account2 
                         If Not aQBCom.AccountAddSub(tLookupNm, AccountTypeEnum.AccountsReceivable, "", "", "", "", "", "", "", "", Nothing, "", "", True, tReason) Then
-                            pOutReason = pOutReason & Trim(pOutReason & tReason)
+                            pOutReason = Trim(pOutReason & tReason)
                             If retB = 2 Then
                                 GoTo DoneListLookups
                             End If
@@ -279,7 +279,7 @@ Partial Module qbCommonQBOV3
             If Not tLookupNm = "" Then
                 tNdx = QBAPIV3Cl.GetAccountNdx(tLookupNm, False, "", True, "", -3, False, 0, True, "", "", Nothing, "true", False, False, False, False, False, tReason)
                 If tNdx < 0 Then
-                    pOutReason = pOutReason & Trim(pOutReason & tReason)
+                    pOutReason = Trim(pOutReason & tReason)
 
                     If (Not FormMain.lstOptSettings.GetItemChecked(35)) OrElse ((thisPV >= 7) AndAlso FormMain.lstOptSettingsPremier.GetItemChecked(6) AndAlso pWhereFrom = "P") Then
                         ' Resetting here stops the type picked for an earlier account from
@@ -297,7 +297,7 @@ Partial Module qbCommonQBOV3
 
 
                         If Not aQBCom.AccountAddSub(tLookupNm, zAcctTyp, "", "", "", "", "", "", "", "", Nothing, "", "", True, tReason) Then
-                            pOutReason = pOutReason & Trim(pOutReason & tReason)
+                            pOutReason = Trim(pOutReason & tReason)
                             If retB = 2 Then
                                 GoTo DoneListLookups
                             End If
@@ -323,7 +323,7 @@ Partial Module qbCommonQBOV3
                 tNdx = QBAPIV3Cl.GetAccountNdx(tLookupNm, False, "", True, "", -3, False, 0, True, "", "", Nothing, "true", False, False, False, False, False, tReason)
                 If tNdx < 0 Then
 
-                    pOutReason = pOutReason & Trim(pOutReason & tReason)
+                    pOutReason = Trim(pOutReason & tReason)
                     ' Unlike the other accounts, the trans account has no Premier override
                     ' here: with option 35 checked it is only reported.
                     If Not FormMain.lstOptSettings.GetItemChecked(35) Then
@@ -355,7 +355,7 @@ Partial Module qbCommonQBOV3
                         End If
 
                         If Not aQBCom.AccountAddSub(tLookupNm, zAcctTyp, "", "", "", "", "", "", "", "", Nothing, "", "", True, tReason) Then
-                            pOutReason = pOutReason & Trim(pOutReason & tReason)
+                            pOutReason = Trim(pOutReason & tReason)
                             If retB = 2 Then
                                 GoTo DoneListLookups
                             End If
@@ -381,13 +381,13 @@ Partial Module qbCommonQBOV3
             If Not tLookupNm = "" Then
                 tNdx = QBAPIV3Cl.GetAccountNdx(tLookupNm, False, "", True, "", -3, False, 0, True, "", "", Nothing, "true", False, False, False, False, False, tReason)
                 If tNdx < 0 Then
-                    pOutReason = pOutReason & Trim(pOutReason & tReason)
+                    pOutReason = Trim(pOutReason & tReason)
                     If (Not FormMain.lstOptSettings.GetItemChecked(35)) OrElse ((thisPV >= 7) AndAlso FormMain.lstOptSettingsPremier.GetItemChecked(6) AndAlso pWhereFrom = "P") Then
 
                         ' Deposit-to accounts are always created with type Bank, whatever the
                         ' transaction type.
                         If Not aQBCom.AccountAddSub(tLookupNm, AccountTypeEnum.Bank, "", "", "", "", "", "", "", "", Nothing, "", "", True, tReason) Then
-                            pOutReason = pOutReason & Trim(pOutReason & tReason)
+                            pOutReason = Trim(pOutReason & tReason)
                             If retB = 2 Then
                                 GoTo DoneListLookups
                             End If
@@ -465,10 +465,10 @@ Partial Module qbCommonQBOV3
                     ' here, never created.
                     If X.ToUpper.StartsWith("CUST") Then
                         QBAPIV3Cl.ThisCustomerNdx = QBAPIV3Cl.GetCustomerNdx(Z, False, False, "", True, "", "", Nothing, "", "", False, "", False, tReason)
-                        pOutReason = pOutReason & Trim(pOutReason & tReason)
+                        pOutReason = Trim(pOutReason & tReason)
                     ElseIf X.ToUpper.StartsWith("VEND") Then
                         QBAPIV3Cl.ThisVendorNdx = QBAPIV3Cl.GetVendorNdx(Z, False, True, "", "", Nothing, "", "", tReason)
-                        pOutReason = pOutReason & Trim(pOutReason & tReason)
+                        pOutReason = Trim(pOutReason & tReason)
                     ElseIf X.ToUpper.StartsWith("EMP") Then
                         QBAPIV3Cl.ThisEmployeeNdx = QBAPIV3Cl.GetEmployeeNdx(Z, False, True, Nothing, "", "", "", "", "", False, False, pOutReason)
                     End If
@@ -481,7 +481,7 @@ Partial Module qbCommonQBOV3
                     If Not Z = "" AndAlso Not zAcct = "AUTOSTAX" Then
                         QBAPIV3Cl.ThisCustomerNdx = QBAPIV3Cl.GetCustomerNdx(Z, True, False, "", True, "", "", Nothing, "", "", False, "", False, tReason)
                         If QBAPIV3Cl.ThisCustomerNdx < 0 Then
-                            pOutReason = pOutReason & Trim(pOutReason & tReason)
+                            pOutReason = Trim(pOutReason & tReason)
                             ' With option 19 checked, customers are never added, and the
                             ' lookup reason left above fails the call.
                             If Not FormMain.lstOptSettings.GetItemChecked(19) Then
@@ -520,7 +520,7 @@ Partial Module qbCommonQBOV3
                         End If
 
                         QBAPIV3Cl.ThisVendorNdx = QBAPIV3Cl.GetVendorNdx(Z, False, True, "", "", Nothing, "", "", tReason)
-                        pOutReason = pOutReason & Trim(pOutReason & tReason)
+                        pOutReason = Trim(pOutReason & tReason)
                         IsACheck = True
                         If QBAPIV3Cl.ThisVendorNdx < 0 Then
 
@@ -619,7 +619,7 @@ Partial Module qbCommonQBOV3
                         If QBAPIV3Cl.AccountTypeAR(QBAPIV3Cl.ThisAccntNdx) = Intuit.Ipp.Data.AccountTypeEnum.Equity Then
                             QBAPIV3Cl.ThisVendorNdx = QBAPIV3Cl.GetVendorNdx(Z, False, True, "", "", Nothing, "", "", tReason)
                             If QBAPIV3Cl.ThisVendorNdx < 0 Then
-                                pOutReason = pOutReason & Trim(pOutReason & tReason)
+                                pOutReason = Trim(pOutReason & tReason)
 
                                 If Not QBAPIV3Cl.QBAPIVendorAddSub(Z, "", Nothing, Nothing, Nothing, "", "", "", Nothing, Nothing, Nothing, Nothing,
                                   Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
@@ -641,7 +641,7 @@ Partial Module qbCommonQBOV3
                         ElseIf QBAPIV3Cl.AccountTypeAR(QBAPIV3Cl.ThisAccntNdx) = Intuit.Ipp.Data.AccountTypeEnum.OtherCurrentAsset Then
                             QBAPIV3Cl.ThisCustomerNdx = QBAPIV3Cl.GetCustomerNdx(Z, True, False, "", True, "", "", Nothing, "", "", False, "", False, tReason)
                             If QBAPIV3Cl.ThisCustomerNdx < 0 Then
-                                pOutReason = pOutReason & Trim(pOutReason & tReason)
+                                pOutReason = Trim(pOutReason & tReason)
 
                                 If Not QBAPIV3Cl.QBAPICustomerAddSub(Z, "", Nothing, Nothing, Nothing, Nothing, "", "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
                                      Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, "", Nothing, False, False, Nothing, Nothing, Nothing, Nothing, Nothing,
@@ -755,7 +755,7 @@ DoneWCustNmCk:
             ' customer's index.
             If Not Z = CustomerNm AndAlso Not CustomerNm = "" Then
                 QBAPIV3Cl.ThisCustomerNdx = QBAPIV3Cl.GetCustomerNdx(CustomerNm, True, False, "", True, "", "", Nothing, "", "", False, "", False, tReason)
-                pOutReason = pOutReason & Trim(pOutReason & tReason)
+                pOutReason = Trim(pOutReason & tReason)
             End If
 
             If pOutReason.Contains("Found Accnt No. ID=") Then
