@@ -416,8 +416,7 @@ Partial Friend Class frmMain
                         End If
 
                         ' A master account is joined in front with ":". For example, master
-                        ' "Expenses" and account "Rent" give "Expenses:Rent". Spaces in a literal
-                        ' master are removed.
+                        ' "Expenses" and account "Rent" give "Expenses:Rent".
                         If aTransImporterM.FormMain.cboAccntMaster.Text <> "" Then   'so, if cboaccnt master <> blank, then accnt=master : accnt
 
                             If aTransImporterM.FormMain.cboAccntMaster.Text = AccntMasterUseLookupCon Then
@@ -437,7 +436,7 @@ Partial Friend Class frmMain
                                     End If
                                 End If
                             Else
-                                aTransImporterM.Accnt = Replace(B4DLM(aTransImporterM.FormMain.cboAccntMaster.Text, "", "", Nothing), " ", "") & ":" & aTransImporterM.Accnt 'this MASTER group/folder description to prepend to accnt
+                                aTransImporterM.Accnt = B4DLM(aTransImporterM.FormMain.cboAccntMaster.Text, "", "", Nothing) & ":" & aTransImporterM.Accnt 'this MASTER group/folder description to prepend to accnt
                             End If
 
                             ' An empty prefix leaves ":Rent". The leading colon is removed here.
