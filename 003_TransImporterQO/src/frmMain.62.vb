@@ -319,7 +319,7 @@ ErrH:
                     Case "Deposit"
                         FormInternal.optTempDeposit.Checked = True : DoingTrns = "DEPOSIT"
                     Case "Transfer"
-                        FormInternal.optTempTransfer.Checked = True : DoingTrns = "DEPOSIT"
+                        FormInternal.optTempTransfer.Checked = True : DoingTrns = "TRANSFER"
                     Case "Bill"
                         FormInternal.optTempBill.Checked = True : DoingTrns = "BILL" : DoingTrnsNdx = cboDynaBillEn
                     Case "Vendor Credit"
