@@ -194,9 +194,9 @@ L0:
                             If IsNumeric(txtHorizontalMax.Text) Then myHorizontalMax = Val(txtHorizontalMax.Text) - 1
                         End If
 
-                        ' Blank, non-numeric and "1" all end up as 0 here and mean no limit
-                        ' (9999). "0" or less becomes -1, then 0, so only group 0 runs.
-                        If myHorizontalMax = 0 Then myHorizontalMax = 9999
+                        ' A blank, non-numeric or 0 max means no limit (9999). A negative max
+                        ' becomes 0, so only group 0 runs.
+                        If Val(txtHorizontalMax.Text) = 0 Then myHorizontalMax = 9999
                         If myHorizontalMax < 0 Then myHorizontalMax = 0
 
                         ' Row-level class: optional replace table first, then the fully qualified
