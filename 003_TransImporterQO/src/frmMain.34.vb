@@ -8,7 +8,7 @@ Partial Friend Class frmMain
     ''' Handles one sheet row (CommonM.Flds) as one or more sales lines, then checks it against the
     ''' next row (nxtFlds) to decide whether to post the pending transaction. Returns True on normal
     ''' completion, including after a caught exception. Returns False on any GoTo L5 path, except
-    ''' the early True exits after the blank-amount skip and when no header object exists.
+    ''' the early True exit when no header object exists.
     ''' pOutReason is cleared on entry and holds the last message.
     ''' </summary>
     Private Function DoSalesTrans(Optional ByRef pOutReason As String = "") As Boolean
@@ -490,13 +490,12 @@ L1:
 
                             If qbCommonQBOV3.LineAmtStr <> "" Then qbCommonQBOV3.LineAmtStr = CommonM.FixAmt(qbCommonQBOV3.LineAmtStr, False, True)
 
-                            ' Option 29 with blank amount and price ends the row with True
-                            ' straight to L5, so DoSpecials and the break test do not run for this
-                            ' row.
+                            ' Option 29 with blank amount and price skips the line through L4,
+                            ' so the break test still runs for this row.
                             If lstOptSettings.GetItemChecked(29) = True AndAlso qbCommonQBOV3.LineAmtStr = "" AndAlso qbCommonQBOV3.PriceStr = "" Then
                                 CommonM.fnDebug("Do Sales Trans - Skipping blank amt " & CommonM.InCntWorkingOn, 5, False, True, True)
                                 DoSalesTrans = True
-                                GoTo L5
+                                GoTo L4
                             End If
 
                             ' Same skip rules as above, now applied with the price and amount just
