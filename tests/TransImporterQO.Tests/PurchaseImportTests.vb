@@ -115,6 +115,20 @@ Public Class PurchaseImportTests
         End Using
     End Sub
 
+    'With "Skip rows with Blank Amts" a last row with no amount is skipped, and the charge is still posted.
+    <Fact>
+    Public Sub CreditCardChargeWithASkippedBlankAmountLastRow()
+        Using run As New ProgramRun
+            run.Seed(Realm, {}, {}, {"Flour Mill Supply"}, {"Visa Card"})
+            run.Import("chkCreditCard=True|optCreditCardChg=True|cboAccnt3Default=Visa Card|lstOptSettings[Skip rows with Blank Amts]=True|" & Mapped, Header,
+                       "Flour Mill Supply,01/21/2026,CC-1,Office Expenses,42.00,Toner",
+                       "Flour Mill Supply,01/21/2026,CC-1,Office Expenses,,Note")
+            Dim cc = run.Entities(Realm, "Purchase")
+            Assert.Equal({"CC-1 2026-01-21 Flour Mill Supply 42 CreditCard Visa Card "}, cc.Select(AddressOf Card))
+            Assert.Equal({"Office Expenses  42 Toner"}, Lines(cc(0)))
+        End Using
+    End Sub
+
     'Credit card credits: a negative amount makes a credit (Credit set), a positive one a charge.
     <Fact>
     Public Sub CreditCardCreditsByTheSignOfTheAmount()
