@@ -179,6 +179,19 @@ Public Class SalesImportTests
         End Using
     End Sub
 
+    'With "Skip rows with Blank Amts" the last row of an invoice, with no price and amount, is skipped, and the invoice is
+    'still posted on its own.
+    <Fact>
+    Public Sub SkippedBlankAmountLastRowStillEndsTheInvoice()
+        Using run As New ProgramRun
+            run.Seed(Realm, {"Alder Street Cafe"}, {"Delivery Fee"}, {})
+            run.Import("optInvoice=True|lstOptSettings[Skip rows with Blank Amts]=True|" & Mapped, Header,
+                   "Alder Street Cafe,12/01/2026,1001,Delivery Fee,2,10.50,21.00", "Alder Street Cafe,12/01/2026,1001,Delivery Fee,1,,",
+                   "Alder Street Cafe,12/02/2026,1002,Delivery Fee,1,5,5")
+            Assert.Equal({"1001 2026-12-01 Alder Street Cafe 21", "1002 2026-12-02 Alder Street Cafe 5"}, run.Entities(Realm, "Invoice").Select(AddressOf Head))
+        End Using
+    End Sub
+
     'The trial reads rows up to row 200 (row by row, with consolidated input off): the rest of a 205-row invoice is left,
     'and the open invoice is posted once.
     <Fact>
