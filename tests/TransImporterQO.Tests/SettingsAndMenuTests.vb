@@ -233,6 +233,29 @@ Public Class SettingsAndMenuTests
         End Using
     End Sub
 
+    'E7: the tray icon opened back to the window, then Run in Background turned off and on again (a new tray menu, its
+    'icon in the tray's next place): the new menu's Quit still ends the program.
+    <Fact>
+    Public Sub TrayMenuBuiltAgainStillEndsTheProgram()
+        Using run As New ProgramRun, tray = Process.Start(New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SysTray.exe")) With {.UseShellExecute = False})
+            Try
+                run.StartAndConnect()
+                run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
+                Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^System Tray$"" mousemove --window %1 8 8 click 3"))
+                Threading.Thread.Sleep(1000)
+                Assert.True(ProgramRun.Xdo("mousemove_relative 50 12 click 1"))
+                run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
+                run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
+                Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^System Tray$"" mousemove --window %1 36 8 click 3"))
+                Threading.Thread.Sleep(1000)
+                Assert.True(ProgramRun.Xdo("mousemove_relative 50 63 click 1"))
+                run.EndWith(Nothing, 10)
+            Finally
+                tray.Kill()
+            End Try
+        End Using
+    End Sub
+
     'E5: the FTP settings entered (password kept encoded) are saved; FTP Download and Import fetches the files of the
     'FTP folder into the data folder, imports them and renames them on the server.
     <Fact>
