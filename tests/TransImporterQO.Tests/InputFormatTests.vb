@@ -76,7 +76,7 @@ Public Class InputFormatTests
     End Sub
 
     'C3 the workbook's sheets listed and the second one picked; its title row, header row 2 and the hidden row are
-    'passed over (start row 3, Skip Hidden Rows); C2 the sheet previewed.
+    'passed over (start row 3, Skip Hidden Rows); C2 the sheet previewed, after the one-column first sheet.
     <Fact>
     Public Sub XlsxSheetListedPickedPreviewedAndImported()
         Using run As New ProgramRun
@@ -87,12 +87,19 @@ Public Class InputFormatTests
             run.StartAndConnect()
             run.Click(ProgramRun.MainWindow, 10, 62, 217)
             run.Click("^Open File to get Sheets Names$")
+            run.Click(ProgramRun.MainWindow, 10, 257, 48)
+            run.Click("^Preview Selected File")
+            Assert.True(ProgramRun.Until(Function() run.Log().Contains("DO previouw 2 Get File and Disp Exit True"), 20), "the one-column sheet was not previewed")
+            run.Click("^Return$")
+            run.Click(ProgramRun.MainWindow, 10, 60, 48)
             run.Click(ProgramRun.MainWindow, 10, 380, 376)
             run.Click(ProgramRun.MainWindow, 10, 252, 423)
             run.Click(ProgramRun.MainWindow, 10, 257, 48)
             run.Click("^Preview Selected File")
             Assert.True(run.WaitWindow("^Opening File .*Sample_inv.xlsx with Excel$", 20))
             Assert.Contains("DO previouw 2 Get File and Disp Exit True", run.Log())
+            Assert.True(ProgramRun.Until(Function() Regex.Matches(run.Log(), "Get File and Disp Exit True").Count = 2, 20), "the second sheet was not previewed")
+            Assert.DoesNotContain("Get File and Disp Err", run.Log())
             run.Click("^Return$")
             Import(run, "Sample_inv.xlsx", "Invoices")
             Assert.Equal(Expected, Invoices(run))
