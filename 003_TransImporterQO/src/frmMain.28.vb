@@ -283,10 +283,10 @@ Partial Friend Class frmMain
                 End If
             End If
 
-            ' A row is blank if it is under 5 characters or starts with 5 delimiters, as an
-            ' all-empty tab row does. Blank rows are counted consecutively, and any non-blank row
+            ' A row is blank if it is under 5 characters or starts with 5 tabs, as an
+            ' all-empty row joined with tabs does. Blank rows are counted consecutively, and any non-blank row
             ' resets the count.
-            If Len(x) < 5 OrElse Strings.Left(x, 5) = New String(CChar(TheDlm), 5) Then
+            If Len(x) < 5 OrElse Strings.Left(x, 5) = New String(CChar(vbTab), 5) Then
                 bRows += 1
                 ' Exceeding txtMaxBlankRows blanks in a row ends the import rather than skipping
                 ' on.
