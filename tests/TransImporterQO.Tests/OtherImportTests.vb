@@ -26,6 +26,16 @@ Public Class OtherImportTests
         End Using
     End Sub
 
+    'An empty line between the entries of the text file does not end the import: the entry after it is posted too.
+    <Fact>
+    Public Sub JournalEntryAfterAnEmptyLineIsPosted()
+        Using run As New ProgramRun
+            run.Import(JE, JEHeader, "12/01/2026,J1,Checking,100.00,", "12/01/2026,J1,Sales of Product Income,,100.00", "",
+                       "12/02/2026,J2,Office Expenses,40.00,", "12/02/2026,J2,Checking,,40.00")
+            Assert.Equal({"J1", "J2"}, run.Entities(Realm, "JournalEntry").Select(Function(j) j.<DocNumber>.Value))
+        End Using
+    End Sub
+
     'Test mode (Order Stepping) asks after each entry: Yes goes on, Cancel ends the import (the entry just sent stays);
     'the results window (the QuickBooks picture of the main window) lists what was counted.
     <Fact>
