@@ -211,6 +211,17 @@ Public Class SettingsAndMenuTests
         End Using
     End Sub
 
+    'E4: renamed with the date and time once imported, the file keeps one extension: in.csv becomes in_<date time>.csv.
+    <Fact>
+    Public Sub ImportedFileRenamedWithTheDateKeepsOneExtension()
+        Using run As New ProgramRun
+            run.Import(Invoices & "|optDispRenameFile=True", Header, "Alder Street Cafe,12/01/2026,3001,Delivery Fee,2,10.50,21.00")
+            Assert.Equal({"3001"}, DocNumbers(run))
+            Assert.Single(Directory.GetFiles(run.WorkDir, "in_*.csv"))
+            Assert.Empty(Directory.GetFiles(run.WorkDir, "in.csv*"))
+        End Using
+    End Sub
+
     'E7, D2: kept in the background (Run in Background), the tray icon's menu items Save/Close (which saves the
     'settings) and Quit (which does not) end the program, its icon with it, within 10 s of the OK box (the display's
     'system tray is the SysTray stand-in).
