@@ -90,6 +90,16 @@ Public Class SalesImportTests
         End Using
     End Sub
 
+    'A column rule after a colon: ParseMulti(sep,n,dlm,field) takes segment n of the cell (here the fifth), then its field.
+    <Fact>
+    Public Sub ColumnRuleTakesTheFifthSegment()
+        Using run As New ProgramRun
+            run.Import("optInvoice=True|cboCol(7)=H:ParseMulti(-,5,/,1)|" & Mapped, Header & ",Note",
+                   "Alder Street Cafe,12/01/2026,1001,Delivery Fee,2,10.50,21.00,Route-North-Van-Shelf-B2/Front")
+            Assert.Equal("B2", run.Entities(Realm, "Invoice").Single().<Line>.<Line>.First().<Description>.Value)
+        End Using
+    End Sub
+
     'Invoice + Payment pays each invoice as it is added (Paid column H); Receive Payment then pays what is left by its
     'invoice number (Paying # column D).
     <Fact>
