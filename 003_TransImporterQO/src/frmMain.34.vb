@@ -8,7 +8,7 @@ Partial Friend Class frmMain
     ''' Handles one sheet row (CommonM.Flds) as one or more sales lines, then checks it against the
     ''' next row (nxtFlds) to decide whether to post the pending transaction. Returns True on normal
     ''' completion, including after a caught exception. Returns False on any GoTo L5 path, except
-    ''' the early True exits after the blank-amount skip and when no header object exists.
+    ''' the early True exit when no header object exists.
     ''' pOutReason is cleared on entry and holds the last message.
     ''' </summary>
     Private Function DoSalesTrans(Optional ByRef pOutReason As String = "") As Boolean
@@ -194,9 +194,9 @@ L0:
                             If IsNumeric(txtHorizontalMax.Text) Then myHorizontalMax = Val(txtHorizontalMax.Text) - 1
                         End If
 
-                        ' Blank, non-numeric and "1" all end up as 0 here and mean no limit
-                        ' (9999). "0" or less becomes -1, then 0, so only group 0 runs.
-                        If myHorizontalMax = 0 Then myHorizontalMax = 9999
+                        ' A blank, non-numeric or 0 max means no limit (9999). A negative max
+                        ' becomes 0, so only group 0 runs.
+                        If Val(txtHorizontalMax.Text) = 0 Then myHorizontalMax = 9999
                         If myHorizontalMax < 0 Then myHorizontalMax = 0
 
                         ' Row-level class: optional replace table first, then the fully qualified
@@ -490,13 +490,12 @@ L1:
 
                             If qbCommonQBOV3.LineAmtStr <> "" Then qbCommonQBOV3.LineAmtStr = CommonM.FixAmt(qbCommonQBOV3.LineAmtStr, False, True)
 
-                            ' Option 29 with blank amount and price ends the row with True
-                            ' straight to L5, so DoSpecials and the break test do not run for this
-                            ' row.
+                            ' Option 29 with blank amount and price skips the line through L4,
+                            ' so the break test still runs for this row.
                             If lstOptSettings.GetItemChecked(29) = True AndAlso qbCommonQBOV3.LineAmtStr = "" AndAlso qbCommonQBOV3.PriceStr = "" Then
                                 CommonM.fnDebug("Do Sales Trans - Skipping blank amt " & CommonM.InCntWorkingOn, 5, False, True, True)
                                 DoSalesTrans = True
-                                GoTo L5
+                                GoTo L4
                             End If
 
                             ' Same skip rules as above, now applied with the price and amount just
@@ -1325,6 +1324,7 @@ L4:
                             DoingTrnsSave = aTransImporterM.DoingTrns
                             aTransImporterM.DoingTrns = "GENERAL JOURNAL"
                             For Each qbCommonQBOV3.JournalEntryAdd In qbCommonQBOV3.JournalEntryAddsPostNormalLO
+                                aTransImporterM.DoingTrns = "GENERAL JOURNAL"
 
                                 CommonM.B = qbCommonQBOV3.qbDoRequest("Sales Item JEs", False, Nothing, Nothing, False, True,
                                     Nothing, False, False, False, "", sx, "", True, "", JournalEntryRetTmp, qbCommonQBOV3.JournalEntryAdd.Line.ToList(), qbCommonQBOV3.JournalEntryAdd, "")
@@ -1341,6 +1341,7 @@ L4:
                                     iJECnt = iJECnt + 1
                                 End If
                             Next
+                            aTransImporterM.DoingTrns = DoingTrnsSave
                             ' The queue is cleared whether or not each entry posted, so failed
                             ' entries are not retried.
                             qbCommonQBOV3.JournalEntryAddsPostNormalLO.Clear()

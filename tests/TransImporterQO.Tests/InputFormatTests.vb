@@ -76,7 +76,7 @@ Public Class InputFormatTests
     End Sub
 
     'C3 the workbook's sheets listed and the second one picked; its title row, header row 2 and the hidden row are
-    'passed over (start row 3, Skip Hidden Rows); C2 the sheet previewed.
+    'passed over (start row 3, Skip Hidden Rows); C2 the sheet previewed, after the one-column first sheet.
     <Fact>
     Public Sub XlsxSheetListedPickedPreviewedAndImported()
         Using run As New ProgramRun
@@ -87,12 +87,19 @@ Public Class InputFormatTests
             run.StartAndConnect()
             run.Click(ProgramRun.MainWindow, 10, 62, 217)
             run.Click("^Open File to get Sheets Names$")
+            run.Click(ProgramRun.MainWindow, 10, 257, 48)
+            run.Click("^Preview Selected File")
+            Assert.True(ProgramRun.Until(Function() run.Log().Contains("DO previouw 2 Get File and Disp Exit True"), 20), "the one-column sheet was not previewed")
+            run.Click("^Return$")
+            run.Click(ProgramRun.MainWindow, 10, 60, 48)
             run.Click(ProgramRun.MainWindow, 10, 380, 376)
             run.Click(ProgramRun.MainWindow, 10, 252, 423)
             run.Click(ProgramRun.MainWindow, 10, 257, 48)
             run.Click("^Preview Selected File")
             Assert.True(run.WaitWindow("^Opening File .*Sample_inv.xlsx with Excel$", 20))
             Assert.Contains("DO previouw 2 Get File and Disp Exit True", run.Log())
+            Assert.True(ProgramRun.Until(Function() Regex.Matches(run.Log(), "Get File and Disp Exit True").Count = 2, 20), "the second sheet was not previewed")
+            Assert.DoesNotContain("Get File and Disp Err", run.Log())
             run.Click("^Return$")
             Import(run, "Sample_inv.xlsx", "Invoices")
             Assert.Equal(Expected, Invoices(run))
@@ -143,8 +150,12 @@ Public Class InputFormatTests
 
     'Uses Column Heading Row and Map File (chks(0)): the map's program names bound to the file's own headings, which come
     'in another order; the drop-downs are set from the map. The ref nos (7721, 7722) are not the company's next numbers.
-    <Fact>
-    Public Sub HeadingMapFileBindsTheFileHeadings()
+    'Also a map whose first line ends with its delimiter (DLM=|), and one with a setting left blank.
+    <Theory>
+    <InlineData(vbTab, "", "")>
+    <InlineData("|", "|DLM=|", "")>
+    <InlineData(vbTab, "", "MaxBlankRows=")>
+    Public Sub HeadingMapFileBindsTheFileHeadings(dlm As String, firstLineEnd As String, settingLine As String)
         Using run As New ProgramRun
             run.Seed(Realm, {}, {"Delivery Fee", "Window Cleaning"}, {})
             Dim order = {6, 2, 0, 3, 4, 5, 1}
@@ -153,8 +164,8 @@ Public Class InputFormatTests
             rows(0)(2) = "7721"
             rows(1)(2) = "7722"
             run.WriteInput("chkNormalMode=False|chks(0)=True", "Sample_map.csv", {headings}.Concat(rows).Select(Function(r) CsvLine(order.Select(Function(i) r(i)).ToArray())).ToArray())
-            File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Program name" & vbTab & "File heading"}.Concat(
-                {"Name", "Date", "Ref#", "Item Name", "Quantity", "Price", "Desc"}.Select(Function(p, i) p & vbTab & headings(i))))
+            File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Program name" & dlm & "File heading" & firstLineEnd, settingLine}.Concat(
+                {"Name", "Date", "Ref#", "Item Name", "Quantity", "Price", "Desc"}.Select(Function(p, i) p & dlm & headings(i))))
             run.StartAndConnect()
             run.Click(ProgramRun.MainWindow, 10, 62, 217)
             Import(run, "Sample_map.csv")

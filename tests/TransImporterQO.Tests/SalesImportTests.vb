@@ -90,6 +90,16 @@ Public Class SalesImportTests
         End Using
     End Sub
 
+    'A column rule after a colon: ParseMulti(sep,n,dlm,field) takes segment n of the cell (here the fifth), then its field.
+    <Fact>
+    Public Sub ColumnRuleTakesTheFifthSegment()
+        Using run As New ProgramRun
+            run.Import("optInvoice=True|cboCol(7)=H:ParseMulti(-,5,/,1)|" & Mapped, Header & ",Note",
+                   "Alder Street Cafe,12/01/2026,1001,Delivery Fee,2,10.50,21.00,Route-North-Van-Shelf-B2/Front")
+            Assert.Equal("B2", run.Entities(Realm, "Invoice").Single().<Line>.<Line>.First().<Description>.Value)
+        End Using
+    End Sub
+
     'Invoice + Payment pays each invoice as it is added (Paid column H); Receive Payment then pays what is left by its
     'invoice number (Paying # column D).
     <Fact>
@@ -176,6 +186,19 @@ Public Class SalesImportTests
             Assert.Equal({"Alder Street Cafe"}, run.Entities(Realm, "Customer").Select(Function(c) c.<DisplayName>.Value))
             Assert.Contains("ERROR" & vbTab & "3" & vbTab & "Zed Missing" & vbTab & "1002" & vbTab & "Customer Zed Missing not found in QuickBooks", run.Logged())
             Assert.Contains("Transactions added=1, Customers Added=0, Customers Changed=0, Items Added=0, Items Changed=0, Vendors Added=0, Vendors Changed=0, Classes Added=0, Accounts Added=0, Errs=1, ", run.Logged())
+        End Using
+    End Sub
+
+    'With "Skip rows with Blank Amts" the last row of an invoice, with no price and amount, is skipped, and the invoice is
+    'still posted on its own.
+    <Fact>
+    Public Sub SkippedBlankAmountLastRowStillEndsTheInvoice()
+        Using run As New ProgramRun
+            run.Seed(Realm, {"Alder Street Cafe"}, {"Delivery Fee"}, {})
+            run.Import("optInvoice=True|lstOptSettings[Skip rows with Blank Amts]=True|" & Mapped, Header,
+                   "Alder Street Cafe,12/01/2026,1001,Delivery Fee,2,10.50,21.00", "Alder Street Cafe,12/01/2026,1001,Delivery Fee,1,,",
+                   "Alder Street Cafe,12/02/2026,1002,Delivery Fee,1,5,5")
+            Assert.Equal({"1001 2026-12-01 Alder Street Cafe 21", "1002 2026-12-02 Alder Street Cafe 5"}, run.Entities(Realm, "Invoice").Select(AddressOf Head))
         End Using
     End Sub
 

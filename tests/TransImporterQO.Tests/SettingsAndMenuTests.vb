@@ -211,6 +211,17 @@ Public Class SettingsAndMenuTests
         End Using
     End Sub
 
+    'E4: renamed with the date and time once imported, the file keeps one extension: in.csv becomes in_<date time>.csv.
+    <Fact>
+    Public Sub ImportedFileRenamedWithTheDateKeepsOneExtension()
+        Using run As New ProgramRun
+            run.Import(Invoices & "|optDispRenameFile=True", Header, "Alder Street Cafe,12/01/2026,3001,Delivery Fee,2,10.50,21.00")
+            Assert.Equal({"3001"}, DocNumbers(run))
+            Assert.Single(Directory.GetFiles(run.WorkDir, "in_*.csv"))
+            Assert.Empty(Directory.GetFiles(run.WorkDir, "in.csv*"))
+        End Using
+    End Sub
+
     'E7, D2: kept in the background (Run in Background), the tray icon's menu items Save/Close (which saves the
     'settings) and Quit (which does not) end the program, its icon with it, within 10 s of the OK box (the display's
     'system tray is the SysTray stand-in).
@@ -227,6 +238,29 @@ Public Class SettingsAndMenuTests
                 Assert.True(ProgramRun.Xdo("mousemove_relative 50 " & itemY & " click 1"))
                 run.EndWith(Nothing, 10)
                 Assert.Equal(saves, File.Exists(Path.Combine(run.WorkDir, "TransImporterQO.ini")) AndAlso Ini(run).Contains("chkSysTray=True"))
+            Finally
+                tray.Kill()
+            End Try
+        End Using
+    End Sub
+
+    'E7: the tray icon opened back to the window, then Run in Background turned off and on again (a new tray menu, its
+    'icon in the tray's next place): the new menu's Quit still ends the program.
+    <Fact>
+    Public Sub TrayMenuBuiltAgainStillEndsTheProgram()
+        Using run As New ProgramRun, tray = Process.Start(New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SysTray.exe")) With {.UseShellExecute = False})
+            Try
+                run.StartAndConnect()
+                run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
+                Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^System Tray$"" mousemove --window %1 8 8 click 3"))
+                Threading.Thread.Sleep(1000)
+                Assert.True(ProgramRun.Xdo("mousemove_relative 50 12 click 1"))
+                run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
+                run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
+                Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^System Tray$"" mousemove --window %1 36 8 click 3"))
+                Threading.Thread.Sleep(1000)
+                Assert.True(ProgramRun.Xdo("mousemove_relative 50 63 click 1"))
+                run.EndWith(Nothing, 10)
             Finally
                 tray.Kill()
             End Try
