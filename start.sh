@@ -10,7 +10,7 @@ run=${RUN_DIR:-$root/run}
 prog=$run/ProgramFiles/LorveTor/TransImporterQO
 build() { dotnet build "$1" -o "$2" -nologo -v:q -clp:ErrorsOnly >&2; }
 if [ -z "${NO_BUILD:-}" ]; then
-  build "$root/003_TransImporterQO/src/TransImporterQO.vbproj" "$prog"
+  build "$root/TransImporterQO/src/TransImporterQO.vbproj" "$prog"
   build "$root/stubs/SignInRelay/SignInRelay.vbproj" "$run/SignInRelay"
   build "$root/stubs/Browser/Browser.vbproj" "$run/Browser"
 fi
