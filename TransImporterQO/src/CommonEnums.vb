@@ -4,13 +4,13 @@
 ''' <summary>fnDebug level (5, as every other call) and the DoErrors terminate-on answer (vbNo).</summary>
 Public Enum msgSeverity As Short
     reg = 5
-    crit = 7
+    crit = vbNo
 End Enum
 
 ''' <summary>The pTermOn answer of DoErrors calls: No (7) terminates, as in all other callers.</summary>
 Public Enum enErrType As Short
-    NotSetDefault = 7
-    QBWCErr = 7
+    NotSetDefault = vbNo
+    QBWCErr = vbNo
 End Enum
 
 ''' <summary>TheCountsAR slots counted by AddModTheVendor: 11 vendors added, 12 vendors changed.</summary>
@@ -24,41 +24,41 @@ End Enum
 ''' colCustField5 is -1, which GetIfThereEither reads as "".
 ''' </summary>
 Public Enum ColHeadNameEnum
-    colVendorName = 17
-    colAddress1 = 19
-    colCity = 23
-    colState = 24
-    colZip = 25
-    colCountry = 26
-    colTerms = 41
-    colNote = 44
-    colPayMeth = 69
-    colEMail = 74
-    colFax = 75
-    colPhone1 = 76
-    colPhone2 = 77
-    colCrLimit = 85
-    colTaxID = 87
+    colVendorName = cboColsNameEn
+    colAddress1 = cboColsBAddr1En
+    colCity = cboColsBCityEn
+    colState = cboColsBStateEn
+    colZip = cboColsBPostalCodeEn
+    colCountry = cboColsBCountryEn
+    colTerms = cboColsTermsEn
+    colNote = cboColsMemoOnStatementEn
+    colPayMeth = cboColsPaymentMethodEn
+    colEMail = cboColsEmailEn
+    colFax = cboColsFaxEn
+    colPhone1 = cboColsPhone1En
+    colPhone2 = cboColsPhone2En
+    colCrLimit = cboColsLimitEn
+    colTaxID = cboColsResaleNoEn
     colCustField1 = 146
     colCustField2 = 147
     colCustField3 = 148
-    colBusContact = 152
+    colBusContact = cboColsContact1En
     colCustField5 = -1
 End Enum
 
 ''' <summary>cboCol columns of a transaction row: Name, Date, Ref No and Line Amount.</summary>
 Public Enum ColName
-    Name = 17
-    DateT = 35
-    RefNo = 36
-    Amount = 52
+    Name = cboColsNameEn
+    DateT = cboColsTrnsDateEn
+    RefNo = cboColsRefNoEn
+    Amount = cboColsLineAmtEn
 End Enum
 
 ''' <summary>cboCol columns of a payment row: message/memo, deposit-to account, credit amount.</summary>
 Public Enum fncolumn
-    Memo = 63
-    CreditMemoAMT = 100
-    DepositTo = 116
+    Memo = cboColsMsgMemoEn
+    CreditMemoAMT = cboColsPaymentCreditAmtEn
+    DepositTo = cboColsAccntDepositToEn
 End Enum
 
 ''' <summary>lstOptSettings items that skip time-tracking rows.</summary>
