@@ -251,7 +251,7 @@ ReadIniOpen1:
                 hits = hits
             End If
             If MyTesting Then
-                If FormMain.cboCol(63).Size.Width <> 375 Then
+                If FormMain.cboCol(cboColsMsgMemoEn).Size.Width <> 375 Then
                     hits = hits
 
                 End If

@@ -312,9 +312,9 @@ L0:
 
             Dim RPt As String, NPNo As String, NINo As String
 
-            GetIfThereEither(RPt, 17, False, Nothing, pOutNxtFlds, False, False, "", 0, True, NdxP, "", "")
-            GetIfThereEither(NPNo, 36, False, Nothing, pOutNxtFlds, False, False, "", 0, True, Ndx, "", "")
-            GetIfThereEither(NINo, 35, False, Nothing, pOutNxtFlds, False, False, "", 0, True, NdxI, "", "")
+            GetIfThereEither(RPt, cboColsNameEn, False, Nothing, pOutNxtFlds, False, False, "", 0, True, NdxP, "", "")
+            GetIfThereEither(NPNo, cboColsRefNoEn, False, Nothing, pOutNxtFlds, False, False, "", 0, True, Ndx, "", "")
+            GetIfThereEither(NINo, cboColsTrnsDateEn, False, Nothing, pOutNxtFlds, False, False, "", 0, True, NdxI, "", "")
 
             If RPt = "" And NPNo = "" And NINo = "" Then
                 For Ndx = 0 To UBound(Flds) - 1

@@ -28,7 +28,7 @@ Module _000WorkingOn
         ' Overwrites the shared module list on every call.
         MemoOnStatementLO = StringIntoListOf(TentativeKeys, pSep)
         For i = 0 To MemoOnStatementLO.Count - 1
-            Call GetIfThereEither(lsIndividualEvaluation, 63, False, Nothing, Nothing, False, False, "", 0, True, -4, MemoOnStatementLO.Item(i), "")
+            Call GetIfThereEither(lsIndividualEvaluation, cboColsMsgMemoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, MemoOnStatementLO.Item(i), "")
             ' Values are concatenated with no separator between them.
             lsComposite = lsComposite & lsIndividualEvaluation
         Next

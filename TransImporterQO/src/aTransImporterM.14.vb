@@ -82,7 +82,7 @@ Partial Module aTransImporterM
                 Else
                     ' The expense account comes from lookup column 49. It is used only when no
                     ' item is given.
-                    Call GetIfThereEither(ExpenseAccountName, 49, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    Call GetIfThereEither(ExpenseAccountName, cboColsAccnt1En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                     ' Lookup-replace option 3 enables name replacement for expense accounts. Each
                     ' actual change is logged before it is used.
                     If FormSettings.lstOptLookupRep.GetItemChecked(3) Then
@@ -239,7 +239,7 @@ DoneWith:
         pOutItExists = False
         pOutIsAutoInc = False
         ' The reference number from lookup column 36 is the default. It can be overridden below.
-        Call GetIfThereEither(GetRefNo, 36, False, Nothing, Nothing, False, pOutItExists, "", 0, True, -4, "", pOutReason)
+        Call GetIfThereEither(GetRefNo, cboColsRefNoEn, False, Nothing, Nothing, False, pOutItExists, "", 0, True, -4, "", pOutReason)
 
         ' Numbered references apply only from edition 7. The box for the current transaction type
         ' must also hold a value.

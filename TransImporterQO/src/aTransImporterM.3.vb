@@ -19,13 +19,13 @@ Partial Module aTransImporterM
         ' Cleared first so a previous row's deposit account never carries over; column 116 is
         ' tried, then the form default.
         AccntDepositTo = ""
-        If AccntDepositTo = "" Then GetIfThereEither(AccntDepositTo, 116, False, Nothing, Nothing, False, B, "Receive Payment Acct", 0, True, -4, "", "")
+        If AccntDepositTo = "" Then GetIfThereEither(AccntDepositTo, cboColsAccntDepositToEn, False, Nothing, Nothing, False, B, "Receive Payment Acct", 0, True, -4, "", "")
         If AccntDepositTo = "" Then AccntDepositTo = FormMain.cboAccnt3Default.Text
         AccntDepositTo = B4DLM(AccntDepositTo, "", "", Nothing)
 
 
         ' Not cleared here, so a value already held is kept and column 56 is read only when empty.
-        If UsePaymentARAccnt = "" Then GetIfThereEither(UsePaymentARAccnt, 56, False, Nothing, Nothing, False, B, "Accounts Receivable Acct", 0, True, -4, "", "")
+        If UsePaymentARAccnt = "" Then GetIfThereEither(UsePaymentARAccnt, cboColsAccntTransEn, False, Nothing, Nothing, False, B, "Accounts Receivable Acct", 0, True, -4, "", "")
 
 
         Accnt3 = ""
@@ -33,7 +33,7 @@ Partial Module aTransImporterM
         ' the deposit account, then the form default.
         If Accnt3 = "" Then
             If FormMain.Chks(13).Checked Then
-                GetIfThereEither(Accnt3, 56, False, Nothing, HdrRowFlds, False, False, "Receive Payment Acct 2", 0, True, -4, "", "")
+                GetIfThereEither(Accnt3, cboColsAccntTransEn, False, Nothing, HdrRowFlds, False, False, "Receive Payment Acct 2", 0, True, -4, "", "")
                 Accnt3 = FixAccnt(Accnt3, V, V2, "Num", "")
             Else
                 Accnt3 = "Undeposited Funds"
@@ -56,7 +56,7 @@ Partial Module aTransImporterM
         If AccntDepositTo = "" Then AccntDepositTo = Accnt3
 
         If LineAmtStr = "" AndAlso LineAmountDbl = Nothing Then
-            GetIfThereEither(LineAmtStr, 54, False, Nothing, Nothing, False, B2, "", 0, True, -4, "", "")
+            GetIfThereEither(LineAmtStr, cboColsPaymentAmtEn, False, Nothing, Nothing, False, B2, "", 0, True, -4, "", "")
             If LineAmountStr <> "" Then
                 LineAmountDbl = FixAmt(LineAmtStr, False, True)
             End If
@@ -65,11 +65,11 @@ Partial Module aTransImporterM
         If ChksARs(7).Checked Then Lp = Replace(Lp, ",", "")
 
 
-        GetIfThereEither(Lo, 52, False, Nothing, Nothing, False, False, "Validity Check Option", 0, True, -4, "", "")
+        GetIfThereEither(Lo, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "Validity Check Option", 0, True, -4, "", "")
 
 
         If Lo = "" Then
-            GetIfThereEither(Lo, 54, False, Nothing, Nothing, False, False, "Memo", 0, True, -4, "", "")
+            GetIfThereEither(Lo, cboColsPaymentAmtEn, False, Nothing, Nothing, False, False, "Memo", 0, True, -4, "", "")
         End If
 
         Lp = ""

@@ -56,7 +56,7 @@ Partial Module aTransImporterM
             ' For thisPV 7 and above, with no memo and nothing in cboCol(63), Desc becomes the
             ' memo.
             If thisPV >= 7 Then
-                If PayMemo = "" AndAlso FormMain.cboCol(63).Text = "" Then
+                If PayMemo = "" AndAlso FormMain.cboCol(cboColsMsgMemoEn).Text = "" Then
                     PayMemo = Desc
                 End If
             End If

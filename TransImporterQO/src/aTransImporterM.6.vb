@@ -94,7 +94,7 @@ Partial Module aTransImporterM
             LineMemoStr = Memo
             If thisPV >= 7 Then
                 If LineMemoStr = "" Then
-                    If FormMain.cboCol(44).Text = "" Then
+                    If FormMain.cboCol(cboColsMemoOnStatementEn).Text = "" Then
                         LineMemoStr = Desc
                     End If
                 End If

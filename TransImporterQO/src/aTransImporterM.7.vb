@@ -207,7 +207,7 @@ Err_Renamed:
                 WhereAT = "DRP, wwww "
                 If FormMain.chkPaymentPostInvoice.Checked = True Then
                     ' An empty ExistingId after this lookup stops the row with False.
-                    Call GetIfThereEither(ExistingId, 36, False, Nothing, Nothing, False, B, "", 0, True, -4, "", ExistingSyncToken)
+                    Call GetIfThereEither(ExistingId, cboColsRefNoEn, False, Nothing, Nothing, False, B, "", 0, True, -4, "", ExistingSyncToken)
                     If ExistingId = "" Then
                         pOutReason = "Receive Payment does not have a reference number" & " invoice amt(" & pAmt & ") name=" & TheName & " row=" & CStr(ExcelStuffM.Row)
                         Call ErrorHandling.DoErrorsNoReturnCancelStop(pOutReason, "ERROR" & vbTab & CStr(ExcelStuffM.Row) & vbTab & TheName & vbTab & vbTab & pOutReason _

@@ -199,7 +199,7 @@ ErrorHandler:
         ' is also empty.
         If thisPV >= 7 Then
             If InpMemo = "" Then
-                If frmMain.cboCol(44).Text = "" Then
+                If frmMain.cboCol(cboColsMemoOnStatementEn).Text = "" Then
                     InpMemo = qbCommonQBOV3.Desc
                 End If
             End If

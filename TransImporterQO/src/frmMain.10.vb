@@ -280,7 +280,7 @@ SkipOrderExistsTest:
 
         GetAsPrintCheckedFromFileData = lstOptSettings.GetItemChecked(16)
 
-        GetIfThereEither(s, 72, True)
+        GetIfThereEither(s, cboColsSetToPrintEn, True)
 
         If s <> "" Then
 
@@ -299,7 +299,7 @@ SkipOrderExistsTest:
 
         GetAsEmailedCheckedFromFileData = lstOptSettings.GetItemChecked(17)
 
-        GetIfThereEither(s, 73, True)
+        GetIfThereEither(s, cboColsSetToEmailEn, True)
 
         If s <> "" Then
 
@@ -329,7 +329,7 @@ SkipOrderExistsTest:
 
         Dim UseTaxItemFrmFlFld As String = ""
 
-        GetIfThereEither(UseTaxCodeFrmFlFld, 65, , , , , B)
+        GetIfThereEither(UseTaxCodeFrmFlFld, cboColsTaxCodeOnTransEn, , , , , B)
 
         ' The global tax values are overwritten only when the field is present in the file.
         If B Then
@@ -337,7 +337,7 @@ SkipOrderExistsTest:
             UseTaxCode = UseTaxCodeFrmFlFld
         End If
 
-        GetIfThereEither(UseTaxItemFrmFlFld, 108, , , , , B2)
+        GetIfThereEither(UseTaxItemFrmFlFld, cboColsSalesTaxCodeOnItemEn, , , , , B2)
 
         If B2 Then
             CustTaxItemFromFile = UseTaxItemFrmFlFld
@@ -358,8 +358,8 @@ SkipOrderExistsTest:
         GetIfThereEither(HdrMemo, 44)
 
         ' These calls replace the memo and message read just above with comma-joined values.
-        HdrMemo = MemoLO2String(44, ",")
-        HdrMsg = MemoLO2String(63, ",")
+        HdrMemo = MemoLO2String(cboColsMemoOnStatementEn, ",")
+        HdrMsg = MemoLO2String(cboColsMsgMemoEn, ",")
 
         HdrMsg = ToSpecChars(HdrMsg)
         HdrMemo = ToSpecChars(HdrMemo)
@@ -376,7 +376,7 @@ SkipOrderExistsTest:
             ' The account is read from the file only when the caller did not pass one.
             If UseRcvblAccount = "" Then
                 If Chks(13).Checked = True Then
-                    GetIfThereEither(s, 56, , , HdrRowFlds)
+                    GetIfThereEither(s, cboColsAccntTransEn, , , HdrRowFlds)
                 Else
                     GetIfThereEither(s, 56)
 
@@ -390,7 +390,7 @@ SkipOrderExistsTest:
                 V2 = ""
 
                 If Chks(13).Checked = True Then
-                    GetIfThereEither(Accnt3, 56, , , HdrRowFlds)
+                    GetIfThereEither(Accnt3, cboColsAccntTransEn, , , HdrRowFlds)
 
                     Accnt3 = FixAccnt(Accnt3, V, V2, "Num", "")
 
@@ -500,7 +500,7 @@ SkipUseNdx:
                 GetIfThereEither(UseRcvblAccount2, 116)
 
                 If Chks(13).Checked = True Then
-                    GetIfThereEither(UseRcvblAccount2, 50, , , HdrRowFlds)
+                    GetIfThereEither(UseRcvblAccount2, cboColsAccnt2En, , , HdrRowFlds)
 
                 ElseIf UseRcvblAccount2 = "" Then
                     GetIfThereEither(UseRcvblAccount2, 50)

@@ -77,10 +77,10 @@ Partial Friend Class frmMain
 
 			CommonM.GetIfThereEither(qbCommonQBOV3.Terms, 41)
 
-			CommonM.GetIfThereEither(PrintFldStr, 72, True, , , , PrintFldFound)
+			CommonM.GetIfThereEither(PrintFldStr, cboColsSetToPrintEn, True, , , , PrintFldFound)
 
 			VendorMsg = txtVendorMsg.Text
-			CommonM.GetIfThereEither(VendorMsgOrig, 63, , , , , False)
+			CommonM.GetIfThereEither(VendorMsgOrig, cboColsMsgMemoEn, , , , , False)
 			If VendorMsgOrig <> "" Then
 				VendorMsg = VendorMsgOrig
 			End If
@@ -149,7 +149,7 @@ Partial Friend Class frmMain
 			' The option sets the default, and column 72 can only turn it on, when its first
 			' character is T, Y or 1; it can never turn it off.
 			ForceBillShipDates = lstOptSettings.GetItemChecked(16)
-			CommonM.GetIfThereEither(TmpVendStr, 72, True)
+			CommonM.GetIfThereEither(TmpVendStr, cboColsSetToPrintEn, True)
 			If TmpVendStr <> "" Then
 				TmpVendStr = Strings.Left(TmpVendStr, 1)
 				If TmpVendStr = "T" Or TmpVendStr = "Y" Or TmpVendStr = "1" Then
@@ -159,7 +159,7 @@ Partial Friend Class frmMain
 
 			' Same rule as above, using option 17 and column 73.
 			ForceShipDatesR = lstOptSettings.GetItemChecked(17)
-			CommonM.GetIfThereEither(TmpVendStr, 73, True)
+			CommonM.GetIfThereEither(TmpVendStr, cboColsSetToEmailEn, True)
 			If TmpVendStr <> "" Then
 				TmpVendStr = Strings.Left(TmpVendStr, 1)
 				If TmpVendStr = "T" OrElse TmpVendStr = "Y" OrElse TmpVendStr = "1" Then

@@ -147,7 +147,7 @@ L1:
         If MainComplete Then
             If chkTrnsTypeActive(Index).Checked Then
                 If cboTrnsTypeCol(Index).Text = "" Then
-                    If cboCol(51).Text <> "" Then
+                    If cboCol(cboColsTrnsTypeEn).Text <> "" Then
                         TrnsTypesFill(Index)
                     End If
                 End If
@@ -184,7 +184,7 @@ L1:
             If cboTrnsType(Index).Text = "" Then Exit Function
             MainComplete = False
             If txtTrnsType(Index).Text = "" Then txtTrnsType(Index).Text = cboTrnsType(Index).Text
-            If cboTrnsTypeCol(Index).Text = "" Then cboTrnsTypeCol(Index).SelectedIndex = cboCol(51).SelectedIndex
+            If cboTrnsTypeCol(Index).Text = "" Then cboTrnsTypeCol(Index).SelectedIndex = cboCol(cboColsTrnsTypeEn).SelectedIndex
             If cboTrnsTypeIF(Index).Text = "" Then cboTrnsTypeIF(Index).Text = "EQ"
             chkTrnsTypeActive(Index).Checked = True
             MainComplete = True

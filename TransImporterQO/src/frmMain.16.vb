@@ -376,8 +376,8 @@ XitPoint9:
         cmdTest.Enabled = False
         Stop
 
-        MemoLO2String(44, ",")
-        MemoLO2String(63, ",")
+        MemoLO2String(cboColsMemoOnStatementEn, ",")
+        MemoLO2String(cboColsMsgMemoEn, ",")
 
         cmdTest.Enabled = True
 

@@ -272,12 +272,12 @@ CloseUp:
             CommonM.Erd = Err.Description
             On Error GoTo ErrH
         End If
-        If CommonM.GetIfThereEither(y, 17, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") Then
+        If CommonM.GetIfThereEither(y, cboColsNameEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") Then
             i = i
         Else
             i = i
         End If
-        If CommonM.GetIfThereEither(y, 17, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") Then
+        If CommonM.GetIfThereEither(y, cboColsNameEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") Then
             i = i
         Else
             i = i

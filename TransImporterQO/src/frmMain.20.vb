@@ -489,7 +489,7 @@ PitExit: 'j 083115
                             ' I, N, A or G. With DoingQBOE every non-empty value becomes Service.
                             ' Any other letter prompts; only Cancel aborts, and otherwise the
                             ' combo keeps its previous type.
-                            GetIfThereEither(n, 132, False, FormMain.cboCol, Nothing, False, False, "", 0, True, -4, "", "")
+                            GetIfThereEither(n, cboColsSettingsItemTypeEn, False, FormMain.cboCol, Nothing, False, False, "", 0, True, -4, "", "")
                             '-------------------------------------------------- temp inv item type
                             If n <> "" Then ' rare
                                 s = UCase(Strings.Left(n, 1))
@@ -525,7 +525,7 @@ PitExit: 'j 083115
                         If TheName = "" And retB = 2 Then GoTo PrcssInpExitBadWReason
 
                         UseCustNm = TheName
-                        GetIfThereEither(TheDate, 35, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                        GetIfThereEither(TheDate, cboColsTrnsDateEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
                         ' Rows without a date in column 35 take the date picker value.
                         If TheDate = "" Then TheDate = dtpTrnsDate.Value
@@ -533,25 +533,25 @@ PitExit: 'j 083115
 
                         TheRefNo = GetRefNo(B, NewRefNoDidHere, pOutReason)
 
-                        GetIfThereEither(TheRefNo, 36, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") ' for new ref no
+                        GetIfThereEither(TheRefNo, cboColsRefNoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") ' for new ref no
 
                         TheRefNoRaw = TheRefNo ' used in purchase ??  011218
                         ' NxtRefNo and NxtTrnsDateRaw come from nxtFlds, the following row, not
                         ' the current one. When GetRefNo made a new number here, NxtRefNo is set
                         ' equal to TheRefNo.
-                        GetIfThereEither(NxtRefNo, 36, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "") ' for new ref no
+                        GetIfThereEither(NxtRefNo, cboColsRefNoEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "") ' for new ref no
 
                         If NewRefNoDidHere = True Then NxtRefNo = TheRefNo
 
-                        GetIfThereEither(TheAmt, 52, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-                        GetIfThereEither(TrnsDateRaw, 35, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                        GetIfThereEither(TheAmt, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                        GetIfThereEither(TrnsDateRaw, cboColsTrnsDateEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
                         ' Keeps only the part before the first space, dropping a trailing time:
                         ' 03/15/2021 10:30 gives 03/15/2021.
                         e = InStr(TrnsDateRaw, " ")
                         If e > 0 Then TrnsDateRaw = Trim(Strings.Left(TrnsDateRaw, e - 1))
 
-                        GetIfThereEither(NxtTrnsDateRaw, 35, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "") ' may have time at the end
+                        GetIfThereEither(NxtTrnsDateRaw, cboColsTrnsDateEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "") ' may have time at the end
 
                         e = InStr(NxtTrnsDateRaw, " ")
                         If e > 0 Then NxtTrnsDateRaw = Trim(Strings.Left(NxtTrnsDateRaw, e - 1))
@@ -562,9 +562,9 @@ PitExit: 'j 083115
                             ' Dynamic transaction types need thisPV 7 or more and a column mapped
                             ' in cboCol(51). A failure aborts only on retB = 2. On success with a
                             ' dynamic type, retB = 6 skips the row.
-                            n = cboCol(51).Text
+                            n = cboCol(cboColsTrnsTypeEn).Text
                             If thisPV >= 7 Then
-                                If cboCol(51).Text <> "" Then
+                                If cboCol(cboColsTrnsTypeEn).Text <> "" Then
                                     If SetDynamicStuff(True, True, DoingDynaTrns, pOutReason) = False Then
                                         e = e
                                         If retB <> 2 Then
@@ -863,8 +863,8 @@ VendorDone:
                             Else
                                 'add tax uses agency this program, not agency ref
                                 ' note that the dll returns the agency ref as agency not the agency ndx tihs program, which is what we need
-                                GetIfThereEither(CostStr, 52, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-                                GetIfThereEither(VendorName, 55, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                                GetIfThereEither(CostStr, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                                GetIfThereEither(VendorName, cboColsVendorEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
                                 If PreAddModTheTaxRate(n, CostStr, VendorName, pOutReason) = False Then
                                     WhereAT = "PI, Failure after pre add mod TaxRate "

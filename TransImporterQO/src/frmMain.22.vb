@@ -31,7 +31,7 @@ Partial Friend Class frmMain
         pOutReason = ""
         ShipMethod = "" '072014
         'see if uses shipmtd from file
-        If cboCol(37).Text <> "" Then GetIfThereEither(ShipMethod, 37, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") '031321
+        If cboCol(cboColsShipMethodEn).Text <> "" Then GetIfThereEither(ShipMethod, cboColsShipMethodEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") '031321
         If ShipMethod = "" Then ShipMethod = cboShipMethod.Text
 
         pThisName = ""
@@ -42,14 +42,14 @@ Partial Friend Class frmMain
         NxtBreakData = ""
 
         'changed really to def CNO
-        S = cboCol(17).Text '09/09/05
-        GetIfThereEither(pThisName, 17, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        S = cboCol(cboColsNameEn).Text '09/09/05
+        GetIfThereEither(pThisName, cboColsNameEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
         If txtPrefixNames.Text <> "" And pThisName <> "" Then
             pThisName = Replace(txtPrefixNames.Text, "~", " ") & pThisName
         End If
 
-        GetIfThereEither(pNxtName, 17, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(pNxtName, cboColsNameEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
 
         If txtPrefixNames.Text <> "" And pNxtName <> "" Then
             pNxtName = Replace(txtPrefixNames.Text, "~", " ") & pNxtName
@@ -69,9 +69,9 @@ Partial Friend Class frmMain
         ' function returns False.
         If sDateData = "" AndAlso retB = 2 Then GoTo ExitTrace
 
-        S = cboCol(35).Text 'TrnsDateFldInFile
-        If cboCol(35).Text <> "" Then
-            GetIfThereEither(sDateData, 35, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        S = cboCol(cboColsTrnsDateEn).Text 'TrnsDateFldInFile
+        If cboCol(cboColsTrnsDateEn).Text <> "" Then
+            GetIfThereEither(sDateData, cboColsTrnsDateEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
             If sDateData <> "" Then
                 sTrnsDate = aTransImporterM.QBFixDate(sDateData)
                 If sTrnsDate = "" Or Not IsDate(sTrnsDate) Then
@@ -93,7 +93,7 @@ Partial Friend Class frmMain
                 sTrnsDate = ""
             End If
 
-            GetIfThereEither(sDateData, 35, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(sDateData, cboColsTrnsDateEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
             If sDateData <> "" Then
                 sNxtTrnsDate = aTransImporterM.QBFixDate(sDateData)
                 If sNxtTrnsDate = "" Then
@@ -119,16 +119,16 @@ Partial Friend Class frmMain
         sRefNo = ""
         NxtRefNo = ""
 
-        If cboCol(36).Text <> "" Then
-            S = cboCol(36).Text
-            GetIfThereEither(sRefNo, 36, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-            GetIfThereEither(NxtRefNo, 36, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+        If cboCol(cboColsRefNoEn).Text <> "" Then
+            S = cboCol(cboColsRefNoEn).Text
+            GetIfThereEither(sRefNo, cboColsRefNoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(NxtRefNo, cboColsRefNoEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
         End If
 
-        If cboCol(67).Text <> "" Then
-            S = cboCol(67).Text
-            GetIfThereEither(ThisBreakData, 67, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-            GetIfThereEither(NxtBreakData, 67, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+        If cboCol(cboColsBreakOnEn).Text <> "" Then
+            S = cboCol(cboColsBreakOnEn).Text
+            GetIfThereEither(ThisBreakData, cboColsBreakOnEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(NxtBreakData, cboColsBreakOnEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
         End If
 
         'auto lookup could only be for ACCTNO
@@ -180,12 +180,12 @@ Partial Friend Class frmMain
         If bJobLookUpReq = False Then GoTo NotLookUpByNm
 NotLookUpByNm:
 
-        If bJobLookUpReq = True And cboCol(18).Text <> "" Then '110216
-            GetIfThereEither(sAcctNo, 18, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-            If cboCol(18).Text = "" Then
+        If bJobLookUpReq = True And cboCol(cboColsAcctNoEn).Text <> "" Then '110216
+            GetIfThereEither(sAcctNo, cboColsAcctNoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            If cboCol(cboColsAcctNoEn).Text = "" Then
                 pNxtNameAcctNO = ""
             Else
-                GetIfThereEither(pNxtNameAcctNO, 18, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+                GetIfThereEither(pNxtNameAcctNO, cboColsAcctNoEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
                 cnt = cnt
             End If
 
@@ -212,7 +212,7 @@ NotLookUpByNm:
                     End If
                 Next 'cnt
             End If
-        ElseIf bJobLookUpReq = True And cboCol(18).Text = "" Then
+        ElseIf bJobLookUpReq = True And cboCol(cboColsAcctNoEn).Text = "" Then
             cnt = cnt
         End If
 

@@ -130,7 +130,7 @@ Partial Friend Class frmMain
             If QBAPIV3Cl.ThisDepartmentNdx > -1 Then tt = QBAPIV3Cl.DepartmentIDAR(QBAPIV3Cl.ThisDepartmentNdx)
 
 
-            GetIfThereEither(ClassName, 46, , , , , B)
+            GetIfThereEither(ClassName, cboColsClassEn, , , , , B)
 
             If FormSettings.lstOptLookupRep.GetItemChecked(0) Then ' Lookup for Replace Names
                 ClassName = MakeReplace(ClassName, RepClassFndAR, RepClassAR, RepCLNdx)
@@ -159,7 +159,7 @@ Partial Friend Class frmMain
                 QBAPIV3Cl.ThisCustomerNdx = QBAPIV3Cl.GetCustomerNdx(qbCommonQBOV3.custNm, False, False, "", , , , , , , , , , pOutReason)
             End If
 
-            GetIfThereEither(TID, 86,,,,,,, , , , , pOutReason)
+            GetIfThereEither(TID, cboColsItemPayrollEn,,,,,,, , , , , pOutReason)
 
             GetIfThereEither(TQty, 4,,,,,,, , , , , pOutReason)
 
@@ -187,7 +187,7 @@ Partial Friend Class frmMain
                     If Val(TAmt) = 0 Then GoTo TransSkip
                 End If
             End If
-            If lstOptSettings.GetItemChecked(OpTsIdx.SkipBlankMemo) AndAlso MemoLO2String(44, ",") = "" Then GoTo TransSkip
+            If lstOptSettings.GetItemChecked(OpTsIdx.SkipBlankMemo) AndAlso MemoLO2String(cboColsMemoOnStatementEn, ",") = "" Then GoTo TransSkip
 
             ' The duration must come back with at least three parts, or the row is reported and
             ' ends as False.
@@ -211,7 +211,7 @@ Partial Friend Class frmMain
             qbCommonQBOV3.Desc = GetDesc()
             If qbCommonQBOV3.Desc = "" Then GetIfThereEither(qbCommonQBOV3.Desc, 44)
 
-            If qbCommonQBOV3.Desc = "" Then qbCommonQBOV3.Desc = MemoLO2String(44, ",")
+            If qbCommonQBOV3.Desc = "" Then qbCommonQBOV3.Desc = MemoLO2String(cboColsMemoOnStatementEn, ",")
 
             GetIfThereEither(TheName, 17)
             If txtPrefixNames.Text <> "" AndAlso TheName <> "" Then

@@ -27,7 +27,7 @@ Partial Friend Class frmMain
         SplitAry = Split(pQtyStr, ":")
         ItemCount = UBound(SplitAry)
         Dim DHMType As String = ""
-        GetIfThereEither(DHMType, 102, True, Nothing, Nothing, False, B2, "", 0, True, -4, "", pOutReason)
+        GetIfThereEither(DHMType, cboColsUOMEn, True, Nothing, Nothing, False, B2, "", 0, True, -4, "", pOutReason)
         If ItemCount = 0 AndAlso InStr(pQtyStr, ".") > 0 Then
             ItemCount = InStr(pQtyStr, ".")
             SplitAry = Split(pQtyStr, ".")

@@ -261,8 +261,8 @@ Partial Friend Class frmMain
                 bRows = 0  'resets the var for allowed blank lines in the data to zero because found data
                 ' The next row's reference and break data are read from nxtFlds for the break test
                 ' below.
-                GetIfThereEither(NxtRefNo, 36, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")  'RefnumCol
-                If cboCol(67).Text <> "" Then GetIfThereEither(NxtBreakData, 67, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+                GetIfThereEither(NxtRefNo, cboColsRefNoEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")  'RefnumCol
+                If cboCol(cboColsBreakOnEn).Text <> "" Then GetIfThereEither(NxtBreakData, cboColsBreakOnEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
 
                 Saves = Join(Flds, vbTab)
 
@@ -277,32 +277,32 @@ Partial Friend Class frmMain
                 PrevFlds = VB6CopyArray(Flds)
 
                 CustomerNm = ""
-                GetIfThereEither(TheName, 17, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")  'CustomerNameCol
+                GetIfThereEither(TheName, cboColsNameEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")  'CustomerNameCol
                 ' A "~" in the prefix becomes a space, and the prefix is added only when a name is
                 ' present.
                 If txtPrefixNames.Text <> "" Then If TheName <> "" Then TheName = Replace(txtPrefixNames.Text, "~", " ") & TheName
-                GetIfThereEither(TheDate, 35, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")  'TrnsDateCol 
+                GetIfThereEither(TheDate, cboColsTrnsDateEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")  'TrnsDateCol 
                 ' A row without a date uses the date picker value.
                 If TheDate = "" Then TheDate = dtpTrnsDate.Value
                 TheDateStrOurFormat = TheDate
-                GetIfThereEither(TrnsDateRaw, 35, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                GetIfThereEither(TrnsDateRaw, cboColsTrnsDateEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                 ' Only the part before the first space is kept, so a date followed by a time
                 ' compares equal to the same date with another time and does not split an entry.
                 X1 = InStr(TrnsDateRaw, " ")
                 If X1 > 0 Then TrnsDateRaw = Trim(Strings.Left(TrnsDateRaw, X1 - 1))
-                GetIfThereEither(NxtTrnsDateRaw, 35, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+                GetIfThereEither(NxtTrnsDateRaw, cboColsTrnsDateEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
                 X1 = InStr(NxtTrnsDateRaw, " ")
                 If X1 > 0 Then NxtTrnsDateRaw = Trim(Strings.Left(NxtTrnsDateRaw, X1 - 1))
-                GetIfThereEither(TheRefNo, 36, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") 'RefnumCol 
-                GetIfThereEither(TheAmt, 52, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") 'TheAmountCol
-                GetIfThereEither(ClassSalesLine, 70, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") 'ClassCol 
+                GetIfThereEither(TheRefNo, cboColsRefNoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") 'RefnumCol 
+                GetIfThereEither(TheAmt, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") 'TheAmountCol
+                GetIfThereEither(ClassSalesLine, cboColsLineClassEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") 'ClassCol 
                 If FormSettings.lstOptLookupRep.GetItemChecked(1) Then _
                     ClassSalesLine = MakeReplace(ClassSalesLine, RepLineClassFndAR, RepLineClassAR, RepLCNdx, Nothing, "", False, Nothing, False, "", -4, False, "")
                 ' A class found in the list is replaced by its full name. An index of -1 leaves
                 ' the text as read.
                 L3 = GetClassNdx(ClassSalesLine) : If L3 > -1 Then ClassSalesLine = QBAPIV3Cl.ClassFNAR(L3)
 
-                GetIfThereEither(ClassName, 46, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") 'ClassName
+                GetIfThereEither(ClassName, cboColsClassEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "") 'ClassName
                 If FormSettings.lstOptLookupRep.GetItemChecked(0) Then _
                     ClassName = MakeReplace(ClassName, RepClassFndAR, RepClassAR, RepCLNdx, Nothing, "", False, Nothing, False, "", -4, False, "")
                 L3 = GetClassNdx(ClassName) : If L3 > -1 Then ClassName = QBAPIV3Cl.ClassFNAR(L3)
@@ -329,7 +329,7 @@ Partial Friend Class frmMain
                 End If
                 fnDebug("Do JE Stuff Get Data From File Return OK ", 5, False, True, True)
 
-                GetIfThereEither(NxtRefNo, 36, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")  'RefnumCol
+                GetIfThereEither(NxtRefNo, cboColsRefNoEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")  'RefnumCol
 
                 bSkipLine = False
                 If cboCol(4).Text <> "" Then
@@ -343,10 +343,10 @@ Partial Friend Class frmMain
                     & ", Trns Added=" & Format(TheCountsAR(4), "#,##0") & ", Customers Added=" & Format(TheCountsAR(6), "#,##0") & ", errs=" & TheCountsAR(0) : lblMsg.Refresh()
 
                 'get reference number
-                w = cboCol(36).Text 'refnumcol
+                w = cboCol(cboColsRefNoEn).Text 'refnumcol
                 If w <> "" Then Refnum = Flds(CInt(Col2Int(w, Nothing, "", -9, "", 0, "")))
 
-                w = cboCol(49).Text
+                w = cboCol(cboColsAccnt1En).Text
                 ' The separator box is trimmed in place, and only the text before the first
                 ' separator is kept as the column reference.
                 If Trim(FormMain.txtAccntSep.Text) <> "" Then
@@ -359,47 +359,47 @@ Partial Friend Class frmMain
                     ' With Chks(13) checked, the account comes from the header row fields rather
                     ' than the data row. An empty result falls back to the default account box.
                     If Chks(13).Checked Then '49
-                        GetIfThereEither(NxtAcctNo, 49, False, Nothing, HdrRowFlds, False, False, "", 0, True, -4, "", "")
+                        GetIfThereEither(NxtAcctNo, cboColsAccnt1En, False, Nothing, HdrRowFlds, False, False, "", 0, True, -4, "", "")
                         If NxtAcctNo = "" Then NxtAcctNo = B4DLM(cboAccnt1Default.Text, "", "", Nothing)
                     Else
-                        GetIfThereEither(NxtAcctNo, 49, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                        GetIfThereEither(NxtAcctNo, cboColsAccnt1En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                         If NxtAcctNo = "" Then NxtAcctNo = B4DLM(cboAccnt1Default.Text, "", "", Nothing)
                     End If
                     NxtAcctNo = FixAccnt(NxtAcctNo, CommonM.V, CommonM.V2, "Num", "")
                 End If
-                w = cboCol(50).Text '50=AccountCol 
+                w = cboCol(cboColsAccnt2En).Text '50=AccountCol 
                 If w <> "" Then
                     If Chks(13).Checked Then
-                        GetIfThereEither(Accnt2, 50, False, Nothing, HdrRowFlds, False, False, "", 0, True, -4, "", "")
+                        GetIfThereEither(Accnt2, cboColsAccnt2En, False, Nothing, HdrRowFlds, False, False, "", 0, True, -4, "", "")
                         If Accnt2 = "" Then Accnt2 = B4DLM(cboAccnt2Default.Text, "", "", Nothing)
                     Else
-                        GetIfThereEither(Accnt2, 50, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                        GetIfThereEither(Accnt2, cboColsAccnt2En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                         If Accnt2 = "" Then Accnt2 = B4DLM(cboAccnt2Default.Text, "", "", Nothing)
                     End If
                     Accnt2 = FixAccnt(Accnt2, CommonM.V, CommonM.V2, "Num", "")
                 End If
-                w = cboCol(52).Text 'TheAmountCol
+                w = cboCol(cboColsLineAmtEn).Text 'TheAmountCol
                 If w <> "" Then
-                    GetIfThereEither(s, 52, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    GetIfThereEither(s, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                     TXAmount = FixAmt(s, False, True)
                     ' Option 42 flips the sign. The result of Val is stored back as text, so
                     ' "125.50" becomes "-125.5".
                     If lstOptSettings.GetItemChecked(42) Then TXAmount = -Val(FixAmt(s, False, True))
                 End If
 
-                w = cboCol(48).Text
+                w = cboCol(cboColsLineAmt2En).Text
                 If w <> "" Then
-                    GetIfThereEither(s, 48, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    GetIfThereEither(s, cboColsLineAmt2En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                     TXAmount2 = FixAmt(s, False, True)
                     If lstOptSettings.GetItemChecked(43) Then TXAmount2 = -Val(FixAmt(s, False, True))
                 End If
 
-                GetIfThereEither(Memo, 44, False, Nothing, Nothing, False, B5, "", 0, True, -4, "", "")
-                Memo = _000WorkingOn.MemoLO2String(44, ",")
+                GetIfThereEither(Memo, cboColsMemoOnStatementEn, False, Nothing, Nothing, False, B5, "", 0, True, -4, "", "")
+                Memo = _000WorkingOn.MemoLO2String(cboColsMemoOnStatementEn, ",")
                 ' The memo falls back to column 63 when it is empty or when B4 is false.
-                If Not B4 OrElse Memo = "" Then GetIfThereEither(Memo, 63, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                If Not B4 OrElse Memo = "" Then GetIfThereEither(Memo, cboColsMsgMemoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                 sDate = ""
-                w = cboCol(35).Text
+                w = cboCol(cboColsTrnsDateEn).Text
                 If w <> "" Then sDate = Flds(CInt(Col2Int(w, Nothing, "", -9, "", 0, "")))
                 If sDate = "" Then sDate = TheDate
                 ' The header is added at the first row of each entry. bDoHdr is cleared after the
@@ -419,20 +419,20 @@ Partial Friend Class frmMain
                 ' remaining rows are still read until the next break, and then the entry is not
                 ' posted.
                 If Len(TXAmount) > 0 AndAlso Not IsNumeric(TXAmount) Then
-                    Msg = "Amount1 (" & TXAmount & ") is invalid Cell " & cboCol(52).Text & CType(InCntWorkingOn - 1, String)
+                    Msg = "Amount1 (" & TXAmount & ") is invalid Cell " & cboCol(cboColsLineAmtEn).Text & CType(InCntWorkingOn - 1, String)
                     DoErrorsNoReturnCancelStop(Msg, "ERROR" & vbTab & CType(InCntWorkingOn - 1, String) & vbTab & Msg, "Hit YES to continue, NO to terminate, Cancel to cancel operation", MsgBoxStyle.YesNo, 7, False, False, True, False, Nothing)
                     If retB = MsgBoxResult.Cancel Then Me.lblMsg.Text = "Canceled (DJES2840)" : GoTo ShowMsg
                     bSkipOrder = True
                 ElseIf Len(TXAmount2) > 0 AndAlso Not IsNumeric(TXAmount2) Then
-                    Msg = "Amount2 is invalid Cell " & cboCol(48).Text & CType(InCntWorkingOn - 1, String)
+                    Msg = "Amount2 is invalid Cell " & cboCol(cboColsLineAmt2En).Text & CType(InCntWorkingOn - 1, String)
                     DoErrorsNoReturn(Msg, "ERROR" & vbTab & CType(InCntWorkingOn - 1, String) & vbTab & Msg, "Hit YES to continue, NO to terminate", MsgBoxStyle.YesNo, 7, False, False, True, False, Nothing)
                     bSkipOrder = True
                 Else
                     'no amounts are invalid and do not check for account numbers or names
                     'might not be in the list and if so it will be created!
                     tDebitCredit = ""
-                    GetIfThereEither(CustIDLine, 98, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "")  'CustActNoCol
-                    If CustIDLine = "" Then GetIfThereEither(CustIDLine, 17, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "") 'CustomerNameCol
+                    GetIfThereEither(CustIDLine, cboColsLineEntityEn, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "")  'CustActNoCol
+                    If CustIDLine = "" Then GetIfThereEither(CustIDLine, cboColsNameEn, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "") 'CustomerNameCol
                     CustIDLine2 = CustIDLine
                     ' When the row names no customer or vendor and the account is AR or AP, the
                     ' selected customer or the first vendor box is used. IsARorAP writes the kind
@@ -482,7 +482,7 @@ LookupsDone:
                     If Not bSkipLine Then
                         Desc = GetDesc(0, True, pOutReason)
                         If ClassName = "" Then
-                            GetIfThereEither(ClassName, 70, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                            GetIfThereEither(ClassName, cboColsLineClassEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                             If FormSettings.lstOptLookupRep.GetItemChecked(1) Then _
                                 ClassName = MakeReplace(ClassName, RepLineClassFndAR, RepLineClassAR, RepLCNdx, Nothing, "", False, Nothing, False, "", -4, False, "")
                             L3 = GetClassNdx(ClassName) : If L3 > -1 Then ClassName = QBAPIV3Cl.ClassFNAR(L3)
@@ -499,7 +499,7 @@ LookupsDone:
                         End If
 ItsOK:
                         GetTransStr = ""
-                        GetIfThereEither(GetTransStr, 124, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                        GetIfThereEither(GetTransStr, cboColsDepartmentEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                         QBTag = "JournalEntryAddRs"
                         ' A zero or empty Amount1 adds no line, and only lines actually added are
                         ' counted for the entry.

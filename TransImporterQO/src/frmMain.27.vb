@@ -369,7 +369,7 @@ DoSSSkip:
                             End If
                             TheDateStrOurFormat = TheDate
                             GetIfThereEither(TrnsDateRaw, 35)
-                            GetIfThereEither(NxtTrnsDateRaw, 35, , , nxtFlds)
+                            GetIfThereEither(NxtTrnsDateRaw, cboColsTrnsDateEn, , , nxtFlds)
                             ' Anything after the first space, such as a time, is dropped from
                             ' both the current and next raw dates.
                             X = InStr(TrnsDateRaw, " ")
@@ -384,7 +384,7 @@ DoSSSkip:
 
                             GetIfThereEither(TheRefNo, 36)
                             GetIfThereEither(TheAmt, 52)
-                            GetIfThereEither(OneFld, 132, , FormMain.cboCol)
+                            GetIfThereEither(OneFld, cboColsSettingsItemTypeEn, , FormMain.cboCol)
 
                             If OneFld <> "" Then
 

@@ -87,7 +87,7 @@ Partial Friend Class frmMain
 			End If
 		End If
 		' GetDataFromFile leaves NxtRefNo empty; the next row's ref no is read here for the break test.
-		GetIfThereEither(NxtRefNo, 36, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+		GetIfThereEither(NxtRefNo, cboColsRefNoEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
 		L2 = 0
 		If False And (ExcelStuffM.WS Is Nothing) = False Then
 			L2 = CInt(ExcelStuffM.WS.Range("A" & ExcelStuffM.Row & ":A" & ExcelStuffM.Row).Interior.Color)
@@ -103,9 +103,9 @@ Partial Friend Class frmMain
 		
 		LastBreakdown = ""
 		NxtBreakdown = ""
-		GetIfThereEither(qbCommonQBOV3.CustomerNm, 98, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-		GetIfThereEither(LastBreakdown, 55, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-		GetIfThereEither(NxtBreakdown, 55, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+		GetIfThereEither(qbCommonQBOV3.CustomerNm, cboColsLineEntityEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+		GetIfThereEither(LastBreakdown, cboColsVendorEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+		GetIfThereEither(NxtBreakdown, cboColsVendorEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
 		
 		If qbCommonQBOV3.CustomerNm <> "" And bHdrDoneButNeedsCust = True Then
 			bHdrDoneButNeedsCust = False
@@ -147,7 +147,7 @@ Partial Friend Class frmMain
 			iLinesThises = 0
 		End If
 		
-		GetIfThereEither(ClassCreditCardLine, 70, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+		GetIfThereEither(ClassCreditCardLine, cboColsLineClassEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 		
 		If FormSettings.lstOptLookupRep.GetItemChecked(1) = True Then
 			ClassCreditCardLine = MakeReplace(ClassCreditCardLine, RepLineClassFndAR, RepLineClassAR, RepLCNdx, Nothing, "", False, Nothing, False, "", -4, False, "")
@@ -205,7 +205,7 @@ Partial Friend Class frmMain
 				End If
 			End If
 			
-			GetIfThereEither(qbCommonQBOV3.LineAmtStr, 52, False, Nothing, Nothing, False, False, "", FldNdx, True, -4, "", "")
+			GetIfThereEither(qbCommonQBOV3.LineAmtStr, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", FldNdx, True, -4, "", "")
 			GetIfThereEither(qbCommonQBOV3.CostStr, 3, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 			
 			' These skips leave the group loop and still reach NextRow, so the row runs the
@@ -252,7 +252,7 @@ Partial Friend Class frmMain
 			End If
 			
 			' The class field is offset by the group, so each group may carry its own class.
-			GetIfThereEither(ClassCreditCardLine, 70, False, Nothing, Nothing, False, False, "", FldNdx, True, -4, "", "")
+			GetIfThereEither(ClassCreditCardLine, cboColsLineClassEn, False, Nothing, Nothing, False, False, "", FldNdx, True, -4, "", "")
 			
 			If FormSettings.lstOptLookupRep.GetItemChecked(1) = True Then
 				ClassCreditCardLine = MakeReplace(ClassCreditCardLine, RepLineClassFndAR, RepLineClassAR, RepLCNdx, Nothing, "", False, Nothing, False, "", -4, False, "")
@@ -275,7 +275,7 @@ Partial Friend Class frmMain
 			
 			retB = 0
 			
-			GetIfThereEither(LastCust, 59, True, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+			GetIfThereEither(LastCust, cboColsBillableEn, True, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 			B = False
 			Nud = ""
 			If LastCust <> "" Then
@@ -456,38 +456,38 @@ Partial Friend Class frmMain
 					GoTo ExitRoutine
 				End If
 			End If
-			GetIfThereEither(qbCommonQBOV3.LineAmtStr, 52, False, Nothing, Nothing, False, False, "", FldNdx, True, -4, "", "")
+			GetIfThereEither(qbCommonQBOV3.LineAmtStr, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", FldNdx, True, -4, "", "")
 			GetIfThereEither(qbCommonQBOV3.CostStr, 3, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 			
-			If Me.cboCol(49).Text <> "" Then
-				If Chks(13).Checked = True And VB.Len(cboCol(49).Text) < 3 AndAlso cboCol(49).Text.StartsWith("""") = False Then
+			If Me.cboCol(cboColsAccnt1En).Text <> "" Then
+				If Chks(13).Checked = True And VB.Len(cboCol(cboColsAccnt1En).Text) < 3 AndAlso cboCol(cboColsAccnt1En).Text.StartsWith("""") = False Then
 					' With Chks(13), the account name comes from the header row at the group's
 					' shifted column, so each horizontal group posts to the account titled above
 					' it.
-					Accnt = FixAccnt(HdrFlds(CShort(ExcelStuffM.Col2IntANew(cboCol(49).Text, Nothing, "", "") + FldNdx)), V, V2, "Num", "")
+					Accnt = FixAccnt(HdrFlds(CShort(ExcelStuffM.Col2IntANew(cboCol(cboColsAccnt1En).Text, Nothing, "", "") + FldNdx)), V, V2, "Num", "")
 				Else
-					GetIfThereEither(Accnt, 49, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+					GetIfThereEither(Accnt, cboColsAccnt1En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 				End If
 			End If
 			' A blank account falls back to the default combo text passed through B4DLM.
 			If Accnt = "" Then
 				Accnt = B4DLM(cboAccnt1Default.Text, "", "", Nothing)
 			End If
-			If Me.cboCol(50).Text <> "" Then
-				If Chks(13).Checked = True And VB.Len(cboCol(50).Text) < 3 AndAlso cboCol(50).Text.StartsWith("""") = False Then
-					Accnt2 = FixAccnt(HdrFlds(CShort(ExcelStuffM.Col2IntANew(cboCol(50).Text, Nothing, "", "") + FldNdx)), V, V2, "Num", "")
+			If Me.cboCol(cboColsAccnt2En).Text <> "" Then
+				If Chks(13).Checked = True And VB.Len(cboCol(cboColsAccnt2En).Text) < 3 AndAlso cboCol(cboColsAccnt2En).Text.StartsWith("""") = False Then
+					Accnt2 = FixAccnt(HdrFlds(CShort(ExcelStuffM.Col2IntANew(cboCol(cboColsAccnt2En).Text, Nothing, "", "") + FldNdx)), V, V2, "Num", "")
 				Else
-					GetIfThereEither(Accnt2, 50, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+					GetIfThereEither(Accnt2, cboColsAccnt2En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 				End If
 			End If
 			If Accnt2 = "" Then
 				Accnt2 = B4DLM(cboAccnt2Default.Text, "", "", Nothing)
 			End If
-			If Me.cboCol(56).Text <> "" Then
-				If Chks(13).Checked = True And VB.Len(cboCol(56).Text) < 3 AndAlso cboCol(56).Text.StartsWith("""") = False Then
-					Accnt3 = FixAccnt(HdrFlds(CShort(ExcelStuffM.Col2IntANew(cboCol(56).Text, Nothing, "", "") + FldNdx)), V, V2, "Num", "")
+			If Me.cboCol(cboColsAccntTransEn).Text <> "" Then
+				If Chks(13).Checked = True And VB.Len(cboCol(cboColsAccntTransEn).Text) < 3 AndAlso cboCol(cboColsAccntTransEn).Text.StartsWith("""") = False Then
+					Accnt3 = FixAccnt(HdrFlds(CShort(ExcelStuffM.Col2IntANew(cboCol(cboColsAccntTransEn).Text, Nothing, "", "") + FldNdx)), V, V2, "Num", "")
 				Else
-					GetIfThereEither(Accnt3, 56, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+					GetIfThereEither(Accnt3, cboColsAccntTransEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 				End If
 			End If
 			If Accnt3 = "" Then
@@ -504,7 +504,7 @@ Partial Friend Class frmMain
 					qbCommonQBOV3.CustomerNm = cboCustomer(CShort(chkCustomerSorted.CheckState)).Text
 					
 					If qbCommonQBOV3.CustomerNm = "" Then
-						GetIfThereEither(qbCommonQBOV3.CustomerNm, 98, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+						GetIfThereEither(qbCommonQBOV3.CustomerNm, cboColsLineEntityEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 					End If
 					' Each ~ in the prefix becomes a space. For example "CC~" and "Smith" give "CC
 					' Smith".
@@ -581,7 +581,7 @@ Partial Friend Class frmMain
 						If qbCommonQBOV3.CostStr <> "" Then qbCommonQBOV3.CostStr = CStr(SignChange * VB.Val(qbCommonQBOV3.CostStr))
 					End If
 					
-					GetIfThereEither(sDate, 35, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+					GetIfThereEither(sDate, cboColsTrnsDateEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 					If sDate = "" Then sDate = CStr(dtpTrnsDate.Value)
 					
 					QBTag = "CreditCard"

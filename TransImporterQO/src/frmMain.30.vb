@@ -34,14 +34,14 @@ Partial Friend Class frmMain
         CommonM.retB = 0
         pOutReason = ""
         CommonM.fnDebug("Do Invoice Payment Entered ", 5)
-        CommonM.GetIfThereEither(InvRefNo, 60, False)
+        CommonM.GetIfThereEither(InvRefNo, cboColsRefNo2En, False)
 
         If aTransImporterM.FormInternal.optTempInvoicePayment.Checked = True Then
             'If using column DO Invoice Payment then yes this is a bit screwey, usually not this way
             'and is used to take care of payments that were made via Invoices
             If TypeOf pTransRet Is Intuit.Ipp.Data.Invoice Then 'must be invoice
                 qbCommonQBOV3.InvoiceRet = pTransRet
-                CommonM.GetIfThereEither(InvPaidamt, 54, False)
+                CommonM.GetIfThereEither(InvPaidamt, cboColsPaymentAmtEn, False)
                 t = Val(InvPaidamt)
                 ' An empty cell or a non-numeric value (which Val turns into 0) records no
                 ' payment.

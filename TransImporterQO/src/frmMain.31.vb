@@ -198,7 +198,7 @@ Partial Class frmMain
                             GoTo EndItm
                         End If
                         Dim DefName As String = ""
-                        GetIfThereEither(DefName, 128, False, Nothing, Nothing, False, False, "", 0, True)
+                        GetIfThereEither(DefName, cboColsTaxableItemEn, False, Nothing, Nothing, False, False, "", 0, True)
 
                         If FormMain.chkAddItem.Checked OrElse FormMain.chkItemNotFoundAsk.Checked Then
                             If ThisItemNdx < 0 Then

@@ -214,14 +214,14 @@ Partial Friend Class frmMain
             End If
 
             If Not pFrom = "QB" Then
-                GetIfThereEither(tmp10, 133, False, formMain.cboCol, Nothing, False, False, "", 0, True, -4, "", "")
+                GetIfThereEither(tmp10, cboColsSettingsTaxCodeItemEn, False, formMain.cboCol, Nothing, False, False, "", 0, True, -4, "", "")
 
                 If Not tmp10 = "" Then
                     TaxableSalesTaxCode = tmp10
                 End If
             End If
 
-            GetIfThereEither(EWSNumber, 102, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(EWSNumber, cboColsUOMEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
             ' The add starts with no ListID or EditSequence left from an earlier item.
             qbCommonQBOV3.ListID = ""
             qbCommonQBOV3.EditSequence = ""
@@ -237,7 +237,7 @@ Partial Friend Class frmMain
             ' blank.
             If qbCommonQBOV3.CostStr = "" Then qbCommonQBOV3.CostStr = tmp10
 
-            GetIfThereEither(TheSKU, 126, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(TheSKU, cboColsSKUEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
             ' With this box checked nothing is created and the function returns False.
             If formMain.chkItemNotFoundAsk.Checked Then

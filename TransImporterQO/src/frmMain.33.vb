@@ -100,7 +100,7 @@ err1:
         ListID = ""
         EditSequence = ""
         fnDebug("Add the TaxRate Entered ", 5, False, True, True)
-        GetIfThereEither(Dt, 52, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(Dt, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
         PreAddTheTaxRate = AddTheTaxRate(ty, Dt, pTaxAgency, "", Nothing, pOutReason)
         ' A failed add with retB at 7 is still returned as True to the caller.
         If Not PreAddTheTaxRate AndAlso retB = 7 Then
@@ -139,14 +139,14 @@ err1:
         AddTheTaxRate = False
         pOutObj = Nothing
 
-        GetIfThereEither(VendorName, 55, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(VendorName, cboColsVendorEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
         ' Desc is shared state. The ™ sign in it is swapped for a space before the add call uses
         ' it.
         Desc = Replace(Desc, "™", " ")
         Dim custnameid As String
 
         custnameid = ""
-        GetIfThereEither(custnameid, 52, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(custnameid, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
         result = QBOAPIV3DT.QBAPIV3Cl.QBAPITaxRateAddSub(pTaxRate, custnameid, myMsg, ErrorMessage, Desc, ret, MyNewId, "", False, pOutReason)
         If Not result AndAlso retB = 2 Then GoTo lx
         If result Then

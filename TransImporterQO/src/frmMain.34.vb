@@ -93,9 +93,9 @@ Partial Friend Class frmMain
             ' on every pass.
             Do
                 CommonM.retB = 0
-                CommonM.GetIfThereEither(aTransImporterM.TheAccntTrans, 56, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-                CommonM.GetIfThereEither(aTransImporterM.TheAccnt, 49, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-                CommonM.GetIfThereEither(aTransImporterM.TheAccnt2, 50, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                CommonM.GetIfThereEither(aTransImporterM.TheAccntTrans, cboColsAccntTransEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                CommonM.GetIfThereEither(aTransImporterM.TheAccnt, cboColsAccnt1En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                CommonM.GetIfThereEither(aTransImporterM.TheAccnt2, cboColsAccnt2En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                 ' Blank account columns fall back to the default combo boxes. TheAccnt3 always
                 ' takes its default here, whatever the row holds.
                 If aTransImporterM.TheAccnt = "" Then aTransImporterM.TheAccnt = CommonM.B4DLM(cboAccnt1Default.Text, "", "", Nothing)
@@ -154,13 +154,13 @@ L0:
                     End If
                     aTransImporterM.TheName = qbCommonQBOV3.CustomerNm
                     ' Next-row ref number, customer and job feed the break tests after L4.
-                    CommonM.GetIfThereEither(NxtRefNo, 36, False, Nothing, CommonM.nxtFlds, False, False, "", 0, True, -4, "", "")
+                    CommonM.GetIfThereEither(NxtRefNo, cboColsRefNoEn, False, Nothing, CommonM.nxtFlds, False, False, "", 0, True, -4, "", "")
                     ' Both names go through the same adjustment, so the case-insensitive break
                     ' compare sees like forms.
                     NxtCustomer = CustNmAdjust(NxtCustomer)
                     qbCommonQBOV3.CustomerNm = CustNmAdjust(qbCommonQBOV3.CustomerNm)
-                    CommonM.GetIfThereEither(qbCommonQBOV3.CustomerJob, 58, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-                    CommonM.GetIfThereEither(NxtCustomerJob, 58, False, Nothing, CommonM.nxtFlds, False, False, "", 0, True, -4, "", "")
+                    CommonM.GetIfThereEither(qbCommonQBOV3.CustomerJob, cboColsJobEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    CommonM.GetIfThereEither(NxtCustomerJob, cboColsJobEn, False, Nothing, CommonM.nxtFlds, False, False, "", 0, True, -4, "", "")
 
                     ' A row whose cells are all blank after joining does no line work and goes
                     ' straight to the break check.
@@ -202,7 +202,7 @@ L0:
                         ' Row-level class: optional replace table first, then the fully qualified
                         ' name from ClassFNAR when the class is known. An unknown class is kept as
                         ' typed.
-                        CommonM.GetIfThereEither(qbCommonQBOV3.ClassSalesLine, 70, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                        CommonM.GetIfThereEither(qbCommonQBOV3.ClassSalesLine, cboColsLineClassEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
                         If aTransImporterM.FormSettings.lstOptLookupRep.GetItemChecked(1) Then
                             qbCommonQBOV3.ClassSalesLine = aTransImporterM.MakeReplace(qbCommonQBOV3.ClassSalesLine, aTransImporterM.RepLineClassFndAR, aTransImporterM.RepLineClassAR, aTransImporterM.RepLCNdx, Nothing, "", False, Nothing, False, "", -4, False, "")
@@ -478,10 +478,10 @@ L1:
                             ' With separate amount groups, the amount is read straight from column
                             ' 52 plus the group offset.
                             If chkLineAmtsSeparateGroup.Checked AndAlso CommonM.thisPV >= 7 Then 'assume amt only on first line
-                                i = ExcelStuffM.Col2Int(cboCol(52).Text, Nothing, "", -9, "", 0, "") + ThisCnt
+                                i = ExcelStuffM.Col2Int(cboCol(cboColsLineAmtEn).Text, Nothing, "", -9, "", 0, "") + ThisCnt
                                 qbCommonQBOV3.LineAmtStr = CommonM.Flds(i)
                             Else
-                                CommonM.GetIfThereEither(qbCommonQBOV3.LineAmtStr, 52, False, Nothing, Nothing, False, CommonM.B, "", idx, True, -4, "", "")
+                                CommonM.GetIfThereEither(qbCommonQBOV3.LineAmtStr, cboColsLineAmtEn, False, Nothing, Nothing, False, CommonM.B, "", idx, True, -4, "", "")
                             End If
 
                             If CommonM.B = False Then
@@ -543,7 +543,7 @@ L2:
                             End If
 
                             'Class
-                            CommonM.GetIfThereEither(qbCommonQBOV3.ClassSalesLine, 70, False, Nothing, Nothing, False, False, "", idx, True, -4, "", "")
+                            CommonM.GetIfThereEither(qbCommonQBOV3.ClassSalesLine, cboColsLineClassEn, False, Nothing, Nothing, False, False, "", idx, True, -4, "", "")
                             If aTransImporterM.FormSettings.lstOptLookupRep.GetItemChecked(1) Then
                                 qbCommonQBOV3.ClassSalesLine = aTransImporterM.MakeReplace(qbCommonQBOV3.ClassSalesLine, aTransImporterM.RepLineClassFndAR, aTransImporterM.RepLineClassAR, aTransImporterM.RepLCNdx, Nothing, "", False, Nothing, False, "", -4, False, "")
                             End If
@@ -685,8 +685,8 @@ L2:
                             Else
                                 idx = 0
                             End If
-                            If Len(cboCol(61).Text) > 0 Then
-                                MfgNo = CommonM.Flds(ExcelStuffM.Col2Int(cboCol(61).Text, Nothing, "", -9, "", 0, "") + idx)
+                            If Len(cboCol(cboColsMfgNoEn).Text) > 0 Then
+                                MfgNo = CommonM.Flds(ExcelStuffM.Col2Int(cboCol(cboColsMfgNoEn).Text, Nothing, "", -9, "", 0, "") + idx)
                             End If
 
                             CommonM.WhereAT = "DSS, do get part no "
@@ -760,18 +760,18 @@ L2:
 
                             ServiceDate = ""
 
-                            If cboCol(42).Text <> "" Then
+                            If cboCol(cboColsServiceDateEn).Text <> "" Then
                                 If chkItemNamesInHeader.Checked AndAlso (chkHorizontalItems(6).Checked) Then
                                     idx = ThisCnt
                                 Else
                                     idx = 0
                                 End If
-                                CommonM.GetIfThereEither(ServiceDate, 42, False, Nothing, Nothing, False, False, "", idx, True, -4, "", "")
+                                CommonM.GetIfThereEither(ServiceDate, cboColsServiceDateEn, False, Nothing, Nothing, False, False, "", idx, True, -4, "", "")
                             End If
 
                             CommonM.V = Nothing
                             CommonM.V2 = Nothing
-                            If cboCol(49).Text <> "" Then
+                            If cboCol(cboColsAccnt1En).Text <> "" Then
                                 If chkItemNamesInHeader.Checked AndAlso (chkHorizontalItems(14).Checked) Then 'accnt lu
                                     idx = ThisCnt
                                 Else
@@ -781,9 +781,9 @@ L2:
                                 ' With Chks(13) checked, accounts are read from the header row
                                 ' instead of the data row, at the same column and offset.
                                 If Chks(13).Checked = True Then
-                                    aTransImporterM.Accnt = aTransImporterM.FixAccnt(CommonM.HdrFlds(ExcelStuffM.Col2Int(cboCol(49).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
+                                    aTransImporterM.Accnt = aTransImporterM.FixAccnt(CommonM.HdrFlds(ExcelStuffM.Col2Int(cboCol(cboColsAccnt1En).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
                                 Else
-                                    aTransImporterM.Accnt = aTransImporterM.FixAccnt(CommonM.Flds(ExcelStuffM.Col2Int(cboCol(49).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
+                                    aTransImporterM.Accnt = aTransImporterM.FixAccnt(CommonM.Flds(ExcelStuffM.Col2Int(cboCol(cboColsAccnt1En).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
                                 End If
                                 If aTransImporterM.Accnt = "" Then aTransImporterM.Accnt = CommonM.B4DLM(cboAccnt1Default.Text, "", "", Nothing)
                             End If
@@ -791,14 +791,14 @@ L2:
                             CommonM.WhereAT = "DSS, do get acct "
                             ' Deposit-to uses whatever idx was last set above. When blank it falls
                             ' back to Accnt2.
-                            CommonM.GetIfThereEither(aTransImporterM.AccntDepositTo, 116, False, Nothing, Nothing, False, False, "", idx, True, -4, "", "")
-                            If cboCol(50).Text <> "" Then
+                            CommonM.GetIfThereEither(aTransImporterM.AccntDepositTo, cboColsAccntDepositToEn, False, Nothing, Nothing, False, False, "", idx, True, -4, "", "")
+                            If cboCol(cboColsAccnt2En).Text <> "" Then
                                 CommonM.V = Nothing
                                 CommonM.V2 = Nothing
                                 If Chks(13).Checked = True Then
-                                    aTransImporterM.Accnt2 = aTransImporterM.FixAccnt(CommonM.HdrFlds(ExcelStuffM.Col2Int(cboCol(50).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
+                                    aTransImporterM.Accnt2 = aTransImporterM.FixAccnt(CommonM.HdrFlds(ExcelStuffM.Col2Int(cboCol(cboColsAccnt2En).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
                                 Else
-                                    aTransImporterM.Accnt2 = aTransImporterM.FixAccnt(CommonM.Flds(ExcelStuffM.Col2Int(cboCol(50).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
+                                    aTransImporterM.Accnt2 = aTransImporterM.FixAccnt(CommonM.Flds(ExcelStuffM.Col2Int(cboCol(cboColsAccnt2En).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
                                 End If
                                 If aTransImporterM.Accnt2 = "" Then
                                     aTransImporterM.Accnt2 = CommonM.B4DLM(cboAccnt2Default.Text, "", "", Nothing)
@@ -813,13 +813,13 @@ L2:
 
                             CommonM.WhereAT = "DSS, do get acct 2222 "
 
-                            If cboCol(56).Text <> "" Then 'AcctFrom, paid not applied or receivable
+                            If cboCol(cboColsAccntTransEn).Text <> "" Then 'AcctFrom, paid not applied or receivable
                                 If Chks(13).Checked = True Then
                                     CommonM.WhereAT = "DSS, do fix acct 333 A "
-                                    aTransImporterM.Accnt3 = aTransImporterM.FixAccnt(CommonM.HdrFlds(ExcelStuffM.Col2Int(cboCol(56).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
+                                    aTransImporterM.Accnt3 = aTransImporterM.FixAccnt(CommonM.HdrFlds(ExcelStuffM.Col2Int(cboCol(cboColsAccntTransEn).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
                                 Else
                                     CommonM.WhereAT = "DSS, do fix acct 333 B "
-                                    aTransImporterM.Accnt3 = aTransImporterM.FixAccnt(CommonM.Flds(ExcelStuffM.Col2Int(cboCol(56).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
+                                    aTransImporterM.Accnt3 = aTransImporterM.FixAccnt(CommonM.Flds(ExcelStuffM.Col2Int(cboCol(cboColsAccntTransEn).Text, Nothing, "", -9, "", 0, "") + idx), CommonM.V, CommonM.V2, "Num", "")
                                 End If
                             End If
                             CommonM.WhereAT = "DSS, do fix acct 333 C "
@@ -906,7 +906,7 @@ L2:
                                 ' the data row with no group offset. Statement charges never get a
                                 ' template reference.
                                 If CommonM.bSkipOrder = False AndAlso aTransImporterM.UseTemplateSales = "" Then
-                                    Ord = cboCol(45).Text
+                                    Ord = cboCol(cboColsTemplateEn).Text
                                     If Ord <> "" Then
                                         aTransImporterM.UseTemplateSales = CommonM.Flds(ExcelStuffM.Col2Int(Ord, Nothing, "", -9, "", 0, ""))
                                     End If
@@ -1009,7 +1009,7 @@ L3:
                             ' One bad value clears bGoodAll for the whole transaction, which
                             ' AddTaxLines receives at the break.
                             If myAddAllTaxLines AndAlso qbCommonQBOV3.QBCountry = "US" Then
-                                CommonM.GetIfThereEither(Ord, 62, False, Nothing, CommonM.Flds, False, False, "", 0, True, -4, "", "")
+                                CommonM.GetIfThereEither(Ord, cboColsSalesTaxAmtEn, False, Nothing, CommonM.Flds, False, False, "", 0, True, -4, "", "")
                                 If Ord <> "" Then
                                     TaxesM.dTotalTaxSetIn4Line = TaxesM.dTotalTaxSetIn4Line + CommonM.FixVal(Ord, CommonM.bGood, False)
                                     CommonM.fnDebug("Do Sales Trans  Total Tax Dbl AR=" & TaxesM.dTotalTaxSetIn4Line & " + " & Ord & " bood=" & CommonM.bGood, 5, False, True, True)
@@ -1105,7 +1105,7 @@ L3:
                         ' The discount is stored as an absolute value. With per-item discount, it
                         ' is multiplied by the last group's quantity, e.g. "-2.50" and quantity 3
                         ' add 7.5.
-                        CommonM.GetIfThereEither(Ord, 121, False, Nothing, Nothing, False, CommonM.B, "", 0, True, -4, "", "")
+                        CommonM.GetIfThereEither(Ord, cboColsDiscountAmtEn, False, Nothing, Nothing, False, CommonM.B, "", 0, True, -4, "", "")
                         If Ord <> "" Then
                             sx = CommonM.FixAmt(Ord, CommonM.B2, True)
                             If CommonM.B2 = False Then
@@ -1160,8 +1160,8 @@ L4:
             CommonM.WhereAT = "DST at optTemp Receiv ePayment "
             ' J and K only feed the break debug line.
             If aTransImporterM.FormInternal.optTempReceivePayment.Checked Then
-                CommonM.GetIfThereEither(J, 71, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-                CommonM.GetIfThereEither(K, 71, False, Nothing, CommonM.nxtFlds, False, False, "", 0, True, -4, "", "")
+                CommonM.GetIfThereEither(J, cboColsPayingRefNoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                CommonM.GetIfThereEither(K, cboColsPayingRefNoEn, False, Nothing, CommonM.nxtFlds, False, False, "", 0, True, -4, "", "")
             End If
 
             If ExcelStuffM.Row >= 66 Then
@@ -1290,7 +1290,7 @@ L4:
                         ' The compare ignores case and spaces, so "Receive Payment" matches.
                         If aTransImporterM.DoingTrns.ToUpper.Replace(" ", "") = "ReceivePayment".ToUpper Then
 
-                            CommonM.GetIfThereEither(Ord, 54, False, Nothing, Nothing, False, CommonM.B3, "", 0, True, -4, "", "")
+                            CommonM.GetIfThereEither(Ord, cboColsPaymentAmtEn, False, Nothing, Nothing, False, CommonM.B3, "", 0, True, -4, "", "")
                             ' Without a column-54 value, the payment total is the sum of the
                             ' payment lines. The payment object is created only if missing.
                             If Ord = "" Then

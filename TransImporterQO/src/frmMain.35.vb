@@ -41,7 +41,7 @@ Partial Friend Class frmMain
             If pWhere = "PI" Then
                 ItemSVCStr = "0" : A = "0"                        '6-24-17
             Else
-                Call GetIfThereEither(ItemSVCStr, 120, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "")       '6-7-14
+                Call GetIfThereEither(ItemSVCStr, cboColsShippingAmtEn, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "")       '6-7-14
                 If ItemSVCStr <> "" Then
                     A = FixAmt(ItemSVCStr, B2, True)   '6-7-14
                     If Not B2 Then
@@ -80,7 +80,7 @@ Partial Friend Class frmMain
             If pWhere = "PI" Then
                 ItemSVCStr = "0" : A = "0"                        '6-24-17
             Else
-                Call GetIfThereEither(ItemSVCStr, 121, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "")       '6-7-14
+                Call GetIfThereEither(ItemSVCStr, cboColsDiscountAmtEn, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "")       '6-7-14
                 If ItemSVCStr <> "" Then
                     A = FixAmt(ItemSVCStr, B2, True)   '6-7-14
                     If Not B2 Then
@@ -135,7 +135,7 @@ Partial Friend Class frmMain
                 ' An existing TxnTaxDetail is kept, not replaced.
                 If pAddObj.TxnTaxDetail Is Nothing Then pAddObj.TxnTaxDetail = New Intuit.Ipp.Data.TxnTaxDetail
                 ' An empty tax name leaves the tax code reference and total unset.
-                Call GetIfThereEither(ItemSVCStr, 65, False, Nothing, Nothing, False, B4, "", 0, True, -4, "", pOutReason)       '2-27-14 need B4
+                Call GetIfThereEither(ItemSVCStr, cboColsTaxCodeOnTransEn, False, Nothing, Nothing, False, B4, "", 0, True, -4, "", pOutReason)       '2-27-14 need B4
                 If ItemSVCStr <> "" Then
                     N = QBAPIV3Cl.GetTaxCodeNdx(ItemSVCStr, True, "", pOutReason)        '3-3-15
 

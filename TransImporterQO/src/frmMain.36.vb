@@ -27,7 +27,7 @@ Partial Friend Class frmMain
             PrevItem = False
 
             SearchStr = ""
-            GetIfThereEither(SearchStr, 117, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(SearchStr, cboColsInventorySiteEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
             CommonM.B = aTransImporterM.FormSettingsBase.optItemQuery(0).Checked
             B1 = True
@@ -52,11 +52,11 @@ Partial Friend Class frmMain
             MyTransAddObj = Nothing
 
             S = ""
-            GetIfThereEither(S, 128, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(S, cboColsTaxableItemEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
             ' Only the first character is tested, so "yes" and "Y" behave alike.
             S = UCase(Strings.Left(S, 1))
             UseHdrTaxCode = UseItemTaxCode
-            GetIfThereEither(UseHdrTaxCode, 108, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(UseHdrTaxCode, cboColsSalesTaxCodeOnItemEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
             bIsUSA = qbCommonQBOV3.QBCountry = "US"
             'We may want to override this with it really is taxable or not.
             If bIsUSA Then

@@ -120,7 +120,7 @@ Partial Friend Class frmMain
         ' would add the same order tax once per line, so it is read only on the first line.
         If iLineCntThisOrder = 1 Or myAddAllTaxLines Then 'have to only do the first line since we add everything, else add tax will add in additional tax if not careful
             qbCommonQBOV3.AmtStr = ""
-            GetIfThereEither(TheAmt, 62, False, Nothing, sTempFlds, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(TheAmt, cboColsSalesTaxAmtEn, False, Nothing, sTempFlds, False, False, "", 0, True, -4, "", "")
 
             ' FixVal reports through bGood whether TheAmt was numeric. A bad amount is still added
             ' here, but the check below stops before any tax line is written.

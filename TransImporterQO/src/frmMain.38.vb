@@ -66,7 +66,7 @@ Partial Friend Class frmMain
                 TaxTotRetFromQBDbl = TaxTotRetFromQBDbl
                 aTransImporterM.dTransTaxFromQB = TaxTotRetFromQBDbl
                 Dim ZP As String
-                CommonM.GetIfThereEither(ZP, 62, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                CommonM.GetIfThereEither(ZP, cboColsSalesTaxAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
                 ' Field 62 fills the original tax only when none is stored for this index yet, so
                 ' an existing value wins.
@@ -115,7 +115,7 @@ Partial Friend Class frmMain
                     Dim CMID As String = CreditMemoRet.Id
                     D = CreditMemoRet.Balance
                     TheAmt = Format(D, "0.00")
-                    CommonM.GetIfThereEither(pRetStr, 71, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    CommonM.GetIfThereEither(pRetStr, cboColsPayingRefNoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                     ' A balance that formats to 0.00 is reported as an error. The function then
                     ' returns False only if the operator cancels.
                     If Val(TheAmt) = 0 Then

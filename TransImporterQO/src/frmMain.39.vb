@@ -55,10 +55,10 @@ Partial Friend Class frmMain
 
             GetFldIfThere(TmpStr, pgmFTrnsType, True, 0, -99, "")
 
-            GetIfThereEither(TmpTheSpecText, 119, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(TmpTheSpecText, cboColsShipToEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
             'in case the name is from a different column WITH prefix
-            GetIfThereEither(TheName, 17, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(TheName, cboColsNameEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
             If txtPrefixNames.Text <> "" Then
                 If TheName <> "" Then
                     ' "~" in the prefix becomes a space. For example, "ABC~" and "Supply" give
@@ -71,7 +71,7 @@ Partial Friend Class frmMain
             ' default vendor is selected), then the default vendor combo.
             If TheName = "" Then
                 If cboVendors(0).Text = "" Then
-                    GetIfThereEither(TheName, 55, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    GetIfThereEither(TheName, cboColsVendorEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                 End If
             End If
 
@@ -80,15 +80,15 @@ Partial Friend Class frmMain
             End If
 
             'in case the name is from a different column
-            GetIfThereEither(VendorStr, 17, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(VendorStr, cboColsNameEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
 
             If VendorStr = "" Then
-                GetIfThereEither(VendorStr, 19, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+                GetIfThereEither(VendorStr, cboColsBAddr1En, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
             End If
 
             If VendorStr = "" Then
                 If cboVendors(0).Text = "" Then
-                    GetIfThereEither(VendorStr, 55, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+                    GetIfThereEither(VendorStr, cboColsVendorEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
                 End If
             End If
 
@@ -96,23 +96,23 @@ Partial Friend Class frmMain
                 VendorStr = cboVendors(0).Text
             End If
 
-            GetIfThereEither(TheDate, 35, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(TheDate, cboColsTrnsDateEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
             If TheDate = "" Then
                 TheDate = dtpTrnsDate.Value
             End If
             TheDateStrOurFormat = TheDate
 
-            GetIfThereEither(TheRefNo, 36, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(TheRefNo, cboColsRefNoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
             ' The unmodified ref no is kept for the break comparison with the next row's ref no.
             TheRefNoRaw = TheRefNo
 
-            GetIfThereEither(NxtRefNo, 36, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(NxtRefNo, cboColsRefNoEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
 
-            GetIfThereEither(qbCommonQBOV3.LineAmtStr, 52, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(qbCommonQBOV3.LineAmtStr, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
-            GetIfThereEither(TrnsDateRaw, 35, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-            GetIfThereEither(NxtTrnsDateRaw, 35, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(TrnsDateRaw, cboColsTrnsDateEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(NxtTrnsDateRaw, cboColsTrnsDateEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
             ' Only the text before the first space is kept, so a date with a time part compares
             ' equal to the same date at the break check.
             Ndx1 = InStr(TrnsDateRaw, " ")
@@ -150,7 +150,7 @@ Partial Friend Class frmMain
             End If
 
             'item inventory type from the data
-            GetIfThereEither(TmpStr, 132, False, aTransImporterM.FormMain.cboCol, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(TmpStr, cboColsSettingsItemTypeEn, False, aTransImporterM.FormMain.cboCol, Nothing, False, False, "", 0, True, -4, "", "")
             ' Only the first letter decides the type, in any case. In the online edition
             ' (DoingQBOE) the type is always Service. An unknown letter is logged, and the row
             ' stops only on Cancel.
@@ -194,10 +194,10 @@ Partial Friend Class frmMain
                 VendorStr = res
             End If
 
-            GetIfThereEither(NxtRefNo, 36, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(NxtRefNo, cboColsRefNoEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
 
             If cboCol(4).Text <> "" Then  'qty
-                GetIfThereEither(qbCommonQBOV3.QtyStr, 53, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                GetIfThereEither(qbCommonQBOV3.QtyStr, cboColsQty2En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                 If qbCommonQBOV3.QtyStr <> "" Then
                     If IsNumeric(qbCommonQBOV3.QtyStr) = False Then
                         pOutReason = "Quantity (" & qbCommonQBOV3.QtyStr & ") is not numeric row=" & Row
@@ -228,7 +228,7 @@ Partial Friend Class frmMain
                     End If
 
                     If UseTemplatePurchase = "" Then
-                        GetIfThereEither(UseTemplatePurchase, 45, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                        GetIfThereEither(UseTemplatePurchase, cboColsTemplateEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                     End If
                 End If
 
@@ -237,7 +237,7 @@ Partial Friend Class frmMain
                 End If
 
                 If TheName = "" Then
-                    GetIfThereEither(TheName, 55, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    GetIfThereEither(TheName, cboColsVendorEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                 End If
 
                 If TheName = "" Then
@@ -291,7 +291,7 @@ Partial Friend Class frmMain
 
                 ' The loop ends once this group's amount column lies past the sheet's used
                 ' columns.
-                Ndx1 = Col2Int(cboCol(52).Text, Nothing, "", -9, "", 0, "") + CellOp
+                Ndx1 = Col2Int(cboCol(cboColsLineAmtEn).Text, Nothing, "", -9, "", 0, "") + CellOp
                 ' This check runs before any field of the group is read, so no index past the
                 ' sheet is used.
                 If Ndx1 > ExcelStuffM.UsedColsSht Then
@@ -299,8 +299,8 @@ Partial Friend Class frmMain
                 End If
 
                 WhereAT = "DPT, tax 111 " & CStr(RowOp)
-                GetIfThereEither(LineTax, 65, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-                GetIfThereEither(TmpTax, 62, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                GetIfThereEither(LineTax, cboColsTaxCodeOnTransEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                GetIfThereEither(TmpTax, cboColsSalesTaxAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
                 GetIfThereEither(qbCommonQBOV3.ClassPurchaseLine, pgmFLineClass, False, Nothing, Nothing, False, False, "", CellOp, True, -4, "", "")
                 ' With lookup option 1 the line class is first replaced through the lookup table.
@@ -395,7 +395,7 @@ Partial Friend Class frmMain
                     qbCommonQBOV3.Item = ItemSplitAR(ItemSplitPtr)
 
                     qbCommonQBOV3.AmtStr = ""
-                    GetIfThereEither(TmpStr, 52, False, Nothing, Nothing, False, False, "", CellOp, True, -4, "", "")
+                    GetIfThereEither(TmpStr, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", CellOp, True, -4, "", "")
 
                     If TmpStr <> "" Then
                         qbCommonQBOV3.AmtStr = FixAmt(TmpStr, False, True)
@@ -404,14 +404,14 @@ Partial Friend Class frmMain
                     V2 = Nothing
                     ' With Chks(13) the account is read from the saved header row (HdrFlds)
                     ' instead of the current row.
-                    If (cboCol(49).Text <> "") AndAlso (cboCol(49).Text <> "") Then
+                    If (cboCol(cboColsAccnt1En).Text <> "") AndAlso (cboCol(cboColsAccnt1En).Text <> "") Then
                         'account name
                         If (Chks(13).Checked = True) Then  'sort shows header flds AS hdr flds in reports
                             'used to get the accnt ID from HDR list when sorted
-                            aTransImporterM.Accnt = FixAccnt(HdrFlds(Col2Int(cboCol(49).Text, Nothing, "", -9, "", 0, "") + CellOp), V, V2, "Num", "")
+                            aTransImporterM.Accnt = FixAccnt(HdrFlds(Col2Int(cboCol(cboColsAccnt1En).Text, Nothing, "", -9, "", 0, "") + CellOp), V, V2, "Num", "")
 
                         Else
-                            aTransImporterM.Accnt = FixAccnt(Flds(Col2Int(cboCol(49).Text, Nothing, "", -9, "", 0, "") + CellOp), V, V2, "Num", "")
+                            aTransImporterM.Accnt = FixAccnt(Flds(Col2Int(cboCol(cboColsAccnt1En).Text, Nothing, "", -9, "", 0, "") + CellOp), V, V2, "Num", "")
 
                         End If
 
@@ -492,12 +492,12 @@ Partial Friend Class frmMain
 
                     WhereAT = "DPT, accnt 1 " & CStr(RowOp) & "/" & LineTax & "/" & TmpTax & " item=" & qbCommonQBOV3.Item & " Split Ndx=" & ItemSplitNdx & " ptr=" & ItemSplitPtr
 
-                    If (cboCol(56).Text <> "") AndAlso (cboCol(56).Text <> "") Then
+                    If (cboCol(cboColsAccntTransEn).Text <> "") AndAlso (cboCol(cboColsAccntTransEn).Text <> "") Then
 
                         If (Chks(13).Checked = True) Then  'sort shows header flds AS hdr flds in reports
 
                             'used to get the accnt ID from HDR list when sorted
-                            aTransImporterM.Accnt3 = FixAccnt(HdrFlds(Col2Int(cboCol(56).Text, Nothing, "", -9, "", 0, "") + CellOp), V, V2, "Num", "")
+                            aTransImporterM.Accnt3 = FixAccnt(HdrFlds(Col2Int(cboCol(cboColsAccntTransEn).Text, Nothing, "", -9, "", 0, "") + CellOp), V, V2, "Num", "")
 
                         Else
                             GetFldIfThere(TmpStr, 56, False, CellOp, -99, "")
@@ -512,10 +512,10 @@ Partial Friend Class frmMain
                         ' types it also overrides the expense account on the header pass.
                         If (aTransImporterM.FormInternal.optTempBill.Checked) OrElse (aTransImporterM.FormInternal.optTempVendorCredit.Checked) Then
                             Ndx1 = Ndx1
-                        ElseIf (cboCol(56).Text <> "") AndAlso (cboCol(56).Text <> "") Then  'misc
+                        ElseIf (cboCol(cboColsAccntTransEn).Text <> "") AndAlso (cboCol(cboColsAccntTransEn).Text <> "") Then  'misc
                             If (Chks(13).Checked = True) Then  'sort shows header flds AS hdr flds in reports
                                 'used to get the accnt ID from HDR list when sorted
-                                aTransImporterM.Accnt = FixAccnt(HdrFlds(Col2Int(cboCol(56).Text, Nothing, "", -9, "", 0, "") + CellOp), V, V2, "Num", "")
+                                aTransImporterM.Accnt = FixAccnt(HdrFlds(Col2Int(cboCol(cboColsAccntTransEn).Text, Nothing, "", -9, "", 0, "") + CellOp), V, V2, "Num", "")
 
                             Else
                                 GetFldIfThere(TmpStr, 56, False, CellOp, -99, "")
@@ -654,8 +654,8 @@ Partial Friend Class frmMain
 
                     'line amount
                     aQBRelated.LineAmountDbl = 0
-                    If Len(cboCol(52).Text) > 0 Then  'line amount
-                        GetIfThereEither(aQBRelated.LineAmountStr, 52, False, Nothing, Nothing, False, False, "", CellOp, True, -4, "", "")
+                    If Len(cboCol(cboColsLineAmtEn).Text) > 0 Then  'line amount
+                        GetIfThereEither(aQBRelated.LineAmountStr, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", CellOp, True, -4, "", "")
                         aQBRelated.LineAmountDbl = FixVal(qbCommonQBOV3.LineAmtStr, False, True)
                     End If
 
@@ -737,15 +737,15 @@ Partial Friend Class frmMain
 
                     ' The vendor is filled only while empty: column 17 with its prefix, then
                     ' column 55, then the default vendor combo.
-                    If (Len(cboCol(17).Text) > 0) AndAlso (DoPurchaseTrans_MyVendor = "") Then
-                        B = GetIfThereEither(DoPurchaseTrans_MyVendor, 17, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")  'vendor
+                    If (Len(cboCol(cboColsNameEn).Text) > 0) AndAlso (DoPurchaseTrans_MyVendor = "") Then
+                        B = GetIfThereEither(DoPurchaseTrans_MyVendor, cboColsNameEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")  'vendor
                         If (txtPrefixNames.Text <> "") AndAlso (DoPurchaseTrans_MyVendor <> "") Then
                             DoPurchaseTrans_MyVendor = Replace(txtPrefixNames.Text, "~", " ") & DoPurchaseTrans_MyVendor
                         End If
 
                     End If
-                    If (DoPurchaseTrans_MyVendor = "") AndAlso (Len(cboCol(55).Text) > 0) Then
-                        GetIfThereEither(DoPurchaseTrans_MyVendor, 55, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")  'misc name/vendor
+                    If (DoPurchaseTrans_MyVendor = "") AndAlso (Len(cboCol(cboColsVendorEn).Text) > 0) Then
+                        GetIfThereEither(DoPurchaseTrans_MyVendor, cboColsVendorEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")  'misc name/vendor
                     End If
 
                     If (DoPurchaseTrans_MyVendor = "") Then
@@ -753,9 +753,9 @@ Partial Friend Class frmMain
                     End If
 
                     qbCommonQBOV3.custNm = ""
-                    If Len(cboCol(98).Text) > 0 Then
-                        qbCommonQBOV3.custNm = Flds(Col2Int(cboCol(98).Text, Nothing, "", -9, "", 0, "") + CellOp)
-                        GetIfThereEither(qbCommonQBOV3.custNm, 98, False, Nothing, Nothing, False, False, "", CellOp, True, -4, "", "")
+                    If Len(cboCol(cboColsLineEntityEn).Text) > 0 Then
+                        qbCommonQBOV3.custNm = Flds(Col2Int(cboCol(cboColsLineEntityEn).Text, Nothing, "", -9, "", 0, "") + CellOp)
+                        GetIfThereEither(qbCommonQBOV3.custNm, cboColsLineEntityEn, False, Nothing, Nothing, False, False, "", CellOp, True, -4, "", "")
                     End If
 
                     ' A lookup result that is empty or "/" leaves the customer name as read.
@@ -787,22 +787,22 @@ Partial Friend Class frmMain
 
                     'the service date entry
                     sServiceDate = ""
-                    If (Len(cboCol(42).Text) > 0) Then
-                        sServiceDate = Flds(Col2Int(cboCol(42).Text, Nothing, "", -9, "", 0, "") + CellOp)
+                    If (Len(cboCol(cboColsServiceDateEn).Text) > 0) Then
+                        sServiceDate = Flds(Col2Int(cboCol(cboColsServiceDateEn).Text, Nothing, "", -9, "", 0, "") + CellOp)
                     End If
 
                     MfgNo = ""
-                    If (Len(cboCol(61).Text) > 0) Then
-                        MfgNo = Flds(Col2Int(cboCol(61).Text, Nothing, "", -9, "", 0, "") + CellOp)
+                    If (Len(cboCol(cboColsMfgNoEn).Text) > 0) Then
+                        MfgNo = Flds(Col2Int(cboCol(cboColsMfgNoEn).Text, Nothing, "", -9, "", 0, "") + CellOp)
                     End If
 
                     WhereAT = "DPT, 44444 " & CStr(RowOp) & "/" & LineTax & "/" & TmpTax & " item=" & qbCommonQBOV3.Item & " Split Ndx=" & ItemSplitNdx & " ptr=" & ItemSplitPtr
 
                     qbCommonQBOV3.CustomerNm = qbCommonQBOV3.custNm
 
-                    GetIfThereEither(res, 17, True, Nothing, Nothing, False, B, "", 0, True, -4, "", pOutReason)  'vendor
-                    GetIfThereEither(TmpStr, 36, True, Nothing, Nothing, False, B1, "", 0, True, -4, "", pOutReason)  'Ref no
-                    GetIfThereEither(StrX1, 35, True, Nothing, Nothing, False, B2, "", 0, True, -4, "", pOutReason)  'txn date
+                    GetIfThereEither(res, cboColsNameEn, True, Nothing, Nothing, False, B, "", 0, True, -4, "", pOutReason)  'vendor
+                    GetIfThereEither(TmpStr, cboColsRefNoEn, True, Nothing, Nothing, False, B1, "", 0, True, -4, "", pOutReason)  'Ref no
+                    GetIfThereEither(StrX1, cboColsTrnsDateEn, True, Nothing, Nothing, False, B2, "", 0, True, -4, "", pOutReason)  'txn date
 
                     ' Dt1 changes only when a date was found. Otherwise it keeps the previous
                     ' row's value, so rows with no date compare equal on the date. A date that
@@ -884,11 +884,11 @@ Step2:
                             'for account then vendor then add hdr
                             DoPurchaseTrans_MyVendor = cboVendors(ThisVendorNdxZero).Text
                             If (cboVendors(ThisVendorNdxZero).Text) = "" Then
-                                TmpStr = cboCol(17).Text
+                                TmpStr = cboCol(cboColsNameEn).Text
                                 DoPurchaseTrans_MyVendor = ""
                                 bHdrDoneButNeedsCust = True
                                 If (TmpStr <> "") Then
-                                    GetIfThereEither(DoPurchaseTrans_MyVendor, 17, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")  'vendor
+                                    GetIfThereEither(DoPurchaseTrans_MyVendor, cboColsNameEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")  'vendor
                                     If (txtPrefixNames.Text <> "") AndAlso (DoPurchaseTrans_MyVendor <> "") Then
                                         DoPurchaseTrans_MyVendor = Replace(txtPrefixNames.Text, "~", " ") & DoPurchaseTrans_MyVendor
                                     End If
@@ -932,7 +932,7 @@ Step2:
                                     TmpStr = cboAccntPayables.Text
                                 End If
                                 If TmpStr = "" Then
-                                    GetIfThereEither(TmpStr, 56, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                                    GetIfThereEither(TmpStr, cboColsAccntTransEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                                 End If
 
                                 If AddTrnsHdrPurchase(DoPurchaseTrans_MyVendor, qbCommonQBOV3.ShipMethod, VendorStr, TmpStr, "") = False Then
@@ -1033,7 +1033,7 @@ Step2:
                             End If
                         End If
 
-                        GetIfThereEither(ColJ, 52, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                        GetIfThereEither(ColJ, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                         TmpQ = ColJ
                         If Val(TmpQ) = 0 Then
                             TmpQ = ""
@@ -1054,7 +1054,7 @@ Step2:
                         If Val(qbCommonQBOV3.QtyStr) = 0 Then
                             qbCommonQBOV3.QtyStr = ""
                         End If
-                        GetIfThereEither(TmpQ, 52, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                        GetIfThereEither(TmpQ, cboColsLineAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                         If Val(TmpQ) = 0 Then
                             TmpQ = ""
                         End If
@@ -1071,7 +1071,7 @@ Step2:
 
                         ' Column 48 is added to the unit cost, not to the line amount.
                         If aTransImporterM.FormSettings.chkCustomVCAddAmt2.Checked Then
-                            GetIfThereEither(TmpStr, 48, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                            GetIfThereEither(TmpStr, cboColsLineAmt2En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                             If TmpStr <> "" Then
                                 D = Val(qbCommonQBOV3.CostStr)
                                 D2 = FixVal(TmpStr, False, True) + D

@@ -190,7 +190,7 @@ L1:
 
 			' Shipping and discount lines are added only for thisPV 7 and up, and never to checks.
 			If (thisPV >= 7 AndAlso DoingTrns <> "CHECK") Then  ' check has it's own
-				Call GetIfThereEither(NMI, 120, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "")  ' shipping
+				Call GetIfThereEither(NMI, cboColsShippingAmtEn, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "")  ' shipping
 				If NMI <> "" AndAlso cboItemExtraShipping.Text <> "" Then
 					S = FixAmt(NMI, B2, True)
 					If B2 = False Then
@@ -210,7 +210,7 @@ L1:
 				End If
 
 L7:
-				Call GetIfThereEither(NMI, 121, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "")  ' discount
+				Call GetIfThereEither(NMI, cboColsDiscountAmtEn, False, Nothing, Nothing, False, B, "", 0, True, -4, "", "")  ' discount
 				If NMI <> "" AndAlso cboItemExtraDiscount.Text <> "" Then
 					S = FixAmt(NMI, B2, True)
 					If B2 = False Then

@@ -43,7 +43,7 @@ Partial Class frmMain
     If thisPV < 7 Then Return True
     Dim NewName As String
     Dim CreateJERet As String
-    GetIfThereEither(IFInfo, 99, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+    GetIfThereEither(IFInfo, cboColsSpecEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
     ' With no column info, no rule can be evaluated, so this counts as success.
     If IFInfo = "" Then
       Return True

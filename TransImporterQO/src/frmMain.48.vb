@@ -47,18 +47,18 @@ Partial Friend Class frmMain
         Dim CoAddr2 As String
         Dim CoAddr3 As String
 
-        GetIfThereEither(FirstName, 80, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
-        GetIfThereEither(CoAddr3, 81, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
-        GetIfThereEither(CoAddr2, 82, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
-        GetIfThereEither(CustNameFld, 76, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
-        GetIfThereEither(Company, 83, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
-        GetIfThereEither(JobName, 58, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(FirstName, cboColsFNameEn, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(CoAddr3, cboColsLNameEn, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(CoAddr2, cboColsMNameEn, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(CustNameFld, cboColsPhone1En, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(Company, cboColsCompanyEn, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(JobName, cboColsJobEn, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
         ' Field 77 is read only when field 76 is blank.
         If CustNameFld = "" Then
-            GetIfThereEither(CustNameFld, 77, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(CustNameFld, cboColsPhone2En, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
         End If
-        GetIfThereEither(City, 74, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
-        GetIfThereEither(CoAddr1, 17, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(City, cboColsEmailEn, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(CoAddr1, cboColsNameEn, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
 
         RawName = CoAddr1
         If RawName = "" Then RawName = Trim(FirstName & " " & CoAddr3)

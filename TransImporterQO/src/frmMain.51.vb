@@ -81,7 +81,7 @@ Partial Friend Class frmMain
             b = False
             pOutObj = Nothing
 
-            GetIfThereEither(VendorName, 55, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(VendorName, cboColsVendorEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
             ' Desc is looked up only when still empty, and option 38 turns off the lookup.
             If Desc = "" Then
                 If Not lstOptSettings.GetItemChecked(38) Then
@@ -105,7 +105,7 @@ Partial Friend Class frmMain
                 'Inventory
                 pOutOrItemType = ItemTypeEnum.Inventory
                 Dim myStartDate As String = ""
-                GetIfThereEither(myStartDate, 134, False, FormMain.cboCol, Nothing, False, False, "", 0, True, -4, "", "")
+                GetIfThereEither(myStartDate, cboColsSettingsItemInventoryStartDateEn, False, FormMain.cboCol, Nothing, False, False, "", 0, True, -4, "", "")
                 ' With no start date in the row, it defaults to twelve months before today, as the
                 ' current culture's date string.
                 If myStartDate = "" Then

@@ -63,7 +63,7 @@ Partial Friend Class frmMain
                         End If
                     End If
 
-                    GetIfThereEither(sTempCustID, 62, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    GetIfThereEither(sTempCustID, cboColsSalesTaxAmtEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                     ' A non-numeric tax amount prompts the user. A cancel (retB = 2) exits with
                     ' False; any other answer blanks the amount and carries on.
                     If sTempCustID <> "" AndAlso Not IsNumeric(sTempCustID) Then
@@ -88,13 +88,13 @@ Partial Friend Class frmMain
                     End If
 
                     ' Going to assume all taxcodes are from cust because first line is normally the one that's used  
-                    GetIfThereEither(sCustTaxValue, 64, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    GetIfThereEither(sCustTaxValue, cboColsCustSalesTaxCodeEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                     If sCustTaxValue <> "" Then
                         UseCustTaxCode = sCustTaxValue
                         TaxEx = sCustTaxValue
                     End If
 
-                    GetIfThereEither(sCustTaxValue, 108, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    GetIfThereEither(sCustTaxValue, cboColsSalesTaxCodeOnItemEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                     If sCustTaxValue <> "" Then
                         UseCustTaxItem = sCustTaxValue
                         sCustIDTax = sCustTaxValue
@@ -246,7 +246,7 @@ veryearly:
             oAdditional = FormInternal.optTempPurchaseNeither.Checked
             D = FixVal(TheAmt, False, True)
             ' The account is read from mapped field 56 only when it is still blank.
-            If Accnt3 = "" Then GetIfThereEither(Accnt3, 56, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            If Accnt3 = "" Then GetIfThereEither(Accnt3, cboColsAccntTransEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
             ' The amount's sign picks the transaction type: negative creates a credit card credit,
             ' zero or positive creates a charge.
             If D < 0 Then

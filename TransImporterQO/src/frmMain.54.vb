@@ -96,8 +96,8 @@ Partial Friend Class frmMain
             aTransObject = SalesReceiptAdd
             ' rr still holds TheRefNo here and is passed to SalesReceiptAddSub after these two
             ' calls.
-            GetIfThereEither(rr, 116, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-            GetIfThereEither(rr, 50, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(rr, cboColsAccntDepositToEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(rr, cboColsAccnt2En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
 
             aQBCom.SalesReceiptAddSub(pCust, "", pMemo, Nothing, Nothing, "", "", TemplateSales, "", Nothing, Nothing, "", "", "", "", "",

@@ -139,14 +139,14 @@ Partial Friend Class frmMain
         If Not DoAnyLookUP Then GoTo JustGetName
 
         'Get Customer Account No
-        If DoAnyLookUP AndAlso cboCol(18).Text <> "" Then
+        If DoAnyLookUP AndAlso cboCol(cboColsAcctNoEn).Text <> "" Then
             ' Column 18 holds the account number. When it is blank no lookup is done and the
             ' passed name is kept.
-            GetIfThereEither(sAcctNo, 18, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
-            If cboCol(18).Text = "" Then
+            GetIfThereEither(sAcctNo, cboColsAcctNoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            If cboCol(cboColsAcctNoEn).Text = "" Then
                 pNxtNameAcctNo = ""
             Else
-                GetIfThereEither(pNxtNameAcctNo, 18, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
+                GetIfThereEither(pNxtNameAcctNo, cboColsAcctNoEn, False, Nothing, nxtFlds, False, False, "", 0, True, -4, "", "")
                 MyRtnStrOnlyNmPos = MyRtnStrOnlyNmPos
             End If
             ' An empty account number skips the search and leaves pOutReason empty.
@@ -182,7 +182,7 @@ Partial Friend Class frmMain
                     pOutReason = "Lookup value not found " & sAcctNo
                 End If
             End If
-        ElseIf DoAnyLookUP AndAlso cboCol(18).Text = "" Then
+        ElseIf DoAnyLookUP AndAlso cboCol(cboColsAcctNoEn).Text = "" Then
             MyRtnStrOnlyNmPos = MyRtnStrOnlyNmPos
         End If
 

@@ -79,7 +79,7 @@ Partial Friend Class frmMain
 
                 'for each must go thru itns in the collection! sheeeeit!
                 If FormSettings.txtAltNameAsLine.Text <> "" Then
-                    CommonM.GetIfThereEither(b, 12, False, FormSettings.cboColAlt, Nothing, False, False, "", 0, True, -4, "", "")
+                    CommonM.GetIfThereEither(b, cboColsAltFNameEn, False, FormSettings.cboColAlt, Nothing, False, False, "", 0, True, -4, "", "")
                     CommonM.GetIfThereEither(a, 14, False, FormSettings.cboColAlt, Nothing, False, False, "", 0, True, -4, "", "")
                     sWk3 = b & " " & a
                     i = Val(FormSettings.txtAltNameAsLine.Text)
@@ -223,7 +223,7 @@ ERH:
         Dim NeedOne As Boolean = True
         Dim TargRow As Integer = -4
         Dim Fld1 As String = ""
-        GetIfThereEither(s, 35, UsePV, xCBO, ndxAR, UseTAC, B, HdrNm, QBFldNm, NeedOne, TargRow, Fld1, sOut)
+        GetIfThereEither(s, cboColsTrnsDateEn, UsePV, xCBO, ndxAR, UseTAC, B, HdrNm, QBFldNm, NeedOne, TargRow, Fld1, sOut)
         If B Then
             If s <> "" Then
                 ' Time-only cell text with no date part is treated as empty, so the picker date is

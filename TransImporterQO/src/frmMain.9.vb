@@ -59,7 +59,7 @@ Partial Friend Class frmMain
         qbCommonQBOV3.ClassSales = ""
         qbCommonQBOV3.ClassPurchase = ""
 
-        GetIfThereEither(qbCommonQBOV3.Rep, 38, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(qbCommonQBOV3.Rep, cboColsRepEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
         ' Only names longer than 5 characters are looked up. A case-insensitive match on the full
         ' rep name is replaced by that rep's initials; with no match the text stays as read.
@@ -79,11 +79,11 @@ Partial Friend Class frmMain
                 End If
             Next
         End If
-        GetIfThereEither(qbCommonQBOV3.Terms, 41, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(qbCommonQBOV3.Terms, cboColsTermsEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
         ' WhereAT only labels the current step for the message built in ERH.
         WhereAT = "ATH, SPO "
-        GetIfThereEither(PORef, 43, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(PORef, cboColsPOEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
         ' With this option on, commas are removed, so "12,345" becomes "12345".
         If ChksARs(7).Checked Then
@@ -92,10 +92,10 @@ Partial Friend Class frmMain
 
         WhereAT = "ATH, Line Amt "
 
-        GetIfThereEither(PaymentMethod, 69, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(PaymentMethod, cboColsPaymentMethodEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
         'take blank date off bill 
-        GetIfThereEither(ShipDateStr, 40, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(ShipDateStr, cboColsShipDateEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
         ' ShipDate is set only when a ship date is present; otherwise it keeps whatever it already
         ' held.
         If ShipDateStr <> "" Then
@@ -110,7 +110,7 @@ Partial Friend Class frmMain
         qbCommonQBOV3.ClassSales = cboClassSales.Text
         ' ReplaceWord starts as Nothing. In VB a Nothing string compares equal to "", so a field
         ' left unset counts as blank here.
-        GetIfThereEither(ReplaceWord, 46, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(ReplaceWord, cboColsClassEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
         ' A class read from the row overrides the combo's class. When lookup option 0 is checked,
         ' it is also mapped through the class replacement table.
@@ -128,7 +128,7 @@ Partial Friend Class frmMain
             If L3 > -1 Then qbCommonQBOV3.ClassSales = ClassFNAR(L3)
         End If
 
-        GetIfThereEither(qbCommonQBOV3.Memo, 63, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(qbCommonQBOV3.Memo, cboColsMsgMemoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
         qbCommonQBOV3.Memo = ToSpecChars(qbCommonQBOV3.Memo)
 
         WhereAT = "ATH, name "
@@ -154,7 +154,7 @@ Partial Friend Class frmMain
             If A1 = False Then A1 = lstOptSettingsPro.GetItemChecked(5)
 
         End If
-        GetIfThereEither(Accnt, 49, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(Accnt, cboColsAccnt1En, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
         Accnt = FixAccnt(Accnt, V2, V3, "Num", "")
         ' 12-31-17
@@ -186,12 +186,12 @@ Partial Friend Class frmMain
             If Strings.Left(pType, 1) = "S" Or pType = "" Then
                 'V12.2.10 MOVE THIS
                 If cboCustomer(CInt(chkCustomerSorted.CheckState)).Text = "" Then ' Sales, no Cust name use default
-                    s = cboCol(17).Text
+                    s = cboCol(cboColsNameEn).Text
                     If s = "" Then
                         s = MakeCustNm(Flds, "", "", lstOptSettingsPremier.GetItemChecked(0), "")
                     End If
                     WhereAT = "GHD, name blank get either " & 71
-                    GetIfThereEither(ReplaceWord, 71, False, Nothing, Nothing, False, B2, "", 0, True, -4, "", "")
+                    GetIfThereEither(ReplaceWord, cboColsPayingRefNoEn, False, Nothing, Nothing, False, B2, "", 0, True, -4, "", "")
 
                     ' Receive Payment and "none" sales templates go on without a customer and
                     ' raise no error.
@@ -233,7 +233,7 @@ Partial Friend Class frmMain
             ElseIf Strings.Left(pType, 1) = "P" AndAlso Strings.Left(pTrnsType, 1) = "P" Then
                 'V12.2.10 MOVE THIS
                 If cboVendors(ThisVendorNdxZero).Text = "" Then ' Sales, no Cust name use default
-                    s = cboCol(17).Text
+                    s = cboCol(cboColsNameEn).Text
                     If s = "" Then
                         Msg = "No Name for record at row=" & InCntWorkingOn & " and there is no default Vendor"
                         pOutReason = Msg
@@ -264,10 +264,10 @@ Partial Friend Class frmMain
                 If qbCommonQBOV3.ThisVendorNdx < 0 Then qbCommonQBOV3.ThisVendorNdx = 0
                 If cboVendors(ThisVendorNdxZero).Text = "" Then ' Sales, no Cust name use default
 
-                    GetIfThereEither(pInOutName, 55, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    GetIfThereEither(pInOutName, cboColsVendorEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
                     'Payee may end up with ~name if the other option is chosed for bills
-                    If pInOutName = "" Then GetIfThereEither(pInOutName, 17, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    If pInOutName = "" Then GetIfThereEither(pInOutName, cboColsNameEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                     If txtPrefixNames.Text <> "" AndAlso pInOutName <> "" Then
                         ' Each "~" in the prefix becomes a space, so prefix "CC~" with name "Acme"
                         ' gives "CC Acme".
@@ -281,7 +281,7 @@ Partial Friend Class frmMain
             ElseIf Strings.Left(pType, 1) = "P" Then
                 'V15.0.0.17
                 If cboVendors(ThisVendorNdxZero).Text = "" Then ' Sales, no Cust name use default
-                    s = cboCol(17).Text
+                    s = cboCol(cboColsNameEn).Text
                     ' Checks are excluded, so a Check with no name raises no error here.
                     If s = "" AndAlso
                         DoingTrns <> "CHECK" Then
@@ -341,7 +341,7 @@ Partial Friend Class frmMain
         ' GetRefNo gives a first value; a reference number read from the row replaces it.
         sRefNo = GetRefNo(B, False, pOutReason)
 
-        GetIfThereEither(sRefNo, 36, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(sRefNo, cboColsRefNoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
         ' TheRefNoRaw keeps the value before any commas are removed.
         TheRefNoRaw = sRefNo
@@ -360,7 +360,7 @@ Partial Friend Class frmMain
         If UseTemplatePurchase = "" Then
             If DoingDynaTrns = False Then UseTemplatePurchase = B4DLM(cboTemplatePurchase.Text, "       ~", "", Nothing)
             'Make it so that if Vendor template is blank
-            If UseTemplatePurchase = "" Then GetIfThereEither(UseTemplatePurchase, 45, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            If UseTemplatePurchase = "" Then GetIfThereEither(UseTemplatePurchase, cboColsTemplateEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
         End If
         If DoingDynaTrns = False Then qbCommonQBOV3.TemplatePurchase = UseTemplatePurchase
         ' This is the only path that returns True.

@@ -68,7 +68,7 @@ Partial Friend Class frmMain
             fnDebug("Do Sales Payment Entered ", 5, , True, True)
 
             If pLineAmtStr = "" Then
-                Call GetIfThereEither(LineAmtStr, 54,,,,, B)
+                Call GetIfThereEither(LineAmtStr, cboColsPaymentAmtEn,,,,, B)
                 ' For example, "12.5" with SignChange -1 becomes "-12.50".
                 If LineAmtStr <> "" Then LineAmtStr = Format(Val(LineAmtStr) * SignChange, "0.00")
             End If
@@ -93,7 +93,7 @@ Partial Friend Class frmMain
                 nStop = nStop
 
                 If FormMain.chkPaymentPostInvoice.Checked Then
-                    GetIfThereEither(pmtRefNo, 36,,,,, B,,,,,, tRetStr)
+                    GetIfThereEither(pmtRefNo, cboColsRefNoEn,,,,, B,,,,,, tRetStr)
 
                     If pmtRefNo = "" Then
                         pOutReason = "Receive Payment does not have a reference number " +

@@ -89,7 +89,7 @@ Partial Module qbCommonQBOV3
             ' Falls back to the split-level class in field 46 when the transaction has none.
             If tLookupNm = "" Then
                 ' no trans level class. see if spl level
-                Call GetIfThereEither(tLookupNm, 46, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                Call GetIfThereEither(tLookupNm, cboColsClassEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
             End If
 
             If Not tLookupNm = "" Then
@@ -162,7 +162,7 @@ Partial Module qbCommonQBOV3
                 End If
             End If
 
-            Call GetIfThereEither(tLookupNm, 124, True, Nothing, Flds, False, False, "", 0, True, -4, "", "")
+            Call GetIfThereEither(tLookupNm, cboColsDepartmentEn, True, Nothing, Flds, False, False, "", 0, True, -4, "", "")
 
             tLookupNm = TheDepartment ' no need to put in tDepartmentPL here as it is on the Trns (Header)
             If Not tLookupNm = "" Then
@@ -429,7 +429,7 @@ Partial Module qbCommonQBOV3
                 End If
             End If
 
-            Call GetIfThereEither(TaxCode, 64, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            Call GetIfThereEither(TaxCode, cboColsCustSalesTaxCodeEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
 
             If Not TaxCode = "" Then
                 ' Tax codes are never created here; a missing one is only reported. Yes
@@ -452,7 +452,7 @@ Partial Module qbCommonQBOV3
 
             ' An empty header name falls back to the split-level name in field 98.
             If Z = "" Then
-                Call GetIfThereEither(Z, 98, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                Call GetIfThereEither(Z, cboColsLineEntityEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                 If Not Z = "" Then
                     tNdx = tNdx
                 End If
@@ -581,7 +581,7 @@ Partial Module qbCommonQBOV3
 
                         ' The split-level name from field 98, when given, is also added as a
                         ' customer, whatever the vendor result above.
-                        Call GetIfThereEither(tEntityNm, 98, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                        Call GetIfThereEither(tEntityNm, cboColsLineEntityEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                         If tEntityNm <> "" AndAlso Not FormMain.lstOptSettings.GetItemChecked(19) Then
                             If FormMain.AddModTheCustomer(False, "", "", tEntityNm, ZZ, True, "", -44, pOutReason) = False Then
                                 pOutReason = "Failed To add Customer " & Z & pOutReason
@@ -659,7 +659,7 @@ Partial Module qbCommonQBOV3
                     End If
                     ' Z is read again from field 98 here, replacing the name used by the
                     ' account-type checks above.
-                    Call GetIfThereEither(Z, 98, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+                    Call GetIfThereEither(Z, cboColsLineEntityEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
                     If Not Z = "" Then
                         IsACheck = True
                         If QBAPIV3Cl.ThisAccntNdx > -1 Then

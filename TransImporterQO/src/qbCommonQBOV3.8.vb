@@ -26,7 +26,7 @@ Partial Module qbCommonQBOV3
 
             ' The name comes from import column 98. A row with no name has nothing to match, so it
             ' counts as success and skips the lookup.
-            GetIfThereEither(aName, 98, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+            GetIfThereEither(aName, cboColsLineEntityEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
             If aName = "" Then
                 DoListLookUpEntityName = True
                 GoTo BustOut
@@ -292,7 +292,7 @@ L1:
         ' An empty column falls back to the default from the settings form.
         If aStr = "" Then Is1099 = My.Forms.frmSettings.chkVendor1099.Checked
         Dim aAcctNum As String = ""
-        GetIfThereEither(aAcctNum, 87, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(aAcctNum, cboColsResaleNoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
         VendorAddFromCheckSub = aQBCom.VendorAddSub(pName, Nothing, Nothing, Nothing, "", "", "",
                                                     Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
                                                     BAddrAR,

@@ -145,7 +145,7 @@ Partial Module qbCommonQBOV3
             QBAPIV3Cl.QBGetVal(CheckAdd.RemitToAddr.Country, Cust, False, False, False)
             If Cust <> "" Then BAddrAR(16) = Cust
         End If
-        GetIfThereEither(Cust, 87, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(Cust, cboColsResaleNoEn, False, Nothing, Nothing, False, False, "", 0, True, -4, "", "")
         ' retB = 2 is the cancelled outcome, also tested in the employee handler. The add is
         ' skipped.
         If bStop Then
