@@ -180,6 +180,13 @@ L0:
 109:    WB3 = Nothing
 110:    ExcelAppObj = Nothing
     End Sub
+
+    ''' <summary>What Sheets or Worksheets takes for a sheet text: its position when the text is a number, else its name.</summary>
+    Private Function SheetKey(ByVal pSheet As String) As Object
+        If IsNumeric(pSheet) Then Return CInt(Val(pSheet))
+        Return pSheet
+    End Function
+
     ''' <summary>
     ''' Opens pFFn and returns the book in pWB and the sheet in pWS. While ssOpened is True it does
     ''' nothing and returns True, leaving pWB and pWS as the caller passed them, so a second file
@@ -240,7 +247,7 @@ L0:
 120:                        RetStr = UCase(sAR(SheetNumI))
 121:                        For Each pWB In ExcelAppObj.Workbooks 'this opens the last books......
 122:                            If RetStr = UCase(pWB.Name) Then
-123:                                pWS = pWB.Worksheets.Item(If(IsNumeric(tStr), CObj(CInt(Val(tStr))), CObj(tStr)))
+123:                                pWS = pWB.Worksheets.Item(SheetKey(tStr))
 124:                                ssOpened = True
 125:                                ssDoCloseSave = False
                                     'and is superfelous code and will blow up
@@ -334,10 +341,10 @@ L2:
 100:            If Not openSS(pFFn, pWB, pWS, pSheet, pVisible, pHow, pOutHow, "") Then Exit Sub
             Else
 105:            If pWB IsNot Nothing Then
-106:                pWS = pWB.Sheets(If(IsNumeric(pSheet), CObj(CInt(Val(pSheet))), CObj(pSheet)))
+106:                pWS = pWB.Sheets(SheetKey(pSheet))
                 Else
 108:                pWB = ExcelAppObj.Workbooks.Open(pFFn, True)
-109:                pWS = pWB.Sheets(If(IsNumeric(pSheet), CObj(CInt(Val(pSheet))), CObj(pSheet)))
+109:                pWS = pWB.Sheets(SheetKey(pSheet))
                 End If
             End If
         End With
@@ -354,7 +361,7 @@ L2:
 102:            If Not openSS(pFFn, pWB, pWS, pSheet, pVisible, pHow, pOutHow, "") Then Exit Sub
             End If
 103:        pWB = ExcelAppObj.Workbooks.Open(pFFn, True)
-104:        pWS = pWB.Sheets(If(IsNumeric(pSheet), CObj(CInt(Val(pSheet))), CObj(pSheet)))
+104:        pWS = pWB.Sheets(SheetKey(pSheet))
         End With
     End Sub
 
