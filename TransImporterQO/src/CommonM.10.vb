@@ -772,17 +772,15 @@ GetCheckBox:
                                 ' The item whose trimmed text equals the bracketed name is
                                 ' checked, ignoring case; no match changes nothing.
                                 If KeyWordValEx <> "" AndAlso Not IsNumeric(KeyWordValEx) Then   ' Use internal reference # 
-                                    If Not IsNumeric(KeyWordValEx) Then
-                                        tmps = UCase(KeyWordValEx)
-                                        For I2 = 0 To CLST.Items.Count - 1
-                                            ' Find internal reference that matches CurDBName
-                                            tim = UCase(Trim(CLST.Items(I2)))
-                                            If tmps = tim Then
-                                                CLST.SetItemChecked(I2, KeyVal)
-                                                GoTo NextI
-                                            End If
-                                        Next
-                                    End If
+                                    tmps = UCase(KeyWordValEx)
+                                    For I2 = 0 To CLST.Items.Count - 1
+                                        ' Find internal reference that matches CurDBName
+                                        tim = UCase(Trim(CLST.Items(I2)))
+                                        If tmps = tim Then
+                                            CLST.SetItemChecked(I2, KeyVal)
+                                            GoTo NextI
+                                        End If
+                                    Next
                                     GoTo NextI
 
                                 ElseIf IsNumeric(KeyWordValEx) Then

@@ -17,8 +17,7 @@ Partial Friend Class frmMain
         On Error Resume Next
 
 
-        Dim bLoaded As Boolean = False
-        bLoaded = frmFreeAds.Logical_Form_Load(1, True)
+        Dim bLoaded As Boolean = frmFreeAds.Logical_Form_Load(1, True)
         If bLoaded Then frmFreeAds.ShowDialog()
     End Sub
 

@@ -206,15 +206,7 @@ closingExit:
     End Sub
 
     Private Sub SystrayHandlers()
-        ' Static keeps these for the life of the form, so the handlers are attached once for each
-        ' new set of menu items.
-        Static WeHaveHandlers As Boolean
-        Static HandledOpenItem As ToolStripMenuItem
-
-        If WeHaveHandlers AndAlso HandledOpenItem Is SysTrayMenuOpen Then Exit Sub
-
-        WeHaveHandlers = True
-        HandledOpenItem = SysTrayMenuOpen
+        ' SysTraySet makes new menu items before each call, so each call attaches their handlers.
         ' The handlers take no parameters; Visual Basic relaxed delegate conversion lets them
         ' handle Click.
         AddHandler SysTrayMenuOpen.Click, AddressOf SysTrayMenuOpen_Click

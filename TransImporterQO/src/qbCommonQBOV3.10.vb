@@ -149,7 +149,6 @@ Partial Module qbCommonQBOV3
                     If retB = vbCancel Then Exit Try
                     pOutReason = "Unable to create Journal to match IIF accnt to Item accnt item=" & ItemXFNAR(lItemNdx) & " Name=" & TheName & " Record#=" & InCntWorkingOn
                     DoErrorsNoReturnCancel(pOutReason, "WARNING" & vbTab & InCntWorkingOn & vbTab & ItemXFNAR(lItemNdx) & vbTab & pOutReason, "Hit YES to continue, NO to terminate, Cancel to cancel operation", vbYesNo, 7, False, False, True, Nothing)
-                    If retB = vbCancel Then Exit Try
                     Exit Try
                 End If
             End If
