@@ -233,15 +233,20 @@ Public Class SettingsAndMenuTests
             Try
                 run.StartAndConnect()
                 run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
-                Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^System Tray$"" mousemove --window %1 8 8 click 3"))
-                Threading.Thread.Sleep(1000)
-                Assert.True(ProgramRun.Xdo("mousemove_relative 50 " & itemY & " click 1"))
+                ClickTrayMenuItem(8, itemY)
                 run.EndWith(Nothing, 10)
                 Assert.Equal(saves, File.Exists(Path.Combine(run.WorkDir, "TransImporterQO.ini")) AndAlso Ini(run).Contains("chkSysTray=True"))
             Finally
                 tray.Kill()
             End Try
         End Using
+    End Sub
+
+    'Right-clicks the tray icon at iconX in the SysTray stand-in's window, then clicks its menu's item itemY below it.
+    Private Shared Sub ClickTrayMenuItem(iconX As Integer, itemY As Integer)
+        Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^System Tray$"" mousemove --window %1 " & iconX & " 8 click 3"))
+        Threading.Thread.Sleep(1000)
+        Assert.True(ProgramRun.Xdo("mousemove_relative 50 " & itemY & " click 1"))
     End Sub
 
     'E7: the tray icon opened back to the window, then Run in Background turned off and on again (a new tray menu, its
@@ -252,14 +257,10 @@ Public Class SettingsAndMenuTests
             Try
                 run.StartAndConnect()
                 run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
-                Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^System Tray$"" mousemove --window %1 8 8 click 3"))
-                Threading.Thread.Sleep(1000)
-                Assert.True(ProgramRun.Xdo("mousemove_relative 50 12 click 1"))
+                ClickTrayMenuItem(8, 12)
                 run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
                 run.Click("^Run in Background \(SysTray\)$", 10, 6, 8)
-                Assert.True(ProgramRun.Xdo("search --sync --onlyvisible --name ""^System Tray$"" mousemove --window %1 36 8 click 3"))
-                Threading.Thread.Sleep(1000)
-                Assert.True(ProgramRun.Xdo("mousemove_relative 50 63 click 1"))
+                ClickTrayMenuItem(36, 63)
                 run.EndWith(Nothing, 10)
             Finally
                 tray.Kill()
