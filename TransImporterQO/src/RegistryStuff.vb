@@ -144,9 +144,10 @@ Module RegistryStuff
     End Function
 
     Private Function RegEnumKey(ByVal hKey As Integer, ByVal dwIndex As Integer, ByRef lpName As String, ByVal cbName As Integer) As Integer
-        If RegKeyOf(hKey) Is Nothing Then Return 6
-        If dwIndex >= RegKeyOf(hKey).SubKeyCount Then Return ERROR_NO_MORE_ITEMS
-        lpName = RegKeyOf(hKey).GetSubKeyNames()(dwIndex) & vbNullChar
+        Dim k As Microsoft.Win32.RegistryKey = RegKeyOf(hKey)
+        If k Is Nothing Then Return 6
+        If dwIndex >= k.SubKeyCount Then Return ERROR_NO_MORE_ITEMS
+        lpName = k.GetSubKeyNames()(dwIndex) & vbNullChar
         Return ERROR_SUCCESS
     End Function
 
