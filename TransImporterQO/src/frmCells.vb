@@ -146,7 +146,7 @@ Partial Friend Class frmCells
 					'user must have specified START and END.. work out SLEN
 					iStart = Val(txtStart(Index).Text)
 					iEnd = Val(txtEnd(Index).Text)
-					txtLen(Index).Text = CStr(iStart + iEnd)
+					txtLen(Index).Text = CStr(iEnd - iStart + 1)
 				ElseIf txtEnd(Index).Text = "" AndAlso txtLen(Index).Text <> "" Then
 					iStart = Val(txtStart(Index).Text)
 					iEnd = Val(txtLen(Index).Text)
@@ -190,7 +190,7 @@ Partial Friend Class frmCells
 				If txtEnd(Index).Text <> "" AndAlso txtLen(Index).Text = "" Then
 					iStart = Val(txtStart(Index).Text)
 					iEnd = Val(txtEnd(Index).Text)
-					txtLen(Index).Text = CStr(iStart + iEnd)
+					txtLen(Index).Text = CStr(iEnd - iStart + 1)
 				End If
 				
 			End If
