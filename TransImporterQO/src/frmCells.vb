@@ -150,7 +150,7 @@ Partial Friend Class frmCells
 				ElseIf txtEnd(Index).Text = "" AndAlso txtLen(Index).Text <> "" Then
 					iStart = Val(txtStart(Index).Text)
 					iEnd = Val(txtLen(Index).Text)
-					txtLen(Index).Text = CStr(iStart + iEnd)
+					txtEnd(Index).Text = CStr(iEnd + iStart - 1)
                 Else
                     iStart = Val(txtStart(Index).Text)
                     iEnd = Val(txtEnd(Index).Text)
