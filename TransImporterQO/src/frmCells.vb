@@ -151,10 +151,10 @@ Partial Friend Class frmCells
 					iStart = Val(txtStart(Index).Text)
 					iEnd = Val(txtLen(Index).Text)
 					txtEnd(Index).Text = CStr(iEnd + iStart - 1)
-                Else
+                ElseIf txtEnd(Index).Text <> "" Then
                     iStart = Val(txtStart(Index).Text)
                     iEnd = Val(txtEnd(Index).Text)
-                    txtLen(Index).Text = CStr(iEnd - iStart - 1)
+                    txtLen(Index).Text = CStr(iEnd - iStart + 1)
                 End If
 		End Select
         MainComplete = True
