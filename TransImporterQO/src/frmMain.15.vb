@@ -162,9 +162,10 @@ Err_:
                         ' below. A caller-supplied pCols must use the same form.
                         y = y + CBO.Text + "1" + Delim
                         WhereAT = "DoSortXLS 44444AAAA " & CBOIndex & "///" + y
-                        CBOIndex = cboColSort.IndexOf(CBO) ' the sort key's place, not its cboCol index (143-145)
+                        CBOIndex = cboColSort.IndexOf(CBO) ' the combo's place in cboColSort, not its cboCol index (143-145)
                         WhereAT = "DoSortXLS 44444 " & CBOIndex
-                        If FormMain.chkSortDesc(CBOIndex).Checked Then SortAr(CBOIndex) = Excel.XlSortOrder.xlDescending
+                        ' The order goes to the sort key's place, the count of columns in y before this one.
+                        If FormMain.chkSortDesc(CBOIndex).Checked Then SortAr(UBound(Split(y, Delim)) - 1) = Excel.XlSortOrder.xlDescending
                         WhereAT = "DoSortXLS 55555 " & CBOIndex
 
                     End If

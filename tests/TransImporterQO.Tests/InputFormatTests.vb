@@ -107,17 +107,20 @@ Public Class InputFormatTests
     End Sub
 
     'An .xls sheet sorted on import by the ref no column (Sort Columns, header row kept on top): rows given 1002 first
-    'arrive 1001 first.
-    <Fact>
-    Public Sub XlsSortedByColumnAndImported()
+    'arrive 1001 first; with the first sort box left empty and the second one descending, rows given 1001 first arrive
+    '1002 first.
+    <Theory>
+    <InlineData("cboCol(143)=C", False)>
+    <InlineData("cboCol(144)=C|chkSortDesc(1)=True", True)>
+    Public Sub XlsSortedByColumnAndImported(sort As String, desc As Boolean)
         Using run As New ProgramRun
             run.Seed(Realm, {}, {"Delivery Fee", "Window Cleaning"}, {})
-            run.WriteInput(Mapped & "|chkConsolidatedInputNO=False|cboCol(143)=C|chkSortHeaderRow=True", "Sample_inv.xls")
-            WriteBook(Path.Combine(run.WorkDir, "Sample_inv.xls"), {Header, Data(1), Data(0)}, -1)
+            run.WriteInput(Mapped & "|chkConsolidatedInputNO=False|" & sort & "|chkSortHeaderRow=True", "Sample_inv.xls")
+            WriteBook(Path.Combine(run.WorkDir, "Sample_inv.xls"), {Header, Data(If(desc, 0, 1)), Data(If(desc, 1, 0))}, -1)
             run.StartAndConnect()
             run.Click(ProgramRun.MainWindow, 10, 62, 217)
             Import(run, "Sample_inv.xls")
-            Assert.Equal(Expected, Invoices(run))
+            Assert.Equal(If(desc, Expected.Reverse(), Expected), Invoices(run))
         End Using
     End Sub
 
