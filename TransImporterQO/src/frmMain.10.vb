@@ -451,7 +451,7 @@ SkipUseNdx:
             ' When QuickBooks calculates tax, no tax code or item is sent and UseCalcTaxes is
             ' False, so the file's tax values are dropped.
             If AutomatedSalesTaxSetup Then
-                If FormSettings.optTaxLetQBCalculateCheckNoWarning.Checked OrElse FormSettings.optTaxLetQBCalculateCheckNoWarning.Checked Then
+                If FormSettings.optTaxLetQBCalculateCheckWarning.Checked OrElse FormSettings.optTaxLetQBCalculateCheckNoWarning.Checked Then
                     UseTaxCodeFrmFlFld = ""
 
                     UseTaxItemFrmFlFld = ""
