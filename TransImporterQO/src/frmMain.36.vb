@@ -164,6 +164,17 @@ Partial Friend Class frmMain
                     lblMsg.Text = "Operation Canceled DST2892"
                     Exit Try
                 End If
+                Exit Try
+            End If
+
+            ' A failed sales receipt, estimate or credit memo line is told as the invoice's is and
+            ' leaves with False.
+            If Not AddTheSalesLine Then
+                pOutReason = "Unable to create transaction line item " & pOutReason & " Item=" & qbCommonQBOV3.Item & " Name=" & TheName & " Record#=" & InCntWorkingOn
+                DoErrorsNoReturnCancelStop(pOutReason, "ERROR" & vbTab & InCntWorkingOn & vbTab & qbCommonQBOV3.Item & vbTab & pOutReason,
+                                           "YES to SKIP order and continue, NO to terminate APP, CANCEL to cancel import",
+                                           MsgBoxStyle.YesNo, 7, False, False, True, False, Nothing)
+                Exit Try
             End If
 
             If MyTransAddObj Is Nothing Then
@@ -189,8 +200,7 @@ Partial Friend Class frmMain
                 Exit Try
             End If
 
-            ' Every path that gets here reports success, including a non-invoice add that returned
-            ' False without a cancel, because only Exit Try leaves the result unchanged.
+            ' Only an added line, or a payment counted as added, gets here.
             AddTheSalesLine = True
         Catch ex As Exception
             ' The inner exception text is appended so the SDK cause is not lost.
