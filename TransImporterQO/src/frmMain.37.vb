@@ -400,7 +400,7 @@ showRet:
             sOrigTotalDisc = ""
 
             TaxTotRetFromQBDbl = TaxTotRetFromQBDbl + FixVal(sOrigTotalDisc, False, True) + FixVal(sTxDisc, False, True)
-            SubTotRetFromQBDbl = TaxTotRetFromQBDbl
+            SubTotRetFromQBDbl = SubTotRetFromQBDbl - TaxTotRetFromQBDbl
             sQBRetTxnTaxTotal = Format(TaxTotRetFromQBDbl, "0.00")
 
             Try 'since using LateGet two vsrs may not hav it.
@@ -421,15 +421,15 @@ showRet:
                 ErrNumb = ErrNumb
             End Try
 
-            ' The subtotal is the sum of header tax and both tax totals. For example, 0 + 1.50 +
-            ' 0.25 gives 1.75, shown as "1.75".
-            SubTotRetFromQBDbl = TaxTotRetFromQBDbl + Tax1RetFromQBDbl + Tax2RetFromQBDbl
+            ' The subtotal is the returned total less the header tax and both tax totals, and the
+            ' amount adds them back. For example, 110.00 - 0 - 8.00 - 2.00 gives "100.00".
+            SubTotRetFromQBDbl = SubTotRetFromQBDbl - Tax1RetFromQBDbl - Tax2RetFromQBDbl
             SubTotRetFromQBStr = Format(SubTotRetFromQBDbl, "0.00")
             'tax1total, tax2total (not used), tax3total
 
             Tax1RetFromQBStr = Format(Tax1RetFromQBDbl, "0.00")
             Tax2RetFromQBStr = Format(Tax2RetFromQBDbl, "0.00")
-            AmtRetFromQBDbl = SubTotRetFromQBDbl + TaxTotRetFromQBDbl
+            AmtRetFromQBDbl = SubTotRetFromQBDbl + TaxTotRetFromQBDbl + Tax1RetFromQBDbl + Tax2RetFromQBDbl
             AmtRetFromQBStr = Format(AmtRetFromQBDbl, "0.00")
 
 
