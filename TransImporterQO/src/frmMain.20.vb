@@ -1090,7 +1090,7 @@ NextInputRow:
                                                 ' DoingTrns is set to GENERAL JOURNAL before the
                                                 ' first posting and put back to its saved value
                                                 ' after each one. Counters 4 and 24 rise per
-                                                ' request, whatever its result.
+                                                ' posted entry; a failure stops on Cancel.
                                                 tNm = DoingTrns
                                                 DoingTrns = "GENERAL JOURNAL"
                                                 For Each JournalEntryAdd In JournalEntryAddsPostNormalLO
@@ -1100,11 +1100,13 @@ NextInputRow:
                                                                JournalEntryAdd,
                                                                "")
 
-                                                    TheCountsAR(4) = TheCountsAR(4) + 1 ' up from transactions added xx2509
-                                                    TheCountsAR(24) = TheCountsAR(24) + 1
-                                                    DoWriteLog("", "", "", "", "TRNS", o, JournalEntryAddRet, "Added", "")
-                                                    DoingTrns = tNm
                                                     If B = True Then
+                                                        TheCountsAR(4) = TheCountsAR(4) + 1 ' up from transactions added xx2509
+                                                        TheCountsAR(24) = TheCountsAR(24) + 1
+                                                        DoWriteLog("", "", "", "", "TRNS", o, JournalEntryAddRet, "Added", "")
+                                                    End If
+                                                    DoingTrns = tNm
+                                                    If B = False Then
                                                         If retB = 2 Then
 
                                                             GoTo PrcssInpExitBadWReason

@@ -1330,6 +1330,8 @@ L4:
                                     Nothing, False, False, False, "", sx, "", True, "", JournalEntryRetTmp, qbCommonQBOV3.JournalEntryAdd.Line.ToList(), qbCommonQBOV3.JournalEntryAdd, "")
                                 If CommonM.B = False Then
                                     i = i
+                                    aTransImporterM.DoingTrns = DoingTrnsSave
+                                    If CommonM.retB = 2 Then GoTo L5
                                 Else
                                     CommonM.TheCountsAR(4) += 1
                                     CommonM.TheCountsAR(24) += 1
