@@ -58,6 +58,7 @@ Partial Friend Class frmMain
             GetIfThereEither(CustNameFld, cboColsPhone2En, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
         End If
         GetIfThereEither(City, cboColsEmailEn, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
+        GetIfThereEither(State, cboColsAcctNoEn, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
         GetIfThereEither(CoAddr1, cboColsNameEn, False, Nothing, pFlds, False, False, "", 0, True, -4, "", "")
 
         RawName = CoAddr1

@@ -134,6 +134,17 @@ Public Class SalesImportTests
         End Using
     End Sub
 
+    'With the name rule "First Last and ID" (Settings) an invoice's customer is named by the first and last name and
+    'the ID/Number column.
+    <Fact>
+    Public Sub CustomerNamedFirstLastAndID()
+        Using run As New ProgramRun
+            run.Import("optInvoice=True|cboCol(80)=A|cboCol(81)=B|cboCol(18)=C|cboCol(35)=D|cboCol(36)=E|cboCol(1)=F|cboCol(4)=G|cboCol(2)=H|[]|[frmSettings]|lstOptsName(0)[First Last and ID]=True",
+                       "First,Last,ID,Date,RefNo,Item,Qty,Price", "Dana,Reyes,77,12/01/2026,1001,Delivery Fee,1,5")
+            Assert.Equal({"1001 2026-12-01 Dana Reyes77 5"}, run.Entities(Realm, "Invoice").Select(AddressOf Head))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CustomersList()
         Using run As New ProgramRun
