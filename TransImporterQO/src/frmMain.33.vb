@@ -38,6 +38,9 @@ Partial Friend Class frmMain
             PreAddModTheTaxRate = PreAddTheTaxRate(pName, pTaxRate, pTaxAgency, "", "", Nothing, "")
         Else
             QBOAPIV3DT.QBAPIV3Cl.ThisTaxRateNdx = QBOAPIV3DT.QBAPIV3Cl.GetTaxRateNdx(pName, False, "")
+            ' A tax rate has no change call, so one already there is kept as it is.
+            PreAddModTheTaxRate = True
+            GoTo lx1
             If PreAddModTheTaxRate Then
                 TheCountsAR(23) += 1
                 If PreAddModTheTaxRate Then ListID = Response.Detail.ID

@@ -86,6 +86,19 @@ Public Class OtherImportTests
         End Using
     End Sub
 
+    'A tax rate already in the company (the same file imported again) is kept as it is, with no error.
+    <Fact>
+    Public Sub TaxRateAlreadyThereIsKept()
+        Using run As New ProgramRun
+            For i = 1 To 2
+                run.Import("optInvoice=False|optSalesNone=True|optTaxRate=True|chkConsolidatedInputNO=False|cboCol(1)=A|cboCol(52)=B|cboCol(55)=C",
+                           "Rate,Percent,Agency", "County Tax,1.5,County Revenue")
+            Next
+            Assert.Equal({"County Tax 1.5"}, run.Entities(Realm, "TaxRate").Select(Function(r) r.<Name>.Value & " " & N(r.<RateValue>.Value)))
+            Assert.DoesNotContain("ERROR", run.Logged())
+        End Using
+    End Sub
+
     'The transaction type column (Multiple Trans tab, Gold) picks each row's type by its rules; with "Error if not found
     'above" a row no rule fits is reported and left out.
     <Fact>
