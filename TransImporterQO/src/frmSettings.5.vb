@@ -109,19 +109,19 @@ retyTI:
     End Sub
     Private Sub RepPaymentStatus()
         If lstOptLookupRep.GetItemChecked(18) = True Then
-            If aTransImporterM.RepSMNdx = 0 Then
+            If aTransImporterM.RepPaymentStatusNdx = 0 Then
 retySTCode:
-                If GetReplFile("PaymentStatus", aTransImporterM.RepPaymentStatusFndAR, aTransImporterM.RepPaymentStatusAR, aTransImporterM.RepSMNdx, 0, Nothing, Nothing, TabName, Nothing, "", Nothing, Nothing, "") = False Then
+                If GetReplFile("PaymentStatus", aTransImporterM.RepPaymentStatusFndAR, aTransImporterM.RepPaymentStatusAR, aTransImporterM.RepPaymentStatusNdx, 0, Nothing, Nothing, TabName, Nothing, "", Nothing, Nothing, "") = False Then
                     If retB = 2 Then Exit Sub 'user canceled
                     MsgBox("Failed to load  payment status table")
                     Exit Sub
                 End If
             End If
         ElseIf lstOptLookupRep.GetItemChecked(18) = False Then
-            If aTransImporterM.RepSMNdx > 0 Then
-                aTransImporterM.RepSMNdx = 0
-                ReDim aTransImporterM.RepPaymentStatusFndAR(aTransImporterM.RepSMNdx)
-                ReDim aTransImporterM.RepPaymentStatusAR(aTransImporterM.RepSMNdx)
+            If aTransImporterM.RepPaymentStatusNdx > 0 Then
+                aTransImporterM.RepPaymentStatusNdx = 0
+                ReDim aTransImporterM.RepPaymentStatusFndAR(aTransImporterM.RepPaymentStatusNdx)
+                ReDim aTransImporterM.RepPaymentStatusAR(aTransImporterM.RepPaymentStatusNdx)
             End If
         End If
     End Sub
