@@ -172,6 +172,7 @@ GetOut:
                 Else
                     pOutReason = "Else fall through"
                 End If
+                GoTo GetOut
             End If
 
             manageProfile = True

@@ -70,6 +70,22 @@ Public Class DisconnectTests
             Assert.Contains("Cedar Ridge Hardware", companies)
         End Using
     End Sub
+
+    'With Cedar Ridge Hardware disconnected at the relay too, the reconnect's restart finds no company and does not connect.
+    <Fact>
+    Public Sub ReconnectWithNoCompanyLeftDoesNotConnect()
+        Using run As New ProgramRun
+            run.StartAndConnect()
+            run.Click("^Disconnect$")
+            run.Click("^Yes$")
+            Assert.True(run.WaitWindow("^Disconnected +QuickBooks Closed", 20))
+            Dim o = run.Output.ToString()
+            Call New Net.WebClient().DownloadString(Regex.Match(o, "Sign-in relay on (\S+)/ with").Groups(1).Value & Regex.Match(o, "/oauth2login/api/Importer/\?appNo=\d+&Email=[^&\s]+").Value.Replace("Importer", "Disconnect") & "&realmID=9130350000000002")
+            run.Click(ProgramRun.MainWindow, 10, 1080, 42)
+            run.Click("^Yes$")
+            Assert.True(run.WaitWindow("^Not connected: Else fall through$", 120), run.Log())
+        End Using
+    End Sub
 End Class
 
 Public Class DragDropTests
