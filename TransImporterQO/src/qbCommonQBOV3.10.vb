@@ -249,9 +249,9 @@ Partial Module qbCommonQBOV3
     End Function
 
     ''' <summary>
-    ''' Returns every budget, or only those whose name equals pName. The first match is also copied
-    ''' into the pOut parameters. The result is Nothing when no budget is found or when an error
-    ''' occurs before the first page.
+    ''' Returns every budget, or only those whose name equals pName and whose Id equals pID. The first
+    ''' match is also copied into the pOut parameters. The result is Nothing when no budget is found
+    ''' or when an error occurs before the first page.
     ''' </summary>
     Public Function BudgetQuerySub(Optional pName As String = "", Optional pID As String = "", Optional ByRef pOutID As String = "",
                 Optional ByRef pOutSyncToken As String = "", Optional ByRef pOutCnt As Integer = 0,
@@ -280,6 +280,10 @@ Partial Module qbCommonQBOV3
             'build actual sql to execute
             If pName <> "" Then
                 lSQL = lSQL & lSQLAppend & " NAME='" & QBAPIV3Cl.Esc(pName) & "'"
+                lSQLAppend = " AND "
+            End If
+            If pID <> "" Then
+                lSQL = lSQL & lSQLAppend & " Id='" & QBAPIV3Cl.Esc(pID) & "'"
                 lSQLAppend = " AND "
             End If
             ' lMaxResults is blank here, so this paging text is never added and the loop below
