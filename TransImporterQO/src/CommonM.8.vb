@@ -47,6 +47,7 @@ Partial Module CommonM
       'VistaMsg Not (frmMain or CM)
       iniFFn = LorveTorProdPath & "\" & iniFn
       'not cm or frmMain so always shared
+      ProdInUserAppData = regQuery_A_Key(HKEY_LOCAL_MACHINE, "Software\LorveTor\TIQBO1", "Config")
       If ProdInUserAppData = "1" Then
         iniFFn = iniFFnInUserData  ' if in userdata then must come from shared not thispgmdir
         bProdPathInUserAppData = True
