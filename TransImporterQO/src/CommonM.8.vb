@@ -354,7 +354,7 @@ PL2:
     If pLevelLoops <= 0 Then
       pLevelLoops = 0
       pKSaved = 0 'do not add rows for first pass (0 is parent, already exists)
-      ReDim pOutPHPComplexAR(2, 60)
+      ReDim pOutPHPComplexAR(60, 2)
       ReDim pOutSimpleAR(30)
       pThisLoopCt = 0
     ElseIf pKSaved + 5 >= UBound(pOutSimpleAR) Then
@@ -375,6 +375,7 @@ PLa:
     A4 = KeyNums - 1
 
     For MyOutLevelPtr = 0 To A4
+      ValCol = 0
       Do Until iLoopCt = 0 Or iLoopCt >= Len(s)
         pThisLoopCt = pThisLoopCt + 1
         ' pThisLoopCt is reset only on a top-level call, so this cap covers the whole parse
@@ -423,6 +424,7 @@ PLa:
               Exit Function
             End If
             iLoopCt = A2 + 2
+            Exit Do
           Case "s"
             ' key - string
             iLoopCt = iLoopCt + 2
@@ -447,6 +449,7 @@ PLa:
             pOutPHPComplexAR(thisLevelPtr + MyOutLevelPtr, ValCol) = A3
             pOutSimpleAR(pKSaved) = A3
             pKSaved = pKSaved + 1
+            If ValCol = 1 Then Exit Do
             ValCol = 1
           Case "i", "d"
             ' integer or real
@@ -463,6 +466,7 @@ PLa:
             pOutSimpleAR(pKSaved) = A3
             pKSaved = pKSaved + 1
             iLoopCt = iEnd + 1
+            If ValCol = 1 Then Exit Do
             ValCol = 1
           Case Else
             ' unknown - error
