@@ -80,10 +80,9 @@ Public Class Form1
             End If
             ' A trailing backslash is needed so the concatenations below form valid paths.
             If Not exePath.EndsWith("\") Then exePath += "\"
-            myString = exePath + myProgramName + ".exe.config"
-            ' The log folder is looked up only when app.config sits beside the exe, but the text
-            ' read comes from the myProgramName.exe.config file.
-            If My.Computer.FileSystem.FileExists(exePath + "app.config") Then
+            myString = exePath + ProgramName + ".exe.config"
+            ' The log folder is looked up only when the ProgramName.exe.config file sits beside the exe.
+            If My.Computer.FileSystem.FileExists(myString) Then
                 Dim s1 As String = My.Computer.FileSystem.ReadAllText(myString)
                 Dim lines() As String = Split(s1, vbCrLf)
                 ' This loop reuses myString, so the config path it held is gone after the loop.

@@ -3,11 +3,11 @@ Imports System.Diagnostics
 'Runs the clean-up program as a user does: it asks whether to delete the working folder, the user answers Yes.
 Public Class UninstallItTests
 
-    'Installs UninstallIt in root/TransImporterQO (with a .bak file and the program's config naming the log folder
+    'Installs UninstallIt in root/prog (with a .bak file and, if config, the program's config naming the log folder
     'root/IppLogs), a working folder with settings under root/Public, and starts it as the README's command does.
-    Private Shared Function Start(root As String) As Process
-        Dim exeDir = Path.Combine(root, "TransImporterQO")
-        Dim workDir = Path.Combine(root, "Public", "Documents", "LorveTor", "TransImporterQO")
+    Private Shared Function Start(root As String, Optional prog As String = "TransImporterQO", Optional config As Boolean = True) As Process
+        Dim exeDir = Path.Combine(root, prog)
+        Dim workDir = Path.Combine(root, "Public", "Documents", "LorveTor", prog)
         Dim logDir = Path.Combine(root, "IppLogs")
         Directory.CreateDirectory(Path.Combine(workDir, "CTL"))
         Directory.CreateDirectory(logDir)
@@ -20,7 +20,7 @@ Public Class UninstallItTests
         Next
         File.WriteAllText(Path.Combine(exeDir, "old.bak"), "b")
         File.WriteAllText(Path.Combine(exeDir, "app.config"), "<configuration/>")
-        File.WriteAllText(Path.Combine(exeDir, "TransImporterQO.exe.config"),
+        If config Then File.WriteAllText(Path.Combine(exeDir, prog & ".exe.config"),
             "<configuration>" & vbCrLf & "<requestLog requestResponseLoggingDirectory=""" & logDir.Replace("/", "\") & """ />" & vbCrLf & "</configuration>" & vbCrLf)
 
         Dim psi As New ProcessStartInfo("mono", Path.Combine(exeDir, "UninstallIt.exe")) With {.UseShellExecute = False, .WorkingDirectory = exeDir}
@@ -35,17 +35,25 @@ Public Class UninstallItTests
         Assert.True(answer.WaitForExit(60000), "the question was not asked")
     End Sub
 
-    <Fact>
-    Public Sub DeletesWorkingFolderLogFolderAndBakFiles()
+    'In the folder of another program it cleans up that program; without the program's config it keeps the log folder.
+    <Theory>
+    <InlineData("TransImporterQO", True)>
+    <InlineData("OtherProg", True)>
+    <InlineData("TransImporterQO", False)>
+    Public Sub DeletesWorkingFolderLogFolderAndBakFiles(prog As String, config As Boolean)
         Dim root = Path.Combine(Path.GetTempPath(), "uninst" & Guid.NewGuid().ToString("N"))
-        Dim exeDir = Path.Combine(root, "TransImporterQO")
-        Using p = Start(root)
-            AnswerYes()
-            Assert.True(p.WaitForExit(60000), "the program did not end")
+        Dim exeDir = Path.Combine(root, prog)
+        Using p = Start(root, prog, config)
+            Try
+                AnswerYes()
+                Assert.True(p.WaitForExit(60000), "the program did not end")
+            Finally
+                If Not p.HasExited Then p.Kill()
+            End Try
         End Using
 
-        Assert.False(Directory.Exists(Path.Combine(root, "Public", "Documents", "LorveTor", "TransImporterQO")))
-        Assert.False(Directory.Exists(Path.Combine(root, "IppLogs")))
+        Assert.False(Directory.Exists(Path.Combine(root, "Public", "Documents", "LorveTor", prog)))
+        Assert.Equal(Not config, Directory.Exists(Path.Combine(root, "IppLogs")))
         Assert.False(File.Exists(Path.Combine(exeDir, "old.bak")))
         Assert.True(File.Exists(Path.Combine(exeDir, "UninstallIt.exe")))
     End Sub
