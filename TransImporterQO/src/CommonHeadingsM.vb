@@ -1060,11 +1060,10 @@ L1:
                         'check multiple transactionsa
                         'Use one Character for ImportType: for classic: Possibles Chosen Invoice or Payment or (PV=P) Vendor Bill:
                         sAR = Split(almostImpType, " ") : sarCnt = UBound(sAR)
-                        ' With several words pTmp11 ends as the first letter of the last word:
-                        ' "Invoice Payment" gives "P".
+                        ' With several words pTmp11 is their initials: "Sales Receipt" gives "SR".
                         If sarCnt > 0 Then
                             pTmp11 = "" 'force multiple menu selects
-                            For i = 0 To sarCnt : pTmp11 = UCase(Left(sAR(i), 1)) : Next i
+                            For i = 0 To sarCnt : pTmp11 &= UCase(Left(sAR(i), 1)) : Next i
                         End If
 
                         .TransOptsClear(pReportErr)
@@ -1072,13 +1071,13 @@ L1:
                         .optInvoice.Checked = (pTmp11 = "I")
                         .optSalesReceipt.Checked = (pTmp11 = "SR")
                         .optSalesOrder.Checked = (pTmp11 = "SO")
-                        .optEstimate.Checked = (pTmp11 = "SR")
-                        .optCreditMemo.Checked = (pTmp11 = "SR")
-                        .optReceivePayment.Checked = (pTmp11 = "SO")
-                        .OptBill.Checked = (pTmp11 = "SR")
+                        .optEstimate.Checked = (pTmp11 = "E")
+                        .optCreditMemo.Checked = (pTmp11 = "CM")
+                        .optReceivePayment.Checked = (pTmp11 = "RP")
+                        .OptBill.Checked = (pTmp11 = "B")
                         .optItemReceipt.Checked = (pTmp11 = "IR")
                         .optBillPaymentCheck.Checked = (pTmp11 = "BPC")
-                        .Chks(1).CheckState = (pTmp11 = "PO") 'bill
+                        .Chks(1).Checked = (pTmp11 = "PO") 'bill
                         .Chks(12).Checked = ((pTmp11 = "JE") OrElse (pTmp11 = "GJ"))
                         .optDeposit.Checked = (pTmp11 = "D")
                         .optTransfer.Checked = (pTmp11 = "T")

@@ -176,6 +176,25 @@ Public Class InputFormatTests
         End Using
     End Sub
 
+    'A map's ImportType line picks the form the rows are posted as (a credit memo kept as available credit).
+    <Theory>
+    <InlineData("Sales Receipt", "SalesReceipt")>
+    <InlineData("Estimate", "Estimate")>
+    <InlineData("Credit Memo", "CreditMemo")>
+    <InlineData("Purchase Order", "PurchaseOrder")>
+    Public Sub HeadingMapImportTypePicksTheForm(importType As String, entity As String)
+        Using run As New ProgramRun
+            run.Seed(Realm, {}, {"Delivery Fee", "Window Cleaning"}, {})
+            run.WriteInput("chkNormalMode=False|chks(0)=True|optCreditMemoRetain=True", "Sample_map.csv", {Header}.Concat(Data).Select(AddressOf CsvLine).ToArray())
+            File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Map", "ImportType=" & importType}.Concat(
+                {"Name", "Date", "Ref#", "Item Name", "Quantity", "Price", "Desc"}.Select(Function(p, i) p & vbTab & Header(i))))
+            run.StartAndConnect()
+            run.Click(ProgramRun.MainWindow, 10, 62, 217)
+            Import(run, "Sample_map.csv")
+            Assert.Equal({"1001", "1002"}, run.Entities(Realm, entity).Select(Function(t) t.<DocNumber>.Value))
+        End Using
+    End Sub
+
     'E6 Special Convert (shown with SpecialConvert.ini in the working folder) writes the selected text file to .tdt, a line
     'with an empty first column merged into the one before (its column J appended after \l), the first line too.
     <Fact>
