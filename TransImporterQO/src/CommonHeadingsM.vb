@@ -1088,7 +1088,7 @@ L1:
                         ' ROWHEADER=3 puts "3" into txtRowHeader.
                         .txtRowHeader.Text = sValue
                     ElseIf UCase(SearchKW) = "ROWSTARTDATA" Then
-                        .txtRowHeader.Text = sValue
+                        .txtRowStart.Text = sValue
                     ElseIf UCase(SearchKW) = "ROWHEADER" Then
                         .txtRowHeader.Text = sValue
                     ElseIf UCase(SearchKW) = "MAXBLANKROWS" Then

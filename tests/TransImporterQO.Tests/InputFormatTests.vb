@@ -176,6 +176,22 @@ Public Class InputFormatTests
         End Using
     End Sub
 
+    'A map's RowStartData line: the data from row 3, a row under the headings passed over.
+    <Fact>
+    Public Sub HeadingMapRowStartDataSkipsARow()
+        Using run As New ProgramRun
+            run.Seed(Realm, {}, {"Delivery Fee", "Window Cleaning"}, {})
+            Dim skipped = New String() {"Hidden Row Ltd", "12/03/2026", "1003", "Delivery Fee", "1", "5", "hidden"}
+            run.WriteInput("chkNormalMode=False|chks(0)=True", "Sample_map.csv", {Header, skipped}.Concat(Data).Select(AddressOf CsvLine).ToArray())
+            File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Map", "RowStartData=3"}.Concat(
+                {"Name", "Date", "Ref#", "Item Name", "Quantity", "Price", "Desc"}.Select(Function(p, i) p & vbTab & Header(i))))
+            run.StartAndConnect()
+            run.Click(ProgramRun.MainWindow, 10, 62, 217)
+            Import(run, "Sample_map.csv")
+            Assert.Equal(Expected, Invoices(run))
+        End Using
+    End Sub
+
     'A map's ImportType line picks the form the rows are posted as (a credit memo kept as available credit).
     <Theory>
     <InlineData("Sales Receipt", "SalesReceipt")>
