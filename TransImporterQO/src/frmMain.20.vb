@@ -380,6 +380,8 @@ PitExit: 'j 083115
                         If SetCBOsFromMap() = False Then
                             e = e
                         End If
+                        ' TheNdxAR is refilled from the combos, in cboCol order as without a map.
+                        FillNdxARFromCBOs()
 
                         e = e
                         ' map end

@@ -192,6 +192,23 @@ Public Class InputFormatTests
         End Using
     End Sub
 
+    'Bills by a map: each takes the A/P account of its Trans Accnt column, not the settings' default account.
+    <Fact>
+    Public Sub HeadingMapBillTakesTheTransAccntColumn()
+        Using run As New ProgramRun
+            run.Seed(Realm, {}, {}, {"Flour Mill Supply"})
+            Dim heads = {"Vendor", "Date", "RefNo", "AP", "Amount"}
+            run.WriteInput("chkNormalMode=False|chks(0)=True|cboAccnt1Default=Office Expenses|cboAccnt3Default=Checking", "Sample_map.csv", String.Join(",", heads),
+                           "Flour Mill Supply,01/15/2026,B-1,Accounts Payable (A/P),20.00", "Flour Mill Supply,01/16/2026,B-2,Accounts Payable (A/P),5.00")
+            File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Map", "ImportType=Bill"}.Concat(
+                {"Name", "Date", "Ref#", "Trans Accnt", "Line Amt"}.Select(Function(p, i) p & vbTab & heads(i))))
+            run.StartAndConnect()
+            run.Click(ProgramRun.MainWindow, 10, 62, 217)
+            Import(run, "Sample_map.csv")
+            Assert.Equal({"Accounts Payable (A/P)", "Accounts Payable (A/P)"}, run.Entities(Realm, "Bill").Select(Function(t) t.<APAccountRef>.<name>.Value))
+        End Using
+    End Sub
+
     'A map's ImportType line picks the form the rows are posted as (a credit memo kept as available credit).
     <Theory>
     <InlineData("Sales Receipt", "SalesReceipt")>
