@@ -167,11 +167,8 @@ Public Class InputFormatTests
             rows(0)(2) = "7721"
             rows(1)(2) = "7722"
             run.WriteInput("chkNormalMode=False|chks(0)=True", "Sample_map.csv", {headings}.Concat(rows).Select(Function(r) CsvLine(order.Select(Function(i) r(i)).ToArray())).ToArray())
-            File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Program name" & dlm & "File heading" & firstLineEnd, settingLine}.Concat(
+            ImportByMap(run, {";Program name" & dlm & "File heading" & firstLineEnd, settingLine}.Concat(
                 {"Name", "Date", "Ref#", "Item Name", "Quantity", "Price", "Desc"}.Select(Function(p, i) p & dlm & headings(i))))
-            run.StartAndConnect()
-            run.Click(ProgramRun.MainWindow, 10, 62, 217)
-            Import(run, "Sample_map.csv")
             Assert.Equal(Expected.Select(Function(e) Regex.Replace(e, "^100", "772")), Invoices(run))
         End Using
     End Sub
@@ -183,11 +180,8 @@ Public Class InputFormatTests
             run.Seed(Realm, {}, {"Delivery Fee", "Window Cleaning"}, {})
             Dim skipped = New String() {"Hidden Row Ltd", "12/03/2026", "1003", "Delivery Fee", "1", "5", "hidden"}
             run.WriteInput("chkNormalMode=False|chks(0)=True", "Sample_map.csv", {Header, skipped}.Concat(Data).Select(AddressOf CsvLine).ToArray())
-            File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Map", "RowStartData=3"}.Concat(
+            ImportByMap(run, {";Map", "RowStartData=3"}.Concat(
                 {"Name", "Date", "Ref#", "Item Name", "Quantity", "Price", "Desc"}.Select(Function(p, i) p & vbTab & Header(i))))
-            run.StartAndConnect()
-            run.Click(ProgramRun.MainWindow, 10, 62, 217)
-            Import(run, "Sample_map.csv")
             Assert.Equal(Expected, Invoices(run))
         End Using
     End Sub
@@ -200,11 +194,8 @@ Public Class InputFormatTests
             Dim heads = {"Vendor", "Date", "RefNo", "AP", "Amount"}
             run.WriteInput("chkNormalMode=False|chks(0)=True|cboAccnt1Default=Office Expenses|cboAccnt3Default=Checking", "Sample_map.csv", String.Join(",", heads),
                            "Flour Mill Supply,01/15/2026,B-1,Accounts Payable (A/P),20.00", "Flour Mill Supply,01/16/2026,B-2,Accounts Payable (A/P),5.00")
-            File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Map", "ImportType=Bill"}.Concat(
+            ImportByMap(run, {";Map", "ImportType=Bill"}.Concat(
                 {"Name", "Date", "Ref#", "Trans Accnt", "Line Amt"}.Select(Function(p, i) p & vbTab & heads(i))))
-            run.StartAndConnect()
-            run.Click(ProgramRun.MainWindow, 10, 62, 217)
-            Import(run, "Sample_map.csv")
             Assert.Equal({"Accounts Payable (A/P)", "Accounts Payable (A/P)"}, run.Entities(Realm, "Bill").Select(Function(t) t.<APAccountRef>.<name>.Value))
         End Using
     End Sub
@@ -219,11 +210,8 @@ Public Class InputFormatTests
         Using run As New ProgramRun
             run.Seed(Realm, {}, {"Delivery Fee", "Window Cleaning"}, {})
             run.WriteInput("chkNormalMode=False|chks(0)=True|optCreditMemoRetain=True", "Sample_map.csv", {Header}.Concat(Data).Select(AddressOf CsvLine).ToArray())
-            File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), {";Map", "ImportType=" & importType}.Concat(
+            ImportByMap(run, {";Map", "ImportType=" & importType}.Concat(
                 {"Name", "Date", "Ref#", "Item Name", "Quantity", "Price", "Desc"}.Select(Function(p, i) p & vbTab & Header(i))))
-            run.StartAndConnect()
-            run.Click(ProgramRun.MainWindow, 10, 62, 217)
-            Import(run, "Sample_map.csv")
             Assert.Equal({"1001", "1002"}, run.Entities(Realm, entity).Select(Function(t) t.<DocNumber>.Value))
         End Using
     End Sub
@@ -250,6 +238,14 @@ Public Class InputFormatTests
         run.Click(ProgramRun.MainWindow, 10, 62, 217)
     End Sub
 
+
+    'Writes the map file TransImporterQO.MAP (its lines), starts and connects, selects Sample_map.csv and imports it.
+    Private Shared Sub ImportByMap(run As ProgramRun, map As IEnumerable(Of String))
+        File.WriteAllLines(Path.Combine(run.WorkDir, "TransImporterQO.MAP"), map)
+        run.StartAndConnect()
+        run.Click(ProgramRun.MainWindow, 10, 62, 217)
+        Import(run, "Sample_map.csv")
+    End Sub
 
     'Clicks Go, answers Yes to "Import file? ... from sheet=" (also shown below) and waits for the summary of the file's
     'two invoices.
