@@ -330,8 +330,8 @@ LocalError:
 
 
     ''' <summary>
-    ''' Checks rather than writes: both calls are Registry.GetValue reads, and the result is True
-    ''' only when the stored value already equals varRegData.
+    ''' Writes varRegData with Registry.SetValue (the key is created as needed), then reads it back:
+    ''' the result is True only when the stored value equals varRegData.
     ''' </summary>
     Function regCreate_Key_Value(lngRootKey As Integer, strRegKeyPath As String, strRegSubKey As String, varRegData As String, Optional ByVal pType As Integer = REG_SZ) As Boolean
         'PURPOSE: Create A Key & Add the value for variables that are Strings
@@ -349,8 +349,8 @@ LocalError:
         sKeyName = "" ' replace HKEY_CURRENT_USER 
         Select Case lngRootKey
             Case HKEY_CURRENT_USER
-                ' Registry.GetValue needs a full key name that begins with a hive name. For any
-                ' root other than these two, sKeyName stays the bare path and GetValue throws
+                ' SetValue and GetValue need a full key name that begins with a hive name. For any
+                ' root other than these two, sKeyName stays the bare path and SetValue throws
                 ' ArgumentException.
                 sKeyName = "HKEY_CURRENT_USER" & "\"
             Case HKEY_LOCAL_MACHINE
@@ -360,7 +360,7 @@ LocalError:
 
         sKeyName = sKeyName & strRegKeyPath
 
-        My.Computer.Registry.GetValue(sKeyName, strRegSubKey, varRegData)
+        My.Computer.Registry.SetValue(sKeyName, strRegSubKey, varRegData)
 
         Dim s As String
 
