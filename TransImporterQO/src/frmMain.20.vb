@@ -951,7 +951,7 @@ NextInputRow:
                                 If retB = 2 Then
 
                                     WhereAT = "PI, Failure after tax "
-                                    ' break here
+                                    GoTo PrcssInpExitBadWReason
                                 End If
 
                             End If
