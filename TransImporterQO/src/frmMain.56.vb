@@ -299,13 +299,13 @@ L1:
                     aTransImporterM.InputTextStream.Close()
                     aTransImporterM.InputTextStream = Nothing
                     ' The whole file is split into lines on CRLF. With fewer than three entries
-                    ' and no CRLF at all, it is split again on CR alone.
+                    ' and no CRLF at all, it is split again on CR or LF alone.
                     aTransImporterM.RecsAR = Strings.Split(S, vbCrLf, , vbBinaryCompare)
                     aTransImporterM.RecsNdx = UBound(aTransImporterM.RecsAR)
                     If aTransImporterM.RecsNdx < 2 Then
                         If InStr(S, vbCrLf) = 0 Then
                             CommonM.fnDebug("Open the file NLs not found ", 5, False, True, True)
-                            aTransImporterM.RecsAR = Strings.Split(S, vbCr, , vbBinaryCompare)
+                            aTransImporterM.RecsAR = Strings.Split(Replace(S, vbCr, vbLf), vbLf, , vbBinaryCompare)
                             aTransImporterM.RecsNdx = UBound(aTransImporterM.RecsAR)
                         End If
                     End If

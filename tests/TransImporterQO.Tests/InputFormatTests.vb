@@ -153,12 +153,14 @@ Public Class InputFormatTests
 
     'Uses Column Heading Row and Map File (chks(0)): the map's program names bound to the file's own headings, which come
     'in another order; the drop-downs are set from the map. The ref nos (7721, 7722) are not the company's next numbers.
-    'Also a map whose first line ends with its delimiter (DLM=|), and one with a setting left blank.
+    'Also a map whose first line ends with its delimiter (DLM=|), one with a setting left blank, and a file whose lines
+    'end in a bare line feed.
     <Theory>
     <InlineData(vbTab, "", "")>
     <InlineData("|", "|DLM=|", "")>
     <InlineData(vbTab, "", "MaxBlankRows=")>
-    Public Sub HeadingMapFileBindsTheFileHeadings(dlm As String, firstLineEnd As String, settingLine As String)
+    <InlineData(vbTab, "", "", vbLf)>
+    Public Sub HeadingMapFileBindsTheFileHeadings(dlm As String, firstLineEnd As String, settingLine As String, Optional lineEnd As String = vbCrLf)
         Using run As New ProgramRun
             run.Seed(Realm, {}, {"Delivery Fee", "Window Cleaning"}, {})
             Dim order = {6, 2, 0, 3, 4, 5, 1}
@@ -167,6 +169,8 @@ Public Class InputFormatTests
             rows(0)(2) = "7721"
             rows(1)(2) = "7722"
             run.WriteInput("chkNormalMode=False|chks(0)=True", "Sample_map.csv", {headings}.Concat(rows).Select(Function(r) CsvLine(order.Select(Function(i) r(i)).ToArray())).ToArray())
+            Dim f = Path.Combine(run.WorkDir, "Sample_map.csv")
+            File.WriteAllText(f, File.ReadAllText(f).Replace(vbCrLf, lineEnd))
             ImportByMap(run, {";Program name" & dlm & "File heading" & firstLineEnd, settingLine}.Concat(
                 {"Name", "Date", "Ref#", "Item Name", "Quantity", "Price", "Desc"}.Select(Function(p, i) p & dlm & headings(i))))
             Assert.Equal(Expected.Select(Function(e) Regex.Replace(e, "^100", "772")), Invoices(run))
